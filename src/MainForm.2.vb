@@ -1,0 +1,797 @@
+Imports System.Text
+Imports System.Net
+Imports System.IO
+Imports System.Threading
+Imports Gibraltar.Agent
+Imports Resources
+
+Partial Public Class MainForm
+    Inherits System.Windows.Forms.Form
+
+#Region " Browser Related Stuff - starting of a new page "
+    'MULTI-THREAD
+
+    ' Two browser objects share one engine
+
+    ' True while the browser engine is being restarted.
+
+    ''' <summary>
+    ''' Binds the ANSI PostMessage entry point of user32. The four arguments are passed as window
+    ''' handle, message number and the two message parameters.
+    ''' </summary>
+    <Runtime.InteropServices.DllImport("user32", EntryPoint:="PostMessageA", ExactSpelling:=True, SetLastError:=True, CharSet:=Runtime.InteropServices.CharSet.Ansi)>
+    Private Shared Function PostMessageA(ByVal p0 As System.IntPtr, ByVal p1 As Integer, ByVal p2 As System.IntPtr, ByVal p3 As System.IntPtr) As Integer
+    End Function
+
+    ''' <summary>
+    ''' Runs after the form has closed. When AppState.aje is False, it ends the current process at
+    ''' once with Process.Kill instead of going through the normal application exit.
+    ''' </summary>
+    Private Sub OnFormClosed(ByVal sender As Object, ByVal e As FormClosedEventArgs) Handles Me.FormClosed
+        AppState.ajg(AppState.aio & UiStrings.bbx(), True, UiStrings.bby())
+        If AppState.aje = False Then
+            AppState.ajg(AppState.aio & UiStrings.bbx(), True, UiStrings.bbz())
+            System.Diagnostics.Process.GetCurrentProcess.Kill()
+            AppState.ajg(AppState.aio & UiStrings.bbx(), True, UiStrings.bca())
+        End If
+
+    End Sub
+
+    ''' <summary>
+    ''' _isClosing must be set before anything else. Views that close during shutdown then skip the
+    ''' recreate logic in HandlePrimaryViewClosed and HandleSecondaryViewClosed. Settings are saved
+    ''' next, while the form and its controls still exist.
+    ''' </summary>
+    Private Sub OnFormClosing(ByVal sender As Object, ByVal e As FormClosingEventArgs) Handles Me.FormClosing
+        _isClosing = True
+        AppState.ajg(AppState.aio & UiStrings.bbx(), True, UiStrings.bcb())
+        SaveSettings()
+
+        AppState.ajg(AppState.aio & UiStrings.bbx(), True, UiStrings.bcc())
+
+        If AppState.aje = False Then
+            AppState.ajg(AppState.aio & UiStrings.bbx(), True, UiStrings.bcd())
+            AppState.ajg(AppState.aio & UiStrings.bbx(), True, UiStrings.bce())
+        End If
+
+        AppState.ajg(AppState.aio & UiStrings.bbx(), True, UiStrings.bcf())
+    End Sub
+
+    ''' <summary>
+    ''' Runs start-up in a fixed order: logging, data folder, OS check, splash, database connection
+    ''' and upgrade, licence, layout, update checks, login dialog, then the registration timer.
+    ''' Before each stage AppState.aix is set to a step number, and the catch block traces that
+    ''' number, so a failed start shows which stage broke.
+    ''' </summary>
+    Private Sub HandleFormLoad(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+        Try
+            ' The handlers are attached before Log.StartSession, so they are in place for events
+            ' raised while the session starts.
+            AddHandler Log.MessageAlert, AddressOf OnLogMessageAlert
+            AddHandler Log.Initializing, AddressOf OnLogInitializing
+            Log.StartSession(UiStrings.bcg())
+            Trace.TraceInformation(UiStrings.bch())
+            AppState.aix = 1
+
+            Trace.TraceInformation(UiStrings.bci() & 35)
+            ' This single check drives later behaviour: the upload button's visibility and whether
+            ' some errors pop up a message box.
+            _isAvailable = Directory.Exists(UiStrings.bcj())
+
+            ' The data folder sits under the machine-wide application data folder, not the user
+            ' profile. Every later path (log, database, cache, cleanup folders) is built from
+            ' AppState.aio.
+            AppState.aio = Environment.GetFolderPath(Environment.SpecialFolder.CommonApplicationData) & UiStrings.bck()
+            If Not Directory.Exists(AppState.aio) Then Directory.CreateDirectory(AppState.aio)
+
+            Try
+                ' Removes this subfolder and its contents on each start. A failure, for example a
+                ' locked file, is traced and does not stop the load. A message box appears only
+                ' when _isAvailable is True.
+                If Directory.Exists(AppState.aio & UiStrings.bcl()) Then Directory.Delete(AppState.aio & UiStrings.bcl(), True)
+            Catch ex As Exception
+                Trace.TraceInformation(UiStrings.bcm() & ex.Message)
+                If _isAvailable Then MsgBox(UiStrings.ata())
+            End Try
+
+            ' Lets pending window messages run between start-up stages so the window stays
+            ' responsive.
+            Application.DoEvents()
+
+            If Not Directory.Exists(AppState.aio & UiStrings.bcn()) Then Directory.CreateDirectory(AppState.aio & UiStrings.bcn())
+            AppState.ajg(AppState.aio & UiStrings.bbx(), False, UiStrings.bco())
+
+            Try
+                Trace.TraceInformation(UiStrings.bcp() & My.Computer.Info.OSFullName)
+                ' If the OS name contains the marker string, the user is shown a message and
+                ' AppState.aji() is called before anything else loads.
+                If My.Computer.Info.OSFullName.Contains(UiStrings.bcq()) Then
+                    MsgBox(UiStrings.bcr())
+                    AppState.aji()
+                End If
+
+            Catch ex As Exception
+                Trace.TraceInformation(UiStrings.bcs() & ex.Message)
+            End Try
+
+            btnStartUploading.Visible = _isAvailable
+            ' The splash form stays open through database, licence and update work. It is closed
+            ' just before the login dialog appears.
+            Dim frmLoading As New SplashForm
+            frmLoading.Show()
+
+            AppState.ajg(AppState.aio & UiStrings.bbx(), True, UiStrings.bct())
+
+            DatabaseHelper.Connection = New SQLite.SQLiteConnection
+            ' The database file must already exist. If it is missing, a message is shown and
+            ' AppState.aji() runs before the connection string is set.
+            If File.Exists(AppState.aio & UiStrings.bcu()) = False Then
+                MsgBox(UiStrings.bcv())
+                AppState.aji()
+            End If
+            ' The connection string is the data folder path wrapped between two fixed parts. The
+            ' database therefore always lives inside AppState.aio.
+            DatabaseHelper.Connection.ConnectionString = UiStrings.bcw() & AppState.aio & UiStrings.bcx()
+            DatabaseHelper.Connection.Open()
+
+            AppState.ajg(AppState.aio & UiStrings.bbx(), True, UiStrings.bcy())
+
+            AppState.aix = 4
+            Trace.TraceInformation(UiStrings.bcz())
+            AppState.ajg()
+            AppState.ajg(AppState.aio & UiStrings.bbx(), True, UiStrings.bda())
+            AppState.ajg(AppState.aio & UiStrings.bbx(), True, UiStrings.bdb())
+
+            AppState.aix = 5
+            ' Runs after the connection is open and after the parameterless AppState.ajg() call,
+            ' so any upgrade works on the open connection.
+            DatabaseHelper.UpgradeDatabase()
+
+            AppState.ajg(AppState.aio & UiStrings.bbx(), True, UiStrings.bdc())
+
+            AppState.aix = 6
+            ' The licence check comes after the upgrade, so whatever it reads from the database is
+            ' already in the current layout.
+            Me.CheckLicense()
+
+            AppState.ajg(AppState.aio & UiStrings.bbx(), True, UiStrings.bdd())
+
+            Me.ApplyLayoutAndFilters()
+
+            Application.DoEvents()
+
+            ' Number of running instances of the program
+            Trace.TraceInformation(UiStrings.bde() & Process.GetProcessesByName(Process.GetCurrentProcess.ProcessName).Length)
+
+            AppState.ajg(AppState.aio & UiStrings.bbx(), True, UiStrings.bdf())
+            AppState.aix = 7
+
+            AppState.ajg(AppState.aio & UiStrings.bbx(), True, UiStrings.bdg())
+
+            Trace.TraceInformation(UiStrings.bdh())
+            ' Two update routines run back to back, each bracketed by trace lines. A failure in
+            ' either falls through to the catch below with AppState.aix still at 7.
+            Me.CheckForUpdates()
+
+            AppState.ajg(AppState.aio & UiStrings.bbx(), True, UiStrings.bdi())
+
+            Trace.TraceInformation(UiStrings.bdj())
+            Me.CheckForUpdate()
+            AppState.ajg(AppState.aio & UiStrings.bbx(), True, UiStrings.bdk())
+
+            AppState.aix = 8
+            AppState.ajg(False)
+            AppState.aix = 9
+            Trace.TraceInformation(UiStrings.bdl())
+
+            AppState.ajg(AppState.aio & UiStrings.bbx(), True, UiStrings.bdm())
+
+            frmLoading.Close()
+            ' The login dialog is shown only after the splash has closed and all checks have
+            ' passed.
+            ShowLoginDialog(False)
+            AppState.aix = 10
+            Trace.TraceInformation(UiStrings.bdn() & AppState.aiu)
+
+            AppState.ajg(AppState.aio & UiStrings.bbx(), True, UiStrings.bdo())
+
+            AppState.aix = 11
+            Trace.TraceInformation(UiStrings.bdp() & AppState.aiu)
+
+            ' The timer is enabled last, so its ticks never run against a half-loaded form.
+            tmrCheckReg.Enabled = True
+
+        Catch ex As Exception
+            AppState.ajg(AppState.aio & UiStrings.bbx(), True, UiStrings.bdq() & ex.Message)
+            Trace.TraceInformation(UiStrings.bdr() & AppState.aix & UiStrings.bds() & ex.Message)
+            ' Exceptions whose message contains the marker text get a message naming the data
+            ' folder path. All others first go through CaptureStateAndOpenOptions(False, False).
+            ' Both paths end with AppState.aji().
+            If InStr(ex.Message, UiStrings.bdt(), CompareMethod.Text) > 0 Then
+                MsgBox(UiStrings.bdu() & AppState.aio)
+            Else
+                Trace.TraceInformation(UiStrings.bdv() & AppState.aix)
+                Me.CaptureStateAndOpenOptions(False, False) 'critical problem, kill program
+                AppState.aji()
+            End If
+
+            AppState.aji()
+
+        End Try
+
+        If Me.Text = UiStrings.awj() Then
+            Trace.TraceInformation(UiStrings.bdw())
+            Dim iZero As Integer = CInt(UiStrings.bdx())
+        End If
+        Trace.TraceInformation(UiStrings.bdy())
+    End Sub
+
+#Region "1. Initialize AutoLogin Browsers"
+    ' One procedure for starting the browsers as well as restarting them
+
+    Private Sub InitializeBrowsers(ByVal selectProxy As Boolean)
+        ' Builds a new browser engine and two views, and wires their events. On later calls it
+        ' first tears down the existing views and engine, so the same routine serves both first
+        ' start and restart. The proxy settings are re-read from the database on each call.
+        Dim proxyValue As EO.Base.ProxyInfo
+        Dim iProxyEnabled As Boolean
+        Dim turnout, turnoutPort, turnoutUsername, turnoutPassword As String
+        turnout = UiStrings.ata() : turnoutPort = UiStrings.ata() : turnoutUsername = UiStrings.axu() : turnoutPassword = UiStrings.ata()
+
+        AppState.aix = 8311
+        ' Only the first call fills the count. After that it is non-zero and keeps that value.
+        If _dailyActionCount = 0 Then
+            ' Number of processes with this name
+            _dailyActionCount = Process.GetProcessesByName(Process.GetCurrentProcess.ProcessName).Length()
+        End If
+        Trace.TraceInformation(UiStrings.bdz() & _dailyActionCount)
+
+        ' During teardown _isNavigating is True, so the Closed events raised by Destroy do not
+        ' trigger the handlers that recreate the views. It is cleared again only after the engine
+        ' has been stopped and released.
+        If _browserEngine IsNot Nothing Then
+            ' Restart the browser engine
+            ' IMPORTANT: MULTI-THREAD
+            _isNavigating = True
+            Trace.TraceInformation(UiStrings.bea())
+            If _mainBrowser IsNot Nothing Then
+                Trace.TraceInformation(UiStrings.beb())
+                _mainBrowser.Destroy()
+                _mainBrowser.Dispose()
+            End If
+            If _secondaryBrowser IsNot Nothing Then
+                Trace.TraceInformation(UiStrings.beb())
+                _secondaryBrowser.Destroy()
+                _secondaryBrowser.Dispose()
+            End If
+            Trace.TraceInformation(UiStrings.bec())
+            ' AllowRestart is set before Stop. Afterwards the field is cleared, so the block below
+            ' always creates a fresh engine.
+            _browserEngine.AllowRestart = True
+            _browserEngine.Stop(False)
+            _browserEngine = Nothing
+            Application.DoEvents()
+            _isNavigating = False
+        End If
+
+        Try
+            ' The same AppState.aiq value keys every settings lookup in this routine. A failed
+            ' read, or a value CBool cannot convert, is treated as proxy off.
+            iProxyEnabled = CBool(DatabaseHelper.SelectString(UiStrings.bed(), UiStrings.bee(), UiStrings.bef() & AppState.aiq & UiStrings.axu(), UiStrings.ata()))
+        Catch ex As Exception
+            Trace.TraceInformation(UiStrings.beg())
+            iProxyEnabled = False
+        End Try
+
+        Trace.TraceInformation(UiStrings.beh() & iProxyEnabled)
+
+
+        ' Because the restart block above always clears the field, this branch runs on every call.
+        ' Every call therefore reads the proxy settings anew.
+        If _browserEngine Is Nothing Then
+            ' Create a new engine
+            AppState.aix = 934
+
+            EO.Base.Runtime.EnableEOWP = True
+            ' The browser runtime's log file is placed in the data folder next to the other
+            ' program files.
+            EO.Base.Runtime.LogFileName = AppState.aio & UiStrings.bei()
+
+            _browserEngine = EO.WebEngine.Engine.Create(UiStrings.bej())
+            AppState.aix = 935
+
+            ' PROXY RELATED WORK
+            If iProxyEnabled = True Then
+                Try
+                    turnout = DatabaseHelper.SelectString(UiStrings.bed(), UiStrings.bek(), UiStrings.bef() & AppState.aiq & UiStrings.axu(), UiStrings.ata())
+                    Trace.TraceInformation(UiStrings.bel() & turnout)
+                    turnoutPort = DatabaseHelper.SelectString(UiStrings.bed(), UiStrings.bem(), UiStrings.bef() & AppState.aiq & UiStrings.axu(), UiStrings.ata())
+                    Trace.TraceInformation(UiStrings.ben() & turnoutPort)
+                    turnoutUsername = DatabaseHelper.SelectString(UiStrings.bed(), UiStrings.beo(), UiStrings.bef() & AppState.aiq & UiStrings.axu(), UiStrings.ata())
+                    Trace.TraceInformation(UiStrings.ben() & turnoutUsername)
+                    turnoutPassword = DatabaseHelper.SelectString(UiStrings.bed(), UiStrings.bep(), UiStrings.bef() & AppState.aiq & UiStrings.axu(), UiStrings.ata())
+                    Trace.TraceInformation(UiStrings.ben() & "********")
+                    ' The port is converted with CInt, so a non-numeric port raises here. Any
+                    ' failure in this block is traced and shown in a message box.
+                    proxyValue = New EO.Base.ProxyInfo(EO.Base.ProxyType.HTTP, turnout, CInt(turnoutPort), turnoutUsername, turnoutPassword)
+                Catch ex As Exception
+                    Trace.TraceInformation(UiStrings.beq() & ex.Message)
+                    MsgBox(UiStrings.ber())
+                End Try
+            Else
+                Trace.TraceInformation(UiStrings.bes())
+
+            End If
+        End If
+
+        ' Write the following always.
+        Dim sCachePath As String = AppState.aio & UiStrings.bet() & AppState.aiq
+
+        _browserEngine.Options.CachePath = sCachePath
+
+        ' IMPORTANT
+        Dim bo As EO.WebEngine.BrowserOptions = New EO.WebEngine.BrowserOptions()
+        AppState.aix = 8319
+        bo.AllowJavaScript = True
+        ' Images load unless the disable-images setting is checked. JavaScript is always on.
+        bo.LoadImages = Not AppSettingsModule.Settings.chkDisableBrowserImages
+        Trace.TraceInformation(UiStrings.beu() & bo.LoadImages)
+        ' Default options are set on the engine before the views are created, so both views start
+        ' with them.
+        _browserEngine.Options.SetDefaultBrowserOptions(bo)
+        _browserEngine.Options.UILanguage = UiStrings.bev()
+
+        AppState.aix = 8323
+        _mainBrowser = New EO.WebBrowser.WebView()
+        _secondaryBrowser = New EO.WebBrowser.WebView()
+        AppState.aix = 8324
+
+        ' The engine is assigned before Create is called. Create binds each view to its picture
+        ' box using the options and proxy already set on this engine.
+        _mainBrowser.Engine = _browserEngine
+        _secondaryBrowser.Engine = _browserEngine
+
+        AppState.aix = 8325
+        Trace.TraceInformation(UiStrings.beh() & iProxyEnabled)
+        If iProxyEnabled = True Then
+            ' The proxy is set both runtime-wide and on the engine options. Since both views share
+            ' one engine, the two per-view lines set the same engine option.
+            EO.WebBrowser.Runtime.Proxy = proxyValue
+            _mainBrowser.Engine.Options.Proxy = proxyValue
+            _secondaryBrowser.Engine.Options.Proxy = proxyValue
+        End If
+
+        _mainBrowser.AcceptLanguage = UiStrings.bew()
+        _mainBrowser.Engine.Options.UILanguage = UiStrings.bev()
+        _secondaryBrowser.AcceptLanguage = UiStrings.bew()
+        _secondaryBrowser.Engine.Options.UILanguage = UiStrings.bev()
+
+        ' Each view is hosted in the window handle of its own picture box. The boxes' stacking
+        ' order below decides which one is visible.
+        _mainBrowser.Create(picBrowser1.Handle)
+        AppState.aix = 83253
+        _secondaryBrowser.Create(picBrowser2.Handle)
+
+        AppState.aix = 8326
+        ' Only the main view gets navigation, status, header-capture, dialog and context-menu
+        ' handlers. The secondary view only reports certificate errors and recreates itself when
+        ' closed.
+        AddHandler _mainBrowser.IsLoadingChanged, AddressOf UpdateStatusOnLoadingChanged
+        AddHandler _mainBrowser.BeforeNavigate, AddressOf UpdateStatusOnNavigate
+        AddHandler _mainBrowser.UrlChanged, AddressOf UpdateUrlOnChange
+
+        AddHandler _mainBrowser.LoadCompleted, AddressOf ResetStatusOnLoadCompleted
+
+        AddHandler _mainBrowser.LoadFailed, AddressOf OnLoadFailed
+        AddHandler _mainBrowser.Closed, AddressOf HandlePrimaryViewClosed
+
+        AddHandler _mainBrowser.CertificateError, AddressOf HandleCertificateError
+        AddHandler EO.Base.Runtime.Exception, AddressOf HandleRuntimeException
+
+        ' Header capture hooks into every response the main view receives. This is how _cookies,
+        ' _headers and _lastUrl get filled for SendHttpRequest.
+        AddHandler _mainBrowser.AfterReceiveHeaders, AddressOf CaptureRequestHeaders
+
+        AddHandler _mainBrowser.JSDialog, AddressOf HandleJsDialog
+
+        AddHandler _secondaryBrowser.CertificateError, AddressOf HandleCertificateError
+
+        AddHandler _secondaryBrowser.Closed, AddressOf HandleSecondaryViewClosed
+
+        AddHandler _mainBrowser.BeforeContextMenu, AddressOf BuildContextMenu
+        ' Capture menu selections.
+        AddHandler _mainBrowser.Command, AddressOf HandleContextCommand
+
+        ' The main browser's picture box is brought to the front and the secondary one sent behind
+        ' it.
+        picBrowser1.BringToFront()
+        picBrowser2.SendToBack()
+
+        Trace.TraceInformation(UiStrings.bex())
+    End Sub
+
+
+    ''' <summary>
+    ''' Replaces the browser's own context menu with four entries. Three use the fixed command ids
+    ''' 102, 100 and 101; the last uses the value of _flashCount.
+    ''' </summary>
+    Private Sub BuildContextMenu(ByVal sender As Object, ByVal e As EO.WebBrowser.BeforeContextMenuEventArgs)
+        ' Clear the standard menu.
+        e.Menu.Items.Clear()
+
+        ' Add our menu items.
+        e.Menu.Items.Add(New EO.WebBrowser.MenuItem(UiStrings.bey(), 102))
+
+        ' Add a separator.
+        e.Menu.Items.Add(EO.WebBrowser.MenuItem.CreateSeparator())
+
+        e.Menu.Items.Add(New EO.WebBrowser.MenuItem(UiStrings.bez(), 100))
+        e.Menu.Items.Add(New EO.WebBrowser.MenuItem(UiStrings.bfa(), 101))
+        e.Menu.Items.Add(New EO.WebBrowser.MenuItem(UiStrings.bfb(), _flashCount))
+    End Sub
+
+    ''' <summary>
+    ''' Only the entry whose id equals _flashCount does anything here. It copies the right-clicked
+    ''' link's URL to the clipboard, but only when that URL differs from UiStrings.ata().
+    ''' </summary>
+    Private Sub HandleContextCommand(ByVal sender As Object, ByVal e As EO.WebBrowser.CommandEventArgs)
+        Dim wv As EO.WebBrowser.WebView = CType(sender, EO.WebBrowser.WebView)
+        If e.CommandId = _flashCount And e.MenuInfo.LinkUrl <> UiStrings.ata() Then
+            Clipboard.SetText(e.MenuInfo.LinkUrl)
+        End If
+    End Sub
+
+#End Region
+
+#Region "1A. Browsercore specific code for the AutoLogin browsers"
+    ' Sends a web request that carries the main browser's headers and cookies.
+    Private Function SendHttpRequest(ByVal url As String, ByVal method As String, ByVal accept As String, ByVal contentType As String, ByVal postData As String, ByVal referer As String) As String
+        Dim iReqCount As Integer
+        Dim sKey As String
+        Dim sValue As String
+        Dim hpUserAgent As String
+        ' The user agent is read from the main browser by running script in it, so the web request
+        ' presents the same agent string as the page session. This needs _mainBrowser to exist and
+        ' be able to run script.
+        hpUserAgent = CStr(_mainBrowser.EvalScript(UiStrings.bfc()))
+
+        Dim sessionCntnr As New CookieContainer
+
+        Dim preRequest As HttpWebRequest
+        ' A new request is built on each call. Captured headers and cookies are copied onto it
+        ' rather than shared.
+        preRequest = CType(HttpWebRequest.Create(url), HttpWebRequest)
+
+        'ASSIGN WEBREQUEST Parameters
+        preRequest.Method = method
+        preRequest.Accept = accept
+        preRequest.ContentType = contentType
+        preRequest.UserAgent = hpUserAgent
+        preRequest.Referer = referer
+
+        'ASSIGN WEBREQUEST *INDIVIDUAL* HEADERS
+        For iReqCount = 0 To _headers.Count - 1
+            ' Each header entry is read through late-bound CallByName calls. The result at index 0
+            ' becomes the key and the result at index 1 the value.
+            sKey = CStr(CallByName(CallByName(_headers(iReqCount), UiStrings.bfd(), CallType.Get, UiStrings.bfe())(0), UiStrings.bbo(), CallType.Get))
+            sValue = CStr(CallByName(CallByName(_headers(iReqCount), UiStrings.bfd(), CallType.Get, UiStrings.bfe())(1), UiStrings.bbo(), CallType.Get))
+            'Items and their corresponding Attributes of the webrequest are set in different ways
+            If sKey = UiStrings.bff() OrElse sKey = UiStrings.bfg() Then
+                'Do nothing
+            ElseIf sKey = UiStrings.bfh() Then
+                preRequest.KeepAlive = True
+            ElseIf sKey = UiStrings.bfi() Then
+                ' A captured content length is applied as is. If one is applied, it must equal the
+                ' number of bytes written from postData below, or the write fails.
+                preRequest.ContentLength = CLng(sValue)
+            ElseIf sKey = UiStrings.bfj() Then
+                'DO NOT DO ANYTHING
+            Else
+                ' A header is added only if the name is not already present. If _headers holds the
+                ' same name twice, the first value wins.
+                If preRequest.Headers.GetValues(sKey) Is Nothing Then
+                    preRequest.Headers.Add(sKey, sValue)
+                    Trace.TraceInformation(sKey & UiStrings.bfk() & sValue)
+                End If
+            End If
+
+        Next
+
+        preRequest.UseDefaultCredentials = False
+        ' Redirects are not followed. A redirect response comes back to the worker as the response
+        ' itself.
+        preRequest.AllowAutoRedirect = False
+
+        preRequest.KeepAlive = True
+
+        Dim cookieSession As Cookie
+        'Access the shared cookie container updated in conjunction with the main browser
+        For Each cookieName As String In _cookies
+            Trace.TraceInformation(UiStrings.bfl() & cookieName)
+
+            cookieSession = New Cookie(_cookies.Item(cookieName).Name, _cookies.Item(cookieName).Value)
+            sessionCntnr.Add(New System.Uri(UiStrings.bfm()), cookieSession)
+        Next
+
+        Dim manCookieHeader As String = UiStrings.ata()
+        'MULTI-THREAD
+        For iReqCount = 0 To sessionCntnr.GetCookies(New System.Uri(UiStrings.bfm())).Count - 1
+            manCookieHeader = manCookieHeader & sessionCntnr.GetCookies(New System.Uri(UiStrings.bfm()))(iReqCount).Name & UiStrings.bfn() & sessionCntnr.GetCookies(New System.Uri(UiStrings.bfm()))(iReqCount).Value & UiStrings.bfo()
+        Next
+
+        manCookieHeader = manCookieHeader.Trim
+        manCookieHeader = manCookieHeader.TrimEnd(";"c)
+
+        preRequest.Headers.Add(UiStrings.bfp(), manCookieHeader)
+        ' The container is attached as well as the hand-built header, so the request carries the
+        ' cookies both ways.
+        preRequest.CookieContainer = sessionCntnr
+
+        ' A body is written only when the method equals UiStrings.atd(). GetRequestStream is
+        ' called after all headers are set, because headers cannot change once the stream is open.
+        If method = UiStrings.atd() Then
+            Dim writeStream As New StreamWriter(preRequest.GetRequestStream())
+            writeStream.Write(postData)
+            writeStream.Close()
+        End If
+
+
+        ' The array has three slots; only the first two are filled here: a fixed string and the
+        ' prepared request.
+        Dim params(2) As Object
+        params(0) = UiStrings.bfq()
+        params(1) = preRequest
+        ' _lastStatus is reset before the worker starts, so a value left over from an earlier call
+        ' is never returned.
+        _lastStatus = UiStrings.ata()
+
+        ' The call blocks its caller but keeps the UI pumping, polling every 10 ms until the
+        ' worker is no longer busy. The returned string is whatever _lastStatus holds at that
+        ' point.
+        bwGeneral.RunWorkerAsync(params)
+        While bwGeneral.IsBusy = True
+            Application.DoEvents() : Thread.Sleep(10)
+        End While
+
+        Return _lastStatus
+    End Function
+
+    ''' <summary>
+    ''' Reads the whole stream as text. On a read error it traces the message, calls AppState.ajh(1)
+    ''' and retries from the ReRead label. The reader is closed only after a successful read.
+    ''' </summary>
+    Private Function ReadStreamToEnd(ByVal abc As IO.Stream) As String
+        Dim readStream As New StreamReader(abc)
+        Dim sourceData As String
+
+ReRead:
+        Try
+            sourceData = readStream.ReadToEnd()
+        Catch ex As Exception
+            If _isAvailable = True Then
+                MsgBox(UiStrings.bfr())
+            End If
+
+            Trace.TraceInformation(UiStrings.bfs() & ex.Message)
+            AppState.ajh(1)
+            GoTo ReRead
+        End Try
+
+
+        readStream.Close()
+
+        Return (sourceData)
+    End Function
+
+#End Region
+
+#Region "1B. Browsercore nav and completion handling - AutoLogin Browsers"
+
+    ''' <summary>
+    ''' Fills _cookies, _lastUrl and _headers from a request seen by the main view, in three cases.
+    ''' The first and third cases need both the page URL and the request URL to contain a marker,
+    ''' and only run while _headers is empty, so the first matching request wins. The middle case
+    ''' needs the page URL to end with one of two markers and the request to carry post data. It
+    ''' replaces whatever was captured before.
+    ''' </summary>
+    Private Sub CaptureRequestHeaders(ByVal sender As Object, ByVal e As EO.WebBrowser.ResponseEventArgs)
+        If e.Request IsNot Nothing Then
+            If e.Request.Url IsNot Nothing Then
+                ' The And operators evaluate every operand, so _mainBrowser.Url and _headers must
+                ' both be non-null whenever this line runs.
+                If _mainBrowser.Url.Contains(UiStrings.bft()) And e.Request.Url.Contains(UiStrings.bft()) And _headers.Count = 0 Then
+                    _cookies = e.Request.Cookies
+                    _lastUrl = e.Request.Url
+                    _headers.Clear()
+                    Dim sName As String
+                    Dim sValue As String
+
+                    ' Headers are stored in the order the browser sent them. SendHttpRequest later
+                    ' replays them in that order.
+                    For x As Integer = 0 To e.Request.Headers.Count - 1 'first store the order in a separate place
+                        sName = (e.Request.Headers.AllKeys(x).ToString)
+                        sValue = e.Request.Headers.Item(x).ToString
+                        _headers.Add(sName & UiStrings.bfk() & sValue)
+                    Next
+                    Exit Sub
+                End If
+                ' Requests without post data never reach this case, so plain page loads on these
+                ' URLs leave the earlier capture alone.
+                If (_mainBrowser.Url.EndsWith(UiStrings.bfu()) Or _mainBrowser.Url.EndsWith(UiStrings.bfv())) And e.Request.PostData.Count > 0 Then
+                    Try
+                        ' Only the first post-data element is decoded, using the system default
+                        ' encoding. If decoding fails, the handler exits before anything is
+                        ' overwritten.
+                        Dim bytes() As Byte = e.Request.PostData(0).Data
+                        Dim enc As Encoding = Encoding.Default
+
+                        Dim p As String = enc.GetString(bytes)
+                    Catch ex As Exception
+                        Exit Sub
+                    End Try
+                    _lastUrl = e.Request.Url
+                    _cookies = e.Request.Cookies
+
+                    _headers.Clear()
+                    Dim sName As String
+                    Dim sValue As String
+
+                    For x As Integer = 0 To e.Request.Headers.Count - 1 'first store the order in a separate place
+                        sName = (e.Request.Headers.AllKeys(x).ToString)
+                        sValue = e.Request.Headers.Item(x).ToString
+                        _headers.Add(sName & UiStrings.bfk() & sValue)
+                    Next
+                    Exit Sub
+
+                End If
+
+                ' Same capture as the first case, but with a different marker. It runs only if the
+                ' first two cases did not exit the handler.
+                If _mainBrowser.Url.Contains(UiStrings.bfw()) And e.Request.Url.Contains(UiStrings.bfw()) And _headers.Count = 0 Then
+                    _cookies = e.Request.Cookies
+                    _lastUrl = e.Request.Url
+                    _headers.Clear()
+                    Dim sName As String
+                    Dim sValue As String
+                    For x As Integer = 0 To e.Request.Headers.Count - 1 'first store the order in a separate place
+                        sName = (e.Request.Headers.AllKeys(x).ToString)
+                        sValue = e.Request.Headers.Item(x).ToString
+                        _headers.Add(sName & UiStrings.bfk() & sValue)
+                    Next
+
+                End If
+            End If
+        End If
+
+    End Sub
+
+    ''' <summary>
+    ''' Every script dialog is logged with its prompt text, type, message and origin, then
+    ''' cancelled, so no alert, confirm or prompt waits for a user.
+    ''' </summary>
+    Private Sub HandleJsDialog(ByVal sender As Object, ByVal e As EO.WebBrowser.JSDialogEventArgs)
+        Trace.TraceInformation(UiStrings.bfx())
+        Trace.TraceInformation(UiStrings.bfy() & e.DefaultPromptText)
+        Trace.TraceInformation(UiStrings.bfz() & e.DialogType)
+        Trace.TraceInformation(UiStrings.bga() & e.MessageText)
+        Trace.TraceInformation(UiStrings.bgb() & e.OriginUrl)
+        e.Cancel()
+    End Sub
+
+    ' Reports certificate errors; the request is not continued.
+    Private Sub HandleCertificateError(ByVal sender As Object, ByVal e As EO.WebBrowser.CertificateErrorEventArgs)
+        ' Only the error code and URL are traced. This handler does not tell the browser to
+        ' proceed.
+        Trace.TraceInformation(UiStrings.bgc() & CInt(e.ErrorCode))
+        Trace.TraceInformation(UiStrings.bgc() & e.Url)
+    End Sub
+
+    ''' <summary>
+    ''' Exceptions raised by the browser runtime are traced and otherwise ignored.
+    ''' </summary>
+    Private Sub HandleRuntimeException(ByVal sender As Object, ByVal e As EO.Base.ExceptionEventArgs)
+        Trace.TraceInformation(UiStrings.bgd())
+        Trace.TraceInformation(UiStrings.bge() & e.ErrorException.Message.ToString())
+    End Sub
+
+    ' The web control got closed: restart the browser object
+    Private Sub HandlePrimaryViewClosed(ByVal sender As Object, ByVal e As EO.WebBrowser.WebViewClosedEventArgs)
+        ' The view is recreated on the same picture box only when neither a restart nor form
+        ' shutdown is in progress. Closes caused by InitializeBrowsers or OnFormClosing are
+        ' therefore ignored.
+        If Not _isNavigating And Not _isClosing Then
+            _browserEngine.AllowRestart = True
+            Trace.TraceInformation(UiStrings.bgf() & CInt(e.Reason))
+
+            _mainBrowser.Create(picBrowser1.Handle)
+            Trace.TraceInformation(UiStrings.bgg())
+        End If
+
+    End Sub
+
+    ''' <summary>
+    ''' Same rule as the main view's Closed handler, but without setting AllowRestart on the engine.
+    ''' </summary>
+    Private Sub HandleSecondaryViewClosed(ByVal sender As Object, ByVal e As EO.WebBrowser.WebViewClosedEventArgs)
+        If Not _isNavigating And Not _isClosing Then
+            Trace.TraceInformation(UiStrings.bgh() & CInt(e.Reason))
+            _secondaryBrowser.Create(picBrowser2.Handle)
+            Trace.TraceInformation(UiStrings.bgi())
+        End If
+
+    End Sub
+
+    '#pageload
+    Private Sub UpdateStatusOnLoadingChanged(ByVal sender As Object, ByVal e As EventArgs)
+
+        ' The status label is cleared only when the main view has stopped loading.
+        If _mainBrowser.IsLoading = False Then
+            ' ToolStripStatusLabel is not a Control, so the thread check and Invoke go through the
+            ' strip that owns it.
+            If ToolStripStatusLabel1.GetCurrentParent.InvokeRequired Then
+                ToolStripStatusLabel1.GetCurrentParent.Invoke(New MethodInvoker(Sub()
+                                                                                    ToolStripStatusLabel1.Text = UiStrings.ata()
+                                                                                End Sub))
+            Else
+                ToolStripStatusLabel1.Text = UiStrings.ata()
+            End If
+        End If
+
+    End Sub
+
+    Private Sub UpdateStatusOnNavigate(ByVal sender As Object, ByVal e As EventArgs)
+
+        ' No status is shown for URLs containing the UiStrings.bgj() marker, or equal to
+        ' UiStrings.ata(). Every other navigation shows a fixed prefix and the current URL.
+        If Not (_mainBrowser.Url.Contains(UiStrings.bgj()) Or _mainBrowser.Url = UiStrings.ata()) Then
+            If ToolStripStatusLabel1.GetCurrentParent.InvokeRequired Then
+                ToolStripStatusLabel1.GetCurrentParent.Invoke(New MethodInvoker(Sub()
+                                                                                    ToolStripStatusLabel1.Text = UiStrings.bgk() & _mainBrowser.Url.ToString
+                                                                                End Sub))
+            Else
+                ToolStripStatusLabel1.Text = UiStrings.bgk() & _mainBrowser.Url.ToString
+            End If
+        End If
+
+    End Sub
+
+
+    ' // Event - 1
+    Private Sub UpdateUrlOnChange(ByVal sender As Object, ByVal e As EventArgs)
+
+        ' Here the marker is compared for equality, while UpdateStatusOnNavigate uses Contains. A
+        ' URL that merely contains the marker is still copied to the address box.
+        If _mainBrowser.Url = UiStrings.bgj() Or _mainBrowser.Url = UiStrings.ata() Then
+        Else
+            Me.txtURL.Text = _mainBrowser.Url.ToString
+
+            If txtURL.InvokeRequired Then
+                ToolStripStatusLabel1.GetCurrentParent.Invoke(New MethodInvoker(Sub()
+                                                                                    Me.txtURL.Text = _mainBrowser.Url.ToString
+                                                                                End Sub))
+            Else
+                Me.txtURL.Text = _mainBrowser.Url.ToString
+            End If
+        End If
+
+    End Sub
+
+    '#pageload
+    Private Sub ResetStatusOnLoadCompleted(ByVal sender As Object, ByVal e As EventArgs)
+
+        ' Clears the status label on every completed load, whatever the URL.
+        If ToolStripStatusLabel1.GetCurrentParent.InvokeRequired Then
+            ToolStripStatusLabel1.GetCurrentParent.Invoke(New MethodInvoker(Sub()
+                                                                                ToolStripStatusLabel1.Text = UiStrings.ata()
+                                                                            End Sub))
+        Else
+            ToolStripStatusLabel1.Text = UiStrings.ata()
+        End If
+
+    End Sub
+
+#End Region
+
+#End Region
+
+End Class

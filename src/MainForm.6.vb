@@ -1,0 +1,846 @@
+Imports System.ComponentModel
+Imports System.Web
+Imports System.Threading
+Imports HtmlAgilityPack
+Imports EO.WebBrowser
+Imports Nevron.UI.WinForm.Controls
+Imports Resources
+
+Partial Public Class MainForm
+    Inherits Form
+
+    Private Declare Function PostMessageA Lib "user32" (ByVal hwnd As IntPtr, ByVal wMsg As Integer, ByVal wParam As IntPtr, ByVal lParam As IntPtr) As Integer
+
+    Private Sub ShuffleList(ByRef alTarget As ArrayList)
+
+        ' Shuffles an ArrayList in place
+
+        Dim rnd As New Random
+
+        Dim i As Integer
+        Dim n As Integer
+        Dim strTemp As String
+
+        ' rnd.Next(Count - i) + i gives a value from i to Count - 1, so earlier slots are never
+        ' picked again; with three items, i = 0 picks 0–2, i = 1 picks 1–2 and i = 2 can only swap
+        ' with itself. An empty list skips the loop.
+        For i = 0 To alTarget.Count - 1
+
+            ' Pick an element from position >= i, at random
+            n = rnd.Next(alTarget.Count - i) + i
+
+            ' Swap element at n with element at i
+            strTemp = alTarget(i)
+            alTarget(i) = alTarget(n)
+            alTarget(n) = strTemp
+        Next
+
+    End Sub
+
+#Region "HELPER CLASSES"
+
+#Region "PARSE USERPROFILE"
+
+    ''' <summary>
+    ''' strType picks which history check applies. Matching names are removed from the list in place
+    ''' and recorded in _gatheredItems; strStartFromLastID makes the scan resume just after that
+    ''' name.
+    ''' </summary>
+    Private Sub FilterList(ByRef iK As ArrayList, ByVal strType As String, Optional ByVal numToParse As Integer = 0, Optional ByVal strStartFromLastID As String = "")
+        'Removes users from the given array
+        'Should not add them back on to the array
+
+        Dim usernameToAdd As String
+
+        ' The settings are read once, so a change made while the loop is running does not affect
+        ' this pass.
+        Dim skipIfFollowedBefore As Boolean = AppSettingsModule.Settings.chkSkipFollowedBefore
+        Dim skipIfLikedBefore As Boolean = AppSettingsModule.Settings.chkSkipLikedBefore
+        Dim skipIfMessagedBefore As Boolean = AppSettingsModule.Settings.chkSkipMessagedBefore
+
+        Dim alreadyFollowedIDS As ArrayList
+        Dim alreadyMessagedIDS As ArrayList
+
+        ' The checkbox states are also captured up front, because the loop pumps window messages
+        ' and the user could toggle them mid-run.
+        Dim bUnfollowExclude As Boolean = (chkUnfollowExclude.Checked)
+        Dim bOnlyUnfollowNonFollowers As Boolean = (chkOnlyUnfollowNonFollowers.Checked)
+
+        'Build these as needed 
+        alreadyFollowedIDS = Nothing
+        ' Each list stays Nothing unless its strType needs it, and later branches touch a list
+        ' only under the same condition that created it.
+        alreadyMessagedIDS = Nothing
+
+        If strType = UiStrings.bur() And bUnfollowExclude = True Then
+
+            'Get a list of any IDS we're currently following
+            alreadyFollowedIDS = New ArrayList()
+            ' Val turns the day-count text into a number inside the query text, so "7 days" gives
+            ' 7 and non-numeric text such as "abc" gives 0.
+            alreadyFollowedIDS = DatabaseHelper.SelectList(UiStrings.bmb(), UiStrings.bxt(), UiStrings.bxu() & Val(txtUnfollowExcludeDays.Text) & UiStrings.bxv() & AppState.YES & UiStrings.axu())
+
+            Trace.TraceInformation(UiStrings.bxw() & alreadyFollowedIDS.Count)
+
+        ElseIf strType = UiStrings.bve() Then
+
+            'Get a list of any IDs we already messaged
+            alreadyMessagedIDS = New ArrayList()
+            alreadyMessagedIDS = DatabaseHelper.SelectList(UiStrings.bxx(), UiStrings.bxy(), UiStrings.ata())
+
+            Trace.TraceInformation(UiStrings.bxw() & alreadyMessagedIDS.Count)
+
+        End If
+
+        'Get the last IDs we've already parsed 
+        Trace.TraceInformation(UiStrings.bxz() & strType)
+        Trace.TraceInformation(UiStrings.bya() & iK.Count)
+
+        ' VB fixes the For upper bound when the loop starts, so removals do not shorten it. If
+        ' strStartFromLastID is in the list, the first pass jumps i to just past it and clears it
+        ' so the jump happens once; for [a, b, c] and start "b", scanning begins at c. A name not
+        ' in the list leaves the scan starting at 0.
+        For i = 0 To iK.Count - 1
+
+            'Make sure we're not trying to again!
+            If strStartFromLastID <> UiStrings.ata() And iK.Contains(strStartFromLastID) Then
+                'Needs to only trigger once!
+                i = iK.IndexOf(strStartFromLastID) + 1
+                'Now make sure we know started at the beginning again!
+                strStartFromLastID = UiStrings.ata()
+            End If
+
+            'Test to stop if trying to quit
+            If AppState.StopThread Then Exit For
+
+            ' Lets pending window messages run between the per-name database checks.
+            Application.DoEvents()
+
+            ' Guards the fixed bound: if five names started and two were removed, Count is 3 and
+            ' the loop stops at i = 3 instead of reading past the end.
+            If Not i < iK.Count Then Exit For
+
+            ' Branches are tried in order and the first match wins, so the last-username and
+            ' record-present checks apply to every strType before any type-specific check.
+            usernameToAdd = iK.Item(i)
+
+            'First test if its the last username to parse against
+            If usernameToAdd = AppState.LastUsernameToParse Then
+
+                Trace.TraceInformation(UiStrings.byb())
+
+                ' Stepping i back after Remove makes the Next increment land on the element that
+                ' slid into slot i; removing b at i = 1 from [a, b, c] leaves [a, c], i becomes 0,
+                ' and the next pass reads c.
+                iK.Remove(usernameToAdd)
+                i -= 1
+
+                If _gatheredItems.Contains(usernameToAdd) = False Then _gatheredItems.Add(usernameToAdd)
+
+            ElseIf DatabaseHelper.IsRecordPresent(usernameToAdd) Then
+
+                Trace.TraceInformation(UiStrings.byc())
+
+                iK.Remove(usernameToAdd)
+                i -= 1
+                If _gatheredItems.Contains(usernameToAdd) = False Then _gatheredItems.Add(usernameToAdd)
+
+            ElseIf strType = UiStrings.byd() And skipIfFollowedBefore Then
+                'Check if we've already previously followed this user
+
+                If DatabaseHelper.SelectInteger(UiStrings.bmb(), UiStrings.bxt(), UiStrings.bye() & Replace(LCase(usernameToAdd), "'", "''") & UiStrings.axu()) > 0 Then
+
+                    'already followed before
+                    iK.Remove(usernameToAdd)
+                    ' The lookup lowercases the name and doubles single quotes before splicing it
+                    ' into the query, so O'Neil becomes o''neil; any count above zero drops the
+                    ' user.
+                    i -= 1
+
+                    If _gatheredItems.Contains(usernameToAdd) = False Then _gatheredItems.Add(usernameToAdd)
+
+                End If
+            ElseIf strType = UiStrings.bur() Then
+
+                ' When the exclude box is unchecked, the unfollow type removes nothing here.
+                If bUnfollowExclude = True Then
+
+                    'If the user is on our list of people to exclude then remove it
+                    If alreadyFollowedIDS.Contains(usernameToAdd) Then
+                        Trace.TraceInformation(UiStrings.byf())
+
+                        'Only decrement the search index if the recent addition 
+                        'is before where the index is. Otherwise the removal
+                        'will offset the ordering
+                        If iK.IndexOf(usernameToAdd) <= i Then
+                            ' Remove deletes the first occurrence, which is what IndexOf reports,
+                            ' so i steps back only when that slot is at or before the current
+                            ' position.
+                            i -= 1
+                        End If
+                        iK.Remove(usernameToAdd)
+                        If _gatheredItems.Contains(usernameToAdd) = False Then _gatheredItems.Add(usernameToAdd)
+
+                    End If
+
+                End If
+
+            ElseIf strType = UiStrings.buy() And skipIfLikedBefore Then
+                'Check if we've already previously liked this users last post
+
+                If DatabaseHelper.SelectInteger(UiStrings.byg(), UiStrings.bxy(), UiStrings.byh() & Replace(LCase(usernameToAdd), "'", "''") & UiStrings.axu()) > 0 Then
+                    Trace.TraceInformation(UiStrings.byi() & usernameToAdd)
+                    iK.Remove(usernameToAdd)
+                    i -= 1
+                    If _gatheredItems.Contains(usernameToAdd) = False Then _gatheredItems.Add(usernameToAdd)
+                End If
+
+            ElseIf strType = UiStrings.bve() Then
+
+                ' The in-memory list from before the loop is checked first. The database query
+                ' runs only when the skip-messaged setting is on, because AndAlso short-circuits.
+                If alreadyMessagedIDS.Contains(usernameToAdd) Then
+                    If iK.IndexOf(usernameToAdd) <= i Then
+                        i -= 1
+                    End If
+                    iK.Remove(usernameToAdd)
+                    If _gatheredItems.Contains(usernameToAdd) = False Then _gatheredItems.Add(usernameToAdd)
+                ElseIf skipIfMessagedBefore AndAlso DatabaseHelper.SelectInteger(UiStrings.bxx(), UiStrings.bxy(), UiStrings.byh() & Replace(LCase(usernameToAdd), "'", "''") & UiStrings.axu()) > 0 Then
+                    iK.Remove(usernameToAdd)
+                    i -= 1
+                    If _gatheredItems.Contains(usernameToAdd) = False Then _gatheredItems.Add(usernameToAdd)
+                End If
+
+            ElseIf strType = UiStrings.buz() Then
+
+                ' This type and the next always run their database check; neither depends on a
+                ' settings flag.
+                If DatabaseHelper.SelectInteger(UiStrings.byj(), UiStrings.bxy(), UiStrings.byh() & Replace(LCase(usernameToAdd), "'", "''") & UiStrings.axu()) > 0 Then
+                    iK.Remove(usernameToAdd)
+                    i -= 1
+                    If _gatheredItems.Contains(usernameToAdd) = False Then _gatheredItems.Add(usernameToAdd)
+                End If
+
+            ElseIf strType = UiStrings.bva() Then
+
+                If DatabaseHelper.SelectInteger(UiStrings.byk(), UiStrings.bxy(), UiStrings.byl() & Replace(LCase(usernameToAdd), "'", "''") & UiStrings.axu()) > 0 Then
+                    iK.Remove(usernameToAdd)
+                    i -= 1
+                    If _gatheredItems.Contains(usernameToAdd) = False Then _gatheredItems.Add(usernameToAdd)
+                End If
+
+            End If
+
+        Next
+
+        alreadyFollowedIDS = Nothing
+        alreadyMessagedIDS = Nothing
+
+    End Sub
+
+    ''' <summary>
+    ''' Accepts a script string and does nothing with it.
+    ''' </summary>
+    Private Sub NoOpHandler(ByVal strJS As String)
+    End Sub
+
+
+    ''' <summary>
+    ''' Loads the target page in _mainBrowser and repeats a cycle: wait for page markers, wait for
+    ''' scripts to report loading done, parse the page HTML, append usernames to iD, then trigger
+    ''' the next scroll. The cycle ends when the count limit is hit, no more content loads, a script
+    ''' call fails or StopThread is set. Results go into the caller's list: ListViewItems for
+    ''' followers, strings for profile grabs.
+    ''' </summary>
+    Public Sub CollectUsers(ByVal strUserProfileURL As String, _
+                  ByVal iD As ArrayList, _
+                  ByVal strPauseSeconds As String, _
+                  ByVal strLimitType As String, _
+                  ByVal bReturnUsername As Boolean, _
+                  ByVal bForFollowers As Boolean, _
+                  ByVal bGrabNames As Boolean, _
+                  ByVal strLimitTypeNum As String, _
+                  ByVal strTypeSearch As String, _
+                  ByVal strTagClickingOn As String)
+
+        ' Counts only the entries added in this call, while the progress text shows iD.Count,
+        ' which also includes anything the caller passed in.
+        Dim totalSoFar As Integer = 0
+
+        Dim bLimitReached As Boolean
+        Dim followerID As String
+        Dim followerIDHolder As String
+        Dim strEqualityType As String
+
+        Trace.TraceInformation(UiStrings.bym())
+        Trace.TraceInformation(UiStrings.byn() & strUserProfileURL)
+        Trace.TraceInformation(UiStrings.byo() & strLimitType)
+
+        With _mainBrowser
+
+            ' WaitOne blocks until each navigation completes, so the tag page loads only after the
+            ' first page has finished. The tag has UiStrings.bvo() removed and is URL-encoded
+            ' first.
+            .LoadUrl(UiStrings.bgj()).WaitOne()
+            .LoadUrl(UiStrings.byp() & HttpUtility.UrlEncode(Replace(strTagClickingOn, UiStrings.bvo(), UiStrings.ata(), 1, -1, CompareMethod.Binary)) & UiStrings.byq()).WaitOne()
+
+            AppState.SetTaskBarElapsed(1)
+
+            Trace.TraceInformation(UiStrings.byr())
+            Dim iSoFar As Integer
+            'Going to trust here it may be incorrectly set
+
+            If IsNumeric(strLimitTypeNum) = False Then
+                ' IsNumeric also accepts decimals, and CInt rounds them, so "12.5" gives a limit
+                ' of 12 by banker's rounding.
+                iSoFar = CInt(UiStrings.bys())
+            Else
+                iSoFar = CInt(strLimitTypeNum)
+            End If
+
+            ' One document is reused; each LoadHtml replaces its whole content with the latest
+            ' page HTML.
+            Dim strHtml As New HtmlAgilityPack.HtmlDocument
+
+            While (True)
+
+                ' Allows at most one Reload per outer pass while waiting for the marker text.
+                Dim loadNewTags As Boolean = False
+
+                While Not PageContainsText(UiStrings.byv(), True) And Not AppState.StopThread
+
+                    Application.DoEvents()
+                    Thread.Sleep(10)
+
+                    If PageContainsText(UiStrings.byt(), False) And Not loadNewTags Then
+                        'Try one reload here
+
+                        .Reload()
+                        ' This wait ends only when the byv marker appears or StopThread is set. If
+                        ' byt shows up first, the page is reloaded once per pass.
+                        loadNewTags = True
+                        Trace.TraceInformation(UiStrings.byu())
+
+                    End If
+
+                End While
+
+                Trace.TraceInformation(UiStrings.byw())
+                If AppState.StopThread Then Exit While
+
+                WaitWhileLoading()
+
+                Trace.TraceInformation(UiStrings.byx())
+                ' The loop below spins while the bzb script returns true and has three exits. The
+                ' byy text ends the whole collection. After the time check passes 10, the loop
+                ' leaves once the script stops returning true. The bzd page is waited out before
+                ' the pass continues.
+                Dim timeLastParseStarted1 As DateTime = Now()
+
+                'Count is different depending on follower or profile user grab from webpage
+                While (.EvalScript(UiStrings.bzb(), False) And Not AppState.StopThread)
+                    Application.DoEvents()
+                    Thread.Sleep(10)
+
+                    'Shortcircuit when element found
+                    If PageContainsText(UiStrings.byy(), False) Then
+                        Trace.TraceInformation(UiStrings.byz())
+                        Exit Sub
+                    End If
+
+                    'If we get stuck on page just break loop and return to try again
+                    If (AppState.GetTimeTaken(timeLastParseStarted1) > 10) Then
+                        ' Once past the time limit, every iteration logs the full page HTML until
+                        ' the script reports false.
+                        Trace.TraceInformation(UiStrings.bza() & .EvalScript(UiStrings.bnx(), False))
+                        If Not .EvalScript(UiStrings.bzb()) Then
+                            Trace.TraceInformation(UiStrings.bzc())
+                            Exit While
+                        End If
+                    End If
+
+                    'Keeps looping back to the default page with a not found page
+                    If PageContainsText(UiStrings.bzd(), False) Then
+
+                        ' Waits for the bzd page to go away before continuing the pass instead of
+                        ' restarting it.
+                        While PageContainsText(UiStrings.bzd(), False) And Not AppState.StopThread
+                            Application.DoEvents()
+                            Thread.Sleep(100)
+                        End While
+
+                        AppState.SetTaskBarElapsed(3)
+
+                        Exit While
+
+                    End If
+
+                End While
+
+                Trace.TraceInformation(UiStrings.bze())
+                If AppState.StopThread Then Exit While
+
+                If bForFollowers Then
+                    Dim timeLastParseStarted6 As DateTime = Now()
+
+                    ' Both scroll waits cap at 4 by AppState.GetTimeTaken, so a script that keeps
+                    ' returning true only delays the pass.
+                    While (.EvalScript(UiStrings.bzf(), False) And Not AppState.StopThread)
+                        Application.DoEvents()
+                        Thread.Sleep(10)
+                        If AppState.GetTimeTaken(timeLastParseStarted6) > 4 Then
+                            Trace.TraceInformation(UiStrings.bzc())
+                            Exit While
+                        End If
+                    End While
+                Else
+                    'For profile just needed a simple scroll 
+                    Dim timeLastParseStarted6 As DateTime = Now()
+
+                    While (.EvalScript(UiStrings.bzh(), False) And Not AppState.StopThread)
+                        Application.DoEvents()
+                        Thread.Sleep(10)
+                        If AppState.GetTimeTaken(timeLastParseStarted6) > 4 Then
+                            Trace.TraceInformation(.EvalScript(UiStrings.bzg()))
+                            Trace.TraceInformation(UiStrings.bzc())
+                            Exit While
+                        End If
+                    End While
+                End If
+
+                Trace.TraceInformation(UiStrings.bzi())
+                If AppState.StopThread Then Exit While
+
+                ' Any exception while loading or waiting for content restarts the outer pass from
+                ' the marker wait and keeps totals. A missing bzj node makes the InnerText read
+                ' throw, and that lands in this Catch.
+                Try
+
+                    strHtml.LoadHtml(.EvalScript(UiStrings.bnx(), False))
+
+                    ' Both waits re-read the page HTML until the follower (bzo) or profile (bzp)
+                    ' nodes appear.
+                    If bForFollowers Then
+
+                        'Wait for all follower content to load
+                        While strHtml.DocumentNode.SelectNodes(UiStrings.bzo()) Is Nothing And Not AppState.StopThread
+
+                            Application.DoEvents()
+                            Thread.Sleep(10)
+                            AppState.SetTaskBarElapsed(1)
+                            strHtml.LoadHtml(.EvalScript(UiStrings.bnx(), False))
+
+                            Application.DoEvents()
+
+                            'Test if there is something on the page telling user no followers yet
+                            If strHtml.DocumentNode.SelectSingleNode(UiStrings.bzj()).InnerText.Contains(UiStrings.bzk()) Then
+
+                                ' Either message ends the whole collection and returns with
+                                ' whatever iD already holds.
+                                Trace.TraceInformation(UiStrings.bzl())
+                                bLimitReached = True
+                                Exit Sub
+
+                            ElseIf strHtml.DocumentNode.SelectSingleNode(UiStrings.bzj()).InnerText.Contains(UiStrings.bzm()) Then
+
+                                Trace.TraceInformation(UiStrings.bzn())
+                                bLimitReached = True
+                                Exit Sub
+                            End If
+
+                        End While
+
+                    Else
+
+                        Do While strHtml.DocumentNode.SelectNodes(UiStrings.bzp()) Is Nothing And Not AppState.StopThread
+
+                            Application.DoEvents()
+                            Thread.Sleep(10)
+                            AppState.SetTaskBarElapsed(1)
+                            strHtml.LoadHtml(.EvalScript(UiStrings.bnx(), False))
+                            Application.DoEvents()
+
+                            If strHtml.DocumentNode.SelectSingleNode(UiStrings.bzj()).InnerText.Contains(UiStrings.bzk()) Then
+                                bLimitReached = True
+                                ' Exit While leaves the enclosing outer While, not this Do loop,
+                                ' so the bzk marker also ends collection for profile grabs.
+                                Exit While
+                            End If
+
+                        Loop
+
+                    End If
+
+                Catch e As Exception
+
+                    Trace.TraceInformation(UiStrings.bkr() & e.Message)
+
+                    AppState.SetTaskBarElapsed(2)
+
+                    ' Continue While restarts the outer pass without reaching the scrolling step
+                    ' below.
+                    Continue While
+
+                End Try
+
+                ' The page is left to finish loading and then re-read, so parsing uses the settled
+                ' content rather than the snapshot taken during the wait.
+                WaitWhileLoading()
+                If AppState.StopThread Then Exit While
+
+                'Now add the Follower ID to the array
+                strHtml.LoadHtml(.EvalScript(UiStrings.bnx(), False))
+
+                ' bFoundMainHeading resets every pass, but followerIDHolder keeps its value across
+                ' passes.
+                If bForFollowers Then
+
+                    'Lets check for heading at top first
+                    Dim bFoundMainHeading As Boolean = False
+
+                    For Each textAreaObject As HtmlNode In strHtml.DocumentNode.SelectNodes(UiStrings.bzo())
+
+                        If AppState.StopThread Then Exit For
+
+                        ' The ID comes from the parent node's bzq attribute, HTML-decoded.
+                        followerID = HttpUtility.HtmlDecode(textAreaObject.ParentNode.GetAttributeValue(UiStrings.bzq(), UiStrings.ata()))
+
+                        'Removes extra text such as website links
+                        If followerID.Contains(UiStrings.bab()) Then
+
+                            'Get starting caption
+                            followerID = Mid(followerID, InStr(followerID, UiStrings.bzr(), CompareMethod.Text) + 10)
+                            ' InStr counts from 1, so a bzr match at position 5 starts the text at
+                            ' 15, skipping ten characters from the match. The text is then cut
+                            ' before bzs and before bzt, and finally URL-decoded.
+                            followerID = Mid(followerID, 1, InStr(followerID, UiStrings.bzs(), CompareMethod.Binary) - 1)
+                            'Only occurs with text and not links
+                            followerID = Mid(followerID, 1, InStr(followerID, UiStrings.bzt(), CompareMethod.Binary) - 1)
+                            followerID = HttpUtility.UrlDecode(followerID)
+
+                            ' Skips entries already taken on earlier scrolls. If the last pass
+                            ' ended at c and this page lists a, b, c, d, e, then a and b are
+                            ' skipped, c is matched and skipped, and d and e are added. The first
+                            ' entry of a call, found while the holder still equals
+                            ' UiStrings.ata(), is taken directly.
+                            If followerIDHolder = UiStrings.ata() Then
+                                followerIDHolder = followerID
+                                bFoundMainHeading = True
+                            Else
+                                'Just ignore if the same
+                                If followerIDHolder = followerID Then
+                                    'We're still on the same Follower ID
+                                    bFoundMainHeading = True
+                                    Continue For
+                                ElseIf followerIDHolder <> followerID Then
+                                    If bFoundMainHeading = False Then
+                                        Continue For
+                                    End If
+                                End If
+                            End If
+
+                            followerIDHolder = followerID
+                            Trace.TraceInformation(followerID)
+
+                            ' Only IDs starting with bab after lowercasing count toward the total
+                            ' and get added.
+                            If LCase(followerID).StartsWith(UiStrings.bab()) Then
+
+                                totalSoFar += 1
+
+                                Dim profileListViewItem As New ListViewItem
+
+                                If bReturnUsername Then
+                                    'Format the follower ID with a separator so we can extract the description name
+                                    profileListViewItem.Text = followerID & UiStrings.bth() & totalSoFar & UiStrings.bth() & strUserProfileURL
+                                Else
+                                    ' With bReturnUsername the text is built as ID, bth, running
+                                    ' index, bth, page URL, so a caller can split on bth to
+                                    ' recover the index and source.
+                                    profileListViewItem.Text = followerID
+                                End If
+
+                                iD.Add(profileListViewItem)
+
+                                ' Leaving the For with bLimitReached set makes the end-of-pass
+                                ' check exit the outer loop.
+                                If IsNumeric(iSoFar) AndAlso totalSoFar >= iSoFar Then
+                                    'This is the number we're supposed to stop at
+                                    bLimitReached = True
+                                    Exit For
+                                End If
+
+                                Application.DoEvents()
+                                Thread.Sleep(10)
+
+                            End If
+                        End If
+                    Next
+
+                Else
+                    'Profile grab
+
+                    For Each textAreaObject As HtmlNode In strHtml.DocumentNode.SelectNodes(UiStrings.bzu())
+
+                        ' Only the first bzv child is read, because the Exit For below stops after
+                        ' one. Its bzq value is HTML-decoded, URL-decoded and run through three
+                        ' replacements.
+                        If textAreaObject.SelectNodes(UiStrings.bzv()) IsNot Nothing Then
+
+                            For Each userIDObject As HtmlNode In textAreaObject.SelectNodes(UiStrings.bzv())
+
+                                'Will get either link or name here
+                                followerID = userIDObject.GetAttributeValue(UiStrings.bzq(), UiStrings.ata())
+                                followerID = HttpUtility.HtmlDecode(followerID)
+                                followerID = HttpUtility.UrlDecode(followerID)
+                                followerID = Replace(followerID, UiStrings.bzw(), UiStrings.ata(), 1, -1, CompareMethod.Binary)
+                                followerID = Replace(followerID, UiStrings.bzx(), UiStrings.bzy(), 1, -1, CompareMethod.Binary)
+                                followerID = Replace(followerID, UiStrings.bzz(), UiStrings.caa(), 1, -1, CompareMethod.Binary)
+
+                                'Remove the tags after the equals sign here if found
+                                If bGrabNames AndAlso InStr(followerID, UiStrings.cab(), CompareMethod.Binary) > 0 Then
+                                    ' With bGrabNames, everything from the first cab onward is
+                                    ' dropped.
+                                    followerID = Mid(followerID, 1, InStr(followerID, UiStrings.cab(), CompareMethod.Binary) - 1)
+                                End If
+
+                                Exit For
+
+                            Next
+
+                            ' The double negative means the ID is kept only if it starts with bab
+                            ' and does not contain byv.
+                            If Not (Not LCase(followerID).StartsWith(UiStrings.bab()) Or LCase(followerID).Contains(UiStrings.byv())) Then
+
+                                If followerID.Contains(UiStrings.aux()) Then followerID = Mid(followerID, 1, followerID.LastIndexOf(UiStrings.aux()))
+                                followerID = followerID.TrimEnd("/"c)
+                                ' Mid counts from 1 and LastIndexOf from 0, so a brn match at
+                                ' index 4 starts Mid at the sixth character, index 5. No match
+                                ' gives -1 and keeps the whole string.
+                                followerID = Mid(followerID, followerID.LastIndexOf(UiStrings.brn()) + 2)
+
+                                'Add the follow to the list
+                                If iD.IndexOf(followerID) = -1 Or bReturnUsername Then
+
+                                    ' A name already in iD is skipped unless bReturnUsername is
+                                    ' set, in which case duplicates are added.
+                                    totalSoFar += 1
+
+                                    Trace.TraceInformation(UiStrings.cac() & followerID)
+
+                                    iD.Add(followerID)
+
+                                    If IsNumeric(iSoFar) AndAlso totalSoFar >= iSoFar Then
+
+                                        'This is the number we're supposed to stop at
+                                        bLimitReached = True
+                                        Exit For
+
+                                    End If
+                                End If
+
+                            End If
+                        End If
+
+                    Next
+
+                End If
+
+                ' The label part depends on strTypeSearch, followed by iD.Count, brn and the limit
+                ' iSoFar.
+                Me.NProgressBar1.Properties.Text = UiStrings.bux() & IIf(strTypeSearch = UiStrings.buy() Or strTypeSearch = UiStrings.buz() Or strTypeSearch = UiStrings.bva() Or (strTypeSearch = UiStrings.bvb() And strEqualityType = UiStrings.bvc()), UiStrings.bmm(), UiStrings.bvd()) & UiStrings.bfk() & iD.Count & UiStrings.brn() & iSoFar
+                Application.DoEvents()
+
+                If Not bLimitReached Then
+
+                    Trace.TraceInformation(UiStrings.cad())
+
+                    Dim strExec As String
+                    ' Scrolling continues only if strExec ends up equal to cag. With bGrabNames
+                    ' that value comes from the cae script; otherwise it is cag when caf returns
+                    ' false and ata when it returns true.
+                    If bGrabNames Then
+
+                        'Needs to be a different function call if we're trying to grab names
+                        strExec = .EvalScript(UiStrings.cae(), False)
+
+                    Else
+
+                        'Integrated in the first scroll
+                        If Not (.EvalScript(UiStrings.caf())) Then
+                            strExec = UiStrings.cag()
+                        Else
+                            strExec = UiStrings.ata()
+                        End If
+
+                    End If
+
+                    'EXEC the script to scroll
+                    Trace.TraceInformation(UiStrings.cah() & strExec)
+
+                    If strExec = UiStrings.cag() Then
+                        'Only wait if proper data is actually loading
+
+                        If IsNumeric(strPauseSeconds) And strPauseSeconds <> UiStrings.blk() Then
+                            ' The pause applies only to numeric text that differs from blk.
+                            AppState.SetTaskBarElapsed(strPauseSeconds)
+                        End If
+
+                        bLimitReached = False
+
+                        Dim sDocURL As String
+
+                        ' A failing URL read or script call ends collection with the results
+                        ' gathered so far.
+                        Try
+
+                            sDocURL = .Url.ToString()
+
+                            Trace.TraceInformation(UiStrings.cai() & sDocURL)
+
+                            If bGrabNames Then
+                                'Explicitly return response as we require to know what we're getting back from the Javascript call
+                                strExec = .EvalScript(UiStrings.caj(), False)
+                            Else
+                                'Just returns true if the height is different
+                                .EvalScript(UiStrings.cak())
+                            End If
+
+                            ' In grab-names mode strExec now holds the caj script's reply;
+                            ' otherwise it still holds cag.
+                            Trace.TraceInformation(UiStrings.cal() & strExec)
+
+                        Catch
+
+                            Trace.TraceInformation(UiStrings.cam())
+
+                            bLimitReached = True
+
+                            Exit While
+
+                        End Try
+
+                        ' Waits for the URL to change after the scroll script, giving up once
+                        ' AppState.GetTimeTaken reaches 30.
+                        Dim timeLastParseStarted As DateTime = Now()
+
+                        While .Url.ToString() = sDocURL And Not AppState.StopThread
+
+                            Application.DoEvents()
+                            Thread.Sleep(10)
+
+                            'Control was unstable and just hanging forever
+                            If AppState.GetTimeTaken(timeLastParseStarted) >= 30 Then
+                                Exit While
+                            End If
+
+                        End While
+
+                        Trace.TraceInformation(UiStrings.can() & .Url.ToString())
+
+                        ' Then waits for the marker that matches the mode before the next pass
+                        ' parses again.
+                        If bGrabNames Then
+                            WaitForPage(UiStrings.cao(), False)
+                        Else
+                            WaitForPage(UiStrings.cap(), False)
+                        End If
+
+                        Trace.TraceInformation(UiStrings.caq())
+
+                        ' Exit Sub here skips the limit check and ends the method directly.
+                        If AppState.StopThread Then Exit Sub
+
+                    Else
+
+                        Trace.TraceInformation(UiStrings.car())
+                        ' No scroll was triggered, which means no more content, so this counts as
+                        ' the end of the list.
+                        bLimitReached = True
+
+                    End If
+                End If
+
+                If bLimitReached Then
+                    Exit While
+                End If
+            End While
+
+        End With
+
+    End Sub
+
+
+#End Region
+
+
+    Private Sub CancelBackgroundWork()
+
+        ' CancelAsync only requests a stop. The DoWork code must check CancellationPending, and
+        ' the worker must allow cancellation or CancelAsync throws InvalidOperationException.
+        If bwGeneral.IsBusy Then
+            'Wait to completely finish first
+            Trace.TraceInformation(UiStrings.cas())
+            bwGeneral.CancelAsync()
+            ' IsBusy clears only when the completion posted back to the UI thread is handled, so
+            ' pumping messages here is what lets this loop end when it runs on the UI thread.
+            While bwGeneral.IsBusy
+                Application.DoEvents()
+                Thread.Sleep(10)
+            End While
+        End If
+
+    End Sub
+
+    ''' <summary>
+    ''' Parses _lastStatus and builds one of two XPath forms from the tag parts, choosing the form
+    ''' with searchSingleOrDblTag. It returns the matched node's inner text or one of its
+    ''' attributes. When nothing matches, the function returns Nothing, the default for an
+    ''' unassigned String result.
+    ''' </summary>
+    Private Function ReadProfileValue(ByVal tagToGetFrom As String, _
+                        ByVal singleTagOrDblTag As String, _
+                        ByVal doubleTagOrAttribute As String, _
+                        ByVal attributeToGet As String, _
+                        ByVal searchSingleOrDblTag As Boolean) As String
+
+        Dim webHtml As HtmlAgilityPack.HtmlDocument = New HtmlAgilityPack.HtmlDocument()
+
+        webHtml.LoadHtml(_lastStatus)
+
+        Dim reNode As HtmlNode
+
+        'Check if the tag exists first
+        Dim bTagFound As Boolean
+
+        If searchSingleOrDblTag Then
+            bTagFound = (webHtml.DocumentNode.SelectSingleNode(UiStrings.cat() & tagToGetFrom & UiStrings.cau() & singleTagOrDblTag & UiStrings.cav() & doubleTagOrAttribute & UiStrings.caw()) IsNot Nothing)
+        Else
+            bTagFound = (webHtml.DocumentNode.SelectSingleNode(UiStrings.cat() & tagToGetFrom & UiStrings.cax() & singleTagOrDblTag & UiStrings.cay() & doubleTagOrAttribute & UiStrings.caz()) IsNot Nothing)
+        End If
+
+        If bTagFound = True Then
+
+            If searchSingleOrDblTag Then
+                reNode = webHtml.DocumentNode.SelectSingleNode(UiStrings.cat() & tagToGetFrom & UiStrings.cau() & singleTagOrDblTag & UiStrings.cav() & doubleTagOrAttribute & UiStrings.caw())
+            Else
+                reNode = webHtml.DocumentNode.SelectSingleNode(UiStrings.cat() & tagToGetFrom & UiStrings.cax() & singleTagOrDblTag & UiStrings.cay() & doubleTagOrAttribute & UiStrings.caz())
+            End If
+
+            ' Only the argument is lowercased, so any casing of the cba name selects inner text;
+            ' any other name reads that attribute, falling back to ata when it is absent.
+            If LCase(attributeToGet) = UiStrings.cba() Then
+                ReadProfileValue = reNode.InnerText
+            Else
+                ReadProfileValue = reNode.GetAttributeValue(attributeToGet, UiStrings.ata())
+            End If
+
+        End If
+
+        webHtml = Nothing
+
+    End Function
+
+#End Region
+
+End Class

@@ -1,0 +1,90 @@
+''' <summary>
+''' Paired with the designer file, which creates the two labels and three buttons and wires them to
+''' the handlers below. The window has no control box, so NButton3 is the in-form way to dismiss it.
+''' </summary>
+Public Class PurchaseForm
+    Private Sub Label8_Click(sender As Object, e As EventArgs)
+
+    End Sub
+
+    ''' <summary>
+    ''' Tries one launch and falls back to a second if it fails. Each path writes its own trace
+    ''' message, so the log shows which route ran.
+    ''' </summary>
+    Private Sub btnBuyUnlimited_Click(sender As Object, e As EventArgs) Handles btnBuyUnlimited.Click
+        Try
+            ' Passing a single string lets the shell choose the handler for it. If this throws,
+            ' the trace line below is skipped and control jumps to the Catch.
+            System.Diagnostics.Process.Start(Resources.UiStrings.dgh())
+            Trace.TraceInformation(Resources.UiStrings.dgi())
+        Catch ex As Exception
+            ' Here the same string becomes the command-line argument of the program named by dgj.
+            ' An exception from this call is not caught and propagates out of the handler.
+            System.Diagnostics.Process.Start(Resources.UiStrings.dgj(), Resources.UiStrings.dgh())
+            Trace.TraceInformation(Resources.UiStrings.dgk())
+        End Try
+    End Sub
+
+    Private Sub PurchaseForm_Load(sender As Object, e As EventArgs) Handles Me.Load
+        ' AppState.ajg receives the form before theming, so ApplyTheme runs afterwards and may
+        ' overwrite any property the two both set.
+        AppState.ajg(Me)
+        ApplyTheme()
+    End Sub
+
+    ''' <summary>
+    ''' Sets properties by name at run time through CallByName, so the code compiles without knowing
+    ''' each control's type. Only direct children of the form are visited, not controls nested
+    ''' inside containers.
+    ''' </summary>
+    Private Sub ApplyTheme()
+        ' Any failing statement, such as a control with no property named by auv, is skipped and
+        ' the next one runs, so one missing property never stops the rest of the theme.
+        On Error Resume Next
+        For Each ctl In Me.Controls
+            ' Each line reads the object behind auv from the control, then assigns one named
+            ' property on that object. The three-argument FromArgb makes every color fully opaque.
+            CallByName(CallByName(ctl, Resources.UiStrings.auv(), CallType.Get), Resources.UiStrings.ayf(), CallType.Let, CType(29, Nevron.UI.WinForm.Controls.ColorScheme))
+            CallByName(CallByName(ctl, Resources.UiStrings.auv(), CallType.Get), Resources.UiStrings.ayg(), CallType.Let, Color.FromArgb(65, 131, 111))
+            CallByName(CallByName(ctl, Resources.UiStrings.auv(), CallType.Get), Resources.UiStrings.ayh(), CallType.Let, Color.FromArgb(65, 131, 111))
+            CallByName(CallByName(ctl, Resources.UiStrings.auv(), CallType.Get), Resources.UiStrings.ayi(), CallType.Let, Color.FromArgb(255, 255, 255))
+            CallByName(CallByName(ctl, Resources.UiStrings.auv(), CallType.Get), Resources.UiStrings.ayj(), CallType.Let, Color.FromArgb(63, 92, 122))
+            CallByName(CallByName(ctl, Resources.UiStrings.auv(), CallType.Get), Resources.UiStrings.ayk(), CallType.Let, Color.FromArgb(63, 92, 122))
+            CallByName(CallByName(ctl, Resources.UiStrings.auv(), CallType.Get), Resources.UiStrings.ayl(), CallType.Let, Color.FromArgb(55, 80, 106))
+            CallByName(CallByName(ctl, Resources.UiStrings.auv(), CallType.Get), Resources.UiStrings.aym(), CallType.Let, Color.FromArgb(65, 131, 111))
+            CallByName(CallByName(ctl, Resources.UiStrings.auv(), CallType.Get), Resources.UiStrings.ayn(), CallType.Let, Color.FromArgb(55, 80, 106))
+            CallByName(CallByName(ctl, Resources.UiStrings.auv(), CallType.Get), Resources.UiStrings.ayo(), CallType.Let, Color.FromArgb(55, 80, 106))
+            CallByName(CallByName(ctl, Resources.UiStrings.auv(), CallType.Get), Resources.UiStrings.ayp(), CallType.Let, Color.FromArgb(193, 201, 209))
+            CallByName(CallByName(ctl, Resources.UiStrings.auv(), CallType.Get), Resources.UiStrings.ayq(), CallType.Let, Color.FromArgb(55, 80, 106))
+            CallByName(CallByName(ctl, Resources.UiStrings.auv(), CallType.Get), Resources.UiStrings.ayr(), CallType.Let, Color.FromArgb(55, 80, 106))
+            CallByName(CallByName(ctl, Resources.UiStrings.auv(), CallType.Get), Resources.UiStrings.ays(), CallType.Let, Color.FromArgb(55, 80, 106))
+            CallByName(CallByName(ctl, Resources.UiStrings.auv(), CallType.Get), Resources.UiStrings.ayt(), CallType.Let, Color.FromArgb(105, 124, 142))
+            CallByName(CallByName(ctl, Resources.UiStrings.auv(), CallType.Get), Resources.UiStrings.ayu(), CallType.Let, Color.FromArgb(119, 191, 167))
+            CallByName(CallByName(ctl, Resources.UiStrings.auv(), CallType.Get), Resources.UiStrings.ayv(), CallType.Let, Color.FromArgb(0, 0, 0))
+            CallByName(CallByName(ctl, Resources.UiStrings.auv(), CallType.Get), Resources.UiStrings.ayw(), CallType.Let, Color.FromArgb(63, 92, 122))
+            CallByName(CallByName(ctl, Resources.UiStrings.auv(), CallType.Get), Resources.UiStrings.ayx(), CallType.Let, Color.FromArgb(63, 92, 122))
+            CallByName(CallByName(ctl, Resources.UiStrings.auv(), CallType.Get), Resources.UiStrings.ayy(), CallType.Let, Color.FromArgb(107, 182, 159))
+            CallByName(CallByName(ctl, Resources.UiStrings.auv(), CallType.Get), Resources.UiStrings.ayz(), CallType.Let, Color.FromArgb(255, 255, 255))
+            CallByName(CallByName(ctl, Resources.UiStrings.auv(), CallType.Get), Resources.UiStrings.aza(), CallType.Let, Color.FromArgb(0, 0, 0))
+            ' Labels also get azb set directly on the control itself, not on the auv object.
+            If (TypeOf ctl Is Label) Then
+                CallByName(ctl, Resources.UiStrings.azb(), CallType.Let, Color.WhiteSmoke)
+            End If
+        Next
+        ' This runs after the loop, so the form's own background is set even when every control
+        ' line failed.
+        Me.BackColor = Color.FromArgb(108, 127, 146)
+    End Sub
+
+    ''' <summary>
+    ''' Me.Close raises the usual FormClosing and FormClosed events before the dialog goes away.
+    ''' </summary>
+    Private Sub NButton3_Click(sender As Object, e As EventArgs) Handles NButton3.Click
+        Me.Close()
+    End Sub
+
+    Private Sub btnBuySingle_Click(sender As Object, e As EventArgs) Handles btnBuySingle.Click
+
+    End Sub
+
+End Class

@@ -1,0 +1,7 @@
+''' <summary>
+''' Adds no behaviour; only its designer-built borderless wait message shows.
+''' </summary>
+Public Class SplashForm
+
+
+End Class
