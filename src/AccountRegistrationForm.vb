@@ -17,7 +17,7 @@ Partial Public Class AccountRegistrationForm
             Return
         Else
             Dim PurchaseInfo As String
-            Dim Unlock As String = AppState.Licensing.QlmLicenseObject.GetUserData(AppState.Licensing.QlmLicenseObject.DefaultWebServiceUrl, AppState.Licensing.ActivationKey, PurchaseInfo)
+            Dim Unlock As String = AppState.License.QlmLicenseObject.GetUserData(AppState.License.QlmLicenseObject.DefaultWebServiceUrl, AppState.License.ActivationKey, PurchaseInfo)
 
             Trace.TraceInformation(UiStrings.PurchaseInfoLogPrefix() & PurchaseInfo)
             Trace.TraceInformation(UiStrings.UserDataLogPrefix() & Unlock)
@@ -28,11 +28,11 @@ Partial Public Class AccountRegistrationForm
             ' so the rest of the stored data is kept.
             If Unlock = UiStrings.NoUserData() Then
                 Unlock = UiStrings.RegisteredUserPrefix() & LCase(txtRegisteredAccount.Text.Trim()) & UiStrings.RegisteredUserSuffix()
-                AppState.Licensing.QlmLicenseObject.SetUserData(AppState.Licensing.QlmLicenseObject.DefaultWebServiceUrl, AppState.Licensing.ActivationKey, Unlock, NewUnlock)
+                AppState.License.QlmLicenseObject.SetUserData(AppState.License.QlmLicenseObject.DefaultWebServiceUrl, AppState.License.ActivationKey, Unlock, NewUnlock)
             Else
-                Dim OldUser As String = CStr(AppState.ParseData(Unlock, UiStrings.UserTagStart(), UiStrings.UserTagEnd(), True))
+                Dim OldUser As String = CStr(AppState.GetBetween(Unlock, UiStrings.UserTagStart(), UiStrings.UserTagEnd(), True))
                 Unlock = Replace$(Unlock, OldUser, UiStrings.UserTagStart() & LCase(txtRegisteredAccount.Text.Trim()) & UiStrings.UserTagEnd())
-                AppState.Licensing.QlmLicenseObject.SetUserData(AppState.Licensing.QlmLicenseObject.DefaultWebServiceUrl, AppState.Licensing.ActivationKey, Unlock, NewUnlock)
+                AppState.License.QlmLicenseObject.SetUserData(AppState.License.QlmLicenseObject.DefaultWebServiceUrl, AppState.License.ActivationKey, Unlock, NewUnlock)
             End If
 
             ' NewUnlock holds the service's reply from SetUserData, whichever branch ran.

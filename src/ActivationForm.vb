@@ -2,6 +2,44 @@ Imports System.IO
 Public Class ActivationForm
     Public IsLicenceChecked As Boolean
     Dim strSQL As String
+    Private Const pbAMP As String = "&email="
+    Private Const pbAND As String = "&company="
+    Private Const pbBADKEY1 As String = "[rejected-key-1]"
+    Private Const pbBADKEY2 As String = "[rejected-key-2]"
+    Private Const pbBADKEY3 As String = "[rejected-key-3]"
+    Private Const pbBADKEY4 As String = "[rejected-key-4]"
+    Private Const pbBADKEY5 As String = "[rejected-key-5]"
+    Private Const pbBADKEY6 As String = "[rejected-key-6]"
+    Private Const pbBADKEY7 As String = "[rejected-key-7]"
+    Private Const pbBADKEY8 As String = "[rejected-key-8]"
+    Private Const pbBADKEY9 As String = "[rejected-key-9]"
+    Private Const pbBADKEY10 As String = "[rejected-key-10]"
+    Private Const pbBADKEY11 As String = "[rejected-key-11]"
+    Private Const pbBADKey As String = "This licence key cannot be used."
+    Private Const pbCONNECTION As String = "Could not connect to the licence server. Please check your connection and try again."
+    Private Const pbDATA As String = "Licence server data: "
+    Private Const pbDEMOMODE As String = "DEMO"
+    Private Const pbDX As String = "&computer="
+    Private Const pbDay As String = ""
+    Private Const pbEMAIL As String = "&expired="
+    Private Const pbEX As String = "&days="
+    Private Const pbForm As String = "http://127.0.0.1:8080/licence/check?key="
+    Private Const pbHSC As String = "http://127.0.0.1:8080/licence/activate?codeid="
+    Private Const pbLANDLINE As String = "[licence-server-busy]"
+    Private Const pbLicenceKey As String = "Licence Key:"
+    Private Const pbPLEASETRYA As String = "The licence server found no licence for this key. Please try again."
+    Private Const pbSERVER As String = "[licence-record]"
+    Private Const pbSQLDATA As String = "Licence server activation reply: "
+    Private Const pbUNABLERETR As String = "Unable to retrieve the licence details from the licence server."
+    Private Const strBadKey As String = "This licence key is not valid. The program will now restart."
+    Private Const strCritical As String = "Licence activation failed: "
+    Private Const strDemoModeActivated As String = "Demo mode activated."
+    Private Const strFullActivated As String = "The full version has been activated. The program will now restart."
+    Private Const strGLICENCEKEY As String = "The licence key could not be activated. Please check the key and try again."
+    Private Const strInvalidChars As String = "An invalid character was removed from the licence key."
+    Private Const strKEYAPPLIED As String = "/keyapplied.txt"
+    Private Const strTrimText As String = "Licence key after trimming: "
+    Private Const strUnableToActivate As String = "Unable to activate the full version: this is a demo licence key. The program will now restart."
     Private Sub frmActivate_Keydown(sender As Object, e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyDown
         If e.Control = True And e.KeyCode = Keys.B Then
             Trace.TraceInformation(Application.StartupPath)
@@ -19,7 +57,7 @@ Public Class ActivationForm
         End While
         Trace.TraceInformation(Application.StartupPath & AppState.strCriticalError)
         Trace.TraceInformation(Application.StartupPath)
-        AppState.Message(AppState.strCurrentDir & Application.StartupPath)
+        AppState.AppProcessStart(AppState.AppDirectory & Application.StartupPath)
         Dim frm As New ErrorFilesDialog
         If bShowAnyway = True Then
             frm._showAlternateHeaders = True
@@ -60,7 +98,7 @@ Public Class ActivationForm
         If txtLicenceKey.Text.Contains("XoÐ·£°") Or txtLicenceKey.Text.Contains("Ì+ÒÐ") Or txtLicenceKey.Text.Contains("ÿ3©Ðé4") Then
             MsgBox(strBadKey, MsgBoxStyle.OkOnly)
             Application.DoEvents()
-            AppState.Restart()
+            AppState.RestartApplication()
         Else
             If IsKeyBad() Then
                 MsgBox(pbBADKey, MsgBoxStyle.OkOnly)
@@ -91,7 +129,7 @@ Public Class ActivationForm
             Me.Cursor = Cursors.WaitCursor
             Application.DoEvents()
 ENTERKEY:
-            Dim data As String = AppState.Form(pbForm & txtLicenceKey.Text, False).Trim
+            Dim data As String = AppState.DownloadText(pbForm & txtLicenceKey.Text, False).Trim
             Trace.TraceInformation(pbDATA & data)
             If data = ("1") Or data = ("0") Or data = ("006") Or InStr(data, pbLANDLINE, CompareMethod.Text) > 0 Then
                 AppState.Delay(1)
@@ -139,7 +177,7 @@ ENTERKEY:
 LoopBack:
             Dim strRnd, strNew As String
             strRnd = pbHSC & strString_CODEID & pbAND & strString_Company & pbAMP & strString_Email & pbDX & AppState.strComputerName & pbEMAIL & strString_Expired & pbEX & CInt(strString_Days) + 1
-            strNew = Replace(Trim(AppState.Form(strRnd, False)), pbBADKEY11, String.Empty)
+            strNew = Replace(Trim(AppState.DownloadText(strRnd, False)), pbBADKEY11, String.Empty)
 
             System.Diagnostics.Trace.TraceInformation(pbSQLDATA & strNew)
 
@@ -165,14 +203,14 @@ LoopBack:
                 Me.Cursor = Cursors.Default
                 AppSettingsModule.Settings.strLicenceKey = strString_CODEID
                 AppSettingsModule.Settings.Save()
-                AppState.Form(AppState.strCurrentDir & strKEYAPPLIED, False, strString_CODEID)
+                AppState.WriteLog(AppState.AppDirectory & strKEYAPPLIED, False, strString_CODEID)
 
                 If strString_CODEID.StartsWith(pbDEMOMODE) Then
                     MsgBox(strUnableToActivate, MsgBoxStyle.OkOnly)
                 Else
                     MsgBox(strFullActivated, MsgBoxStyle.OkOnly)
                 End If
-                AppState.Restart()
+                AppState.RestartApplication()
             Else
                 MsgBox(strGLICENCEKEY, MsgBoxStyle.OkOnly)
             End If
@@ -192,16 +230,16 @@ LoopBack:
 
 
     Private Sub bwERROR_DoWork(sender As Object, e As System.ComponentModel.DoWorkEventArgs) Handles bwERROR.DoWork
-        If File.Exists(AppState.strCurrentDir & AppState.strErrorLatest) = True Then
-            File.Delete(AppState.strCurrentDir & AppState.strErrorLatest)
+        If File.Exists(AppState.AppDirectory & AppState.strErrorLatest) = True Then
+            File.Delete(AppState.AppDirectory & AppState.strErrorLatest)
         End If
-        If File.Exists(AppState.strCurrentDir & AppState.strErrorZipped) = True Then
-            File.Delete(AppState.strCurrentDir & AppState.strErrorZipped)
+        If File.Exists(AppState.AppDirectory & AppState.strErrorZipped) = True Then
+            File.Delete(AppState.AppDirectory & AppState.strErrorZipped)
         End If
         Try
 
             Dim pkg = New Gibraltar.Agent.Packager()
-            pkg.SendToFile(CType(64, Gibraltar.Agent.SessionCriteria), True, AppState.strCurrentDir & AppState.strErrorLatest) ' full path of .glp file to create
+            pkg.SendToFile(CType(64, Gibraltar.Agent.SessionCriteria), True, AppState.AppDirectory & AppState.strErrorLatest) ' full path of .glp file to create
 
         Catch
             Trace.TraceInformation(AppState.strCriticalError)
@@ -209,18 +247,18 @@ LoopBack:
 
                 Dim strTargetDir As String = Environment.GetFolderPath(Environment.SpecialFolder.CommonApplicationData) & AppState.GibraltarDir & "\" & Application.CompanyName & "\" & Application.ProductName & "\" & Application.ProductVersion
                 If Directory.Exists(strTargetDir) Then
-                    File.Copy(GetDirectoryName(New IO.DirectoryInfo(strTargetDir)).FullName, AppState.strCurrentDir & AppState.strErrorZipped)
+                    File.Copy(GetDirectoryName(New IO.DirectoryInfo(strTargetDir)).FullName, AppState.AppDirectory & AppState.strErrorZipped)
                 End If
 
             Catch
             End Try
         End Try
-        If File.Exists(AppState.strCurrentDir & AppState.strErrorLatest) = False Then
+        If File.Exists(AppState.AppDirectory & AppState.strErrorLatest) = False Then
             Trace.TraceInformation(AppState.strCriticalError)
             Try
                 Dim strTargetDir As String = Environment.GetFolderPath(Environment.SpecialFolder.CommonApplicationData) & AppState.GibraltarDir & "\" & Application.CompanyName & "\" & Application.ProductName & "\" & Application.ProductVersion
                 If Directory.Exists(strTargetDir) Then
-                    File.Copy(GetDirectoryName(New IO.DirectoryInfo(strTargetDir)).FullName, AppState.strCurrentDir & AppState.strErrorZipped)
+                    File.Copy(GetDirectoryName(New IO.DirectoryInfo(strTargetDir)).FullName, AppState.AppDirectory & AppState.strErrorZipped)
                 End If
 
             Catch

@@ -648,7 +648,7 @@ ByVal p_criteria As String) As ArrayList
 		Dim transaction As SQLiteTransaction = Connection.BeginTransaction()
 
 		command = Connection.CreateCommand
-		statement = Resources.UiStrings.dsi() & AppState.aiq & Resources.UiStrings.dsj()
+		statement = Resources.UiStrings.dsi() & AppState.CurrentAccount & Resources.UiStrings.dsj()
 
 		'Add in the parameters wrapper field to use in the statement
 		Dim parameter As New SQLiteParameter(Resources.UiStrings.dsk())

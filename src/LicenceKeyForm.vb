@@ -12,9 +12,9 @@ Public Class LicenceKeyForm
 
     Private Sub LicenceKeyForm_Load(sender As System.Object, e As System.EventArgs) Handles MyBase.Load
         Dim ExpiryDate As String = Nothing
-        AppState.Licence.QlmLicenseObject.GetSubscriptionExpiryDate(AppState.Licence.QlmLicenseObject.DefaultWebServiceUrl, AppState.Licence.ActivationKey, AppState.Licence.ComputerKey, ExpiryDate)
+        AppState.License.QlmLicenseObject.GetSubscriptionExpiryDate(AppState.License.QlmLicenseObject.DefaultWebServiceUrl, AppState.License.ActivationKey, AppState.License.ComputerKey, ExpiryDate)
         Trace.TraceInformation(My.Resources.Main.SubscriptionExpiry & ExpiryDate)
-        lblSubscriptionExpiry.Text = AppState.LicenceStatus
+        lblSubscriptionExpiry.Text = AppState.LicenseOver
         If ExpiryDate.Contains(My.Resources.Main.PrintFriendlyDate) Then
 
             ExpiryDate = CStr(CallByName(AppState.ConvertDate(ExpiryDate, My.Resources.Main.ExpiryDateInFormat, My.Resources.Main.ExpiryDateOutFormat, False), My.Resources.Main.ExpiryDateMember, CallType.Get))
@@ -23,7 +23,7 @@ Public Class LicenceKeyForm
             lblSubscriptionExpiry.Text &= My.Resources.Main.ExpiresOn & ExpiryDate
         End If
 
-        txtLicenceKey.Text = AppState.Licence.ActivationKey
+        txtLicenceKey.Text = AppState.License.ActivationKey
 
     End Sub
 

@@ -6,9 +6,11 @@ Public Class LoginForm
     Public SavedUsername As String
     Public SavedPassword As String
     Public Cancelled As Boolean
+    Public UseProxy As Boolean
+    Public IsReconnect As Boolean
 
     Private Sub Sync_Login_Form_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
-        AppState.ThemeFormAtLoad(Me)
+        AppState.CenterForm(Me)
         SetControlsTheme()
         Cancelled = False
         txtUsername.Text = SavedUsername
@@ -54,7 +56,7 @@ Public Class LoginForm
 #End Region
 
     Private Sub btnContinue_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnContinue.Click
-        If ValidateLogin() = True Then Me.Close()
+        If ValidateLogin() = True Then AppState.CurrentAccount = txtUsername.Text : Me.Close()
     End Sub
 
     Private Sub btnCancel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnCancel.Click
@@ -66,9 +68,9 @@ Public Class LoginForm
         If ValidateLogin() = False Then Return
         Dim cf As SettingsForm = New SettingsForm
         cf.ActiveTabName = UiStrings.LoginForm_ProxySettingsTabName()
-        AppState.CurrentSyncUsername = txtUsername.Text
+        AppState.CurrentAccount = txtUsername.Text
         cf.ShowDialog()
-        AppState.CurrentSyncUsername = UiStrings.GlobalString_Empty()
+        AppState.CurrentAccount = UiStrings.GlobalString_Empty()
     End Sub
 
     Private Function ValidateLogin() As Boolean

@@ -65,6 +65,24 @@ Partial Public Class MainForm
     End Sub
 
     ''' <summary>
+    ''' Turns the navigation pane and the menu off while a job runs (enabled False) and back on
+    ''' after it (enabled True); turning on also unlocks the options of the panel named
+    ''' panelName, if there is one.
+    ''' </summary>
+    Private Sub EnablePanel(ByVal enabled As Boolean, ByVal panelName As String)
+        Trace.TraceInformation("EnablePanel " & panelName & ": " & enabled)
+        NNavigationPane1.Enabled = enabled
+        MenuStrip1.Enabled = enabled
+        If enabled Then
+            For Each panel As Control In Controls.Find(panelName, True)
+                For Each c As Control In panel.Controls
+                    c.Enabled = True
+                Next
+            Next
+        End If
+    End Sub
+
+    ''' <summary>
     ''' Start reblogging
     ''' </summary>
     ''' <param name="sender">The sender of the method invocation.</param>
@@ -155,7 +173,7 @@ Partial Public Class MainForm
             NProgressBar1.Visible = False
         Else
             ' Disable Reblogging options until running completes
-            LockPanel(pnlAutoReblog, btnStartReblogging)
+            SetCurrentPage(pnlAutoReblog, btnStartReblogging)
 
             'If the amount is zero, too long or not a number then default it to 100
             If txtReblogSendAmount.Text = "0" Or Len(txtReblogSendAmount.Text) > 8 Then
@@ -222,7 +240,7 @@ Partial Public Class MainForm
                     End If
 
                     ' Disable Reblogging options until running completes
-                    LockPanel(pnlAutoReblog, btnStartReblogging)
+                    SetCurrentPage(pnlAutoReblog, btnStartReblogging)
 
                     ' Gathers up to the limit of entries from the monitored blogs into
                     ' ReblogScheduleList.
@@ -385,7 +403,7 @@ Partial Public Class MainForm
                             End If
                         End If
 
-                        If AppState.ElapsedSeconds(MyTime) > 7 Then
+                        If AppState.GetTimeTaken(MyTime) > 7 Then
                             ' Skip this post and get another one
                             Trace.TraceInformation("Waited to reblog for a long time but nothing happened, skip this post and get another one")
                             ' Marking the entry as handled makes the code at NextPost skip
@@ -632,13 +650,13 @@ NextPost:
     End Sub
 
     Private Sub OpenConfigDialog(sender As Object, e As EventArgs) Handles btnSelectBlogs.Click
-        Dim fConfirm As ConfigForm = New ConfigForm
+        Dim fConfirm As SettingsForm = New SettingsForm
         ' Opens the configuration form as a modal dialog, blocking until it closes.
         fConfirm.ShowDialog()
     End Sub
 
     Private Sub ToggleBlogging(sender As Object, e As EventArgs) Handles btnStartBlogging.Click
-        ' Uses the same caption-driven state handling as ToggleReblogging, but with pnlAutoUtility
+        ' Uses the same caption-driven state handling as ToggleReblogging, but with pnlAutoBlog
         ' and StartBlogging. The stop branch destroys the same two browsers and uses the reblog
         ' wording.
         If btnStartBlogging.Text.StartsWith("Start") Then
@@ -646,7 +664,7 @@ NextPost:
             Trace.TraceInformation("Start blogging. Check target.")
             btnStartBlogging.Text = "Stop"
             ApplyButtonPalette(btnStartBlogging, False)
-            EnablePanel(False, "pnlAutoUtility")
+            EnablePanel(False, "pnlAutoBlog")
 
             Call StartBlogging()
 
@@ -654,7 +672,7 @@ NextPost:
                 My.Computer.Audio.Play(UiStrings.SoundFile)
             End If
 
-            EnablePanel(True, "pnlAutoUtility")
+            EnablePanel(True, "pnlAutoBlog")
             btnStartBlogging.Text = "Start Blogging"
             ApplyButtonPalette(btnStartBlogging, True)
         ElseIf btnStartBlogging.Text.StartsWith("Stop") Then

@@ -6,12 +6,11 @@ Imports Resources
 Partial Public Class MainForm
     Inherits System.Windows.Forms.Form
 
-    Private Declare Function PostMessageA Lib "user32" (ByVal hWnd As IntPtr, ByVal wMsg As Integer, ByVal wParam As IntPtr, ByVal lParam As IntPtr) As Integer
 
 #Region "Auto Blog"
     Private Sub StartBlogging()
 
-        MoveElementY(pnlAutoBlog, btnStartBlogging)
+        SetCurrentPage(pnlAutoBlog, btnStartBlogging)
 
         If txtBlogTotalPosts.Text = UiStrings.DefaultValue() Or Len(txtBlogTotalPosts.Text) > 8 Then
             txtBlogTotalPosts.Text = 100
@@ -155,22 +154,22 @@ Partial Public Class MainForm
             strQueueReblog(0) = UiStrings.PostEndpoint()
             strQueueReblog(1) = UiStrings.PostMode()
             If dteDate = UiStrings.NowKeyword() Then
-                strQueueReblog(2) = UiStrings.PostFieldFormKey() & AppState.myFormKey & UiStrings.PostFieldBlogName() & AppState.myBLOGNAME & UiStrings.PostFieldState() & strState & UiStrings.PostFieldSource() & strQUEUE_URL & UiStrings.PostFieldBody() & strQUEUE & UiStrings.PostFieldTags() & strTags & UiStrings.PostFieldEnd()
+                strQueueReblog(2) = UiStrings.PostFieldFormKey() & AppState.myFormKey & UiStrings.PostFieldBlogName() & AppState.CurrentBlog & UiStrings.PostFieldState() & strState & UiStrings.PostFieldSource() & strQUEUE_URL & UiStrings.PostFieldBody() & strQUEUE & UiStrings.PostFieldTags() & strTags & UiStrings.PostFieldEnd()
             Else
-                strQueueReblog(2) = UiStrings.PostFieldFormKey() & AppState.myFormKey & UiStrings.PostFieldBlogName() & AppState.myBLOGNAME & UiStrings.PostFieldState() & strState & UiStrings.PostFieldSource() & strQUEUE_URL & UiStrings.PostFieldBody() & strQUEUE & UiStrings.PostFieldTags() & strTags & UiStrings.PostFieldScheduleDate() & CType(dteDate, Date).ToString(UiStrings.ScheduleDateFormat()) & UiStrings.PostFieldScheduleEnd()
+                strQueueReblog(2) = UiStrings.PostFieldFormKey() & AppState.myFormKey & UiStrings.PostFieldBlogName() & AppState.CurrentBlog & UiStrings.PostFieldState() & strState & UiStrings.PostFieldSource() & strQUEUE_URL & UiStrings.PostFieldBody() & strQUEUE & UiStrings.PostFieldTags() & strTags & UiStrings.PostFieldScheduleDate() & CType(dteDate, Date).ToString(UiStrings.ScheduleDateFormat()) & UiStrings.PostFieldScheduleEnd()
             End If
         ElseIf strType = UiStrings.PhotoPostType() Then
             If strQUEUE_URL.StartsWith(UiStrings.HttpPrefix()) = False Then
                 Dim strNumberPhotos As String = My.Computer.FileSystem.GetFileInfo(strQUEUE_URL).Length.ToString
                 Dim uploadFields As New System.Collections.Specialized.NameValueCollection()
                 With uploadFields
-                    .Add(UiStrings.UploadFieldChannel(), AppState.myBLOGNAME)
+                    .Add(UiStrings.UploadFieldChannel(), AppState.CurrentBlog)
                     .Add(UiStrings.UploadFieldAction(), UiStrings.UploadActionValue())
                     .Add(UiStrings.UploadFieldType(), UiStrings.UploadTypeValue())
                     .Add(UiStrings.UploadFieldOptionA(), UiStrings.DefaultValue())
                     .Add(UiStrings.UploadFieldOptionB(), UiStrings.DefaultValue())
                     .Add(UiStrings.UploadFieldOptionC(), UiStrings.DefaultValue())
-                    .Add(UiStrings.UploadFieldBlog(), AppState.myBLOGNAME)
+                    .Add(UiStrings.UploadFieldBlog(), AppState.CurrentBlog)
                     .Add(UiStrings.UploadFieldCaption(), UiStrings.EmptyText())
                     .Add(UiStrings.UploadFieldTags(), UiStrings.EmptyText())
                     .Add(UiStrings.UploadFieldSize(), strNumberPhotos)
@@ -185,16 +184,16 @@ Partial Public Class MainForm
                     Trace.TraceInformation(UiStrings.TraceUploadResponse() & response)
                     If AppState.isKilled Then Exit Sub
                     If InStr(response, UiStrings.UploadSuccessMarker(), CompareMethod.Binary) > 0 Then
-                        response = CStr(AppState.ExtractBetween(response, UiStrings.UploadUrlStart(), UiStrings.UploadUrlEnd(), False))
+                        response = CStr(AppState.GetBetween(response, UiStrings.UploadUrlStart(), UiStrings.UploadUrlEnd(), False))
                         response = Mid(response, InStr(response, UiStrings.HttpPrefix(), CompareMethod.Binary))
                         response = Replace(Replace(response, UiStrings.ResponseNoise(), UiStrings.EmptyText()), UiStrings.EscapedSeparator(), UiStrings.CountSeparator())
                         _lastStatus = UiStrings.EmptyText()
                         strQueueReblog(0) = UiStrings.PostEndpoint()
                         strQueueReblog(1) = UiStrings.PostMode()
                         If dteDate = UiStrings.NowKeyword() Then
-                            strQueueReblog(2) = UiStrings.PostFieldFormKey() & AppState.myFormKey & UiStrings.PhotoFieldBlogName() & AppState.myBLOGNAME & UiStrings.PostFieldState() & strState & UiStrings.PhotoFieldFileSize() & strNumberPhotos & UiStrings.PhotoFieldCaption() & strQUEUE & UiStrings.PostFieldTags() & strTags & UiStrings.PhotoFieldUploadedUrl() & response & UiStrings.PhotoFieldEnd()
+                            strQueueReblog(2) = UiStrings.PostFieldFormKey() & AppState.myFormKey & UiStrings.PhotoFieldBlogName() & AppState.CurrentBlog & UiStrings.PostFieldState() & strState & UiStrings.PhotoFieldFileSize() & strNumberPhotos & UiStrings.PhotoFieldCaption() & strQUEUE & UiStrings.PostFieldTags() & strTags & UiStrings.PhotoFieldUploadedUrl() & response & UiStrings.PhotoFieldEnd()
                         Else
-                            strQueueReblog(2) = UiStrings.PostFieldFormKey() & AppState.myFormKey & UiStrings.PhotoFieldBlogName() & AppState.myBLOGNAME & UiStrings.PostFieldState() & strState & UiStrings.PhotoFieldFileSize() & strNumberPhotos & UiStrings.PhotoFieldCaption() & strQUEUE & UiStrings.PostFieldTags() & strTags & UiStrings.PostFieldScheduleDate() & CType(dteDate, Date).ToString(UiStrings.ScheduleDateFormat()) & UiStrings.PhotoFieldScheduledUploadedUrl() & response & UiStrings.PhotoFieldEnd()
+                            strQueueReblog(2) = UiStrings.PostFieldFormKey() & AppState.myFormKey & UiStrings.PhotoFieldBlogName() & AppState.CurrentBlog & UiStrings.PostFieldState() & strState & UiStrings.PhotoFieldFileSize() & strNumberPhotos & UiStrings.PhotoFieldCaption() & strQUEUE & UiStrings.PostFieldTags() & strTags & UiStrings.PostFieldScheduleDate() & CType(dteDate, Date).ToString(UiStrings.ScheduleDateFormat()) & UiStrings.PhotoFieldScheduledUploadedUrl() & response & UiStrings.PhotoFieldEnd()
                         End If
                     End If
                 End With
@@ -208,9 +207,9 @@ Partial Public Class MainForm
                 strQueueReblog(0) = UiStrings.PostEndpoint()
                 strQueueReblog(1) = UiStrings.PostMode()
                 If dteDate = UiStrings.NowKeyword() Then
-                    strQueueReblog(2) = UiStrings.PostFieldFormKey() & AppState.myFormKey & UiStrings.PhotoFieldBlogName() & AppState.myBLOGNAME & UiStrings.PostFieldState() & strState & UiStrings.PhotoFieldFileSize() & strNumberPhotos & UiStrings.PhotoFieldCaption() & strQUEUE & UiStrings.PostFieldTags() & strTags & UiStrings.PhotoFieldSourceUrl() & strQUEUE_URL & UiStrings.PhotoFieldEnd()
+                    strQueueReblog(2) = UiStrings.PostFieldFormKey() & AppState.myFormKey & UiStrings.PhotoFieldBlogName() & AppState.CurrentBlog & UiStrings.PostFieldState() & strState & UiStrings.PhotoFieldFileSize() & strNumberPhotos & UiStrings.PhotoFieldCaption() & strQUEUE & UiStrings.PostFieldTags() & strTags & UiStrings.PhotoFieldSourceUrl() & strQUEUE_URL & UiStrings.PhotoFieldEnd()
                 Else
-                    strQueueReblog(2) = UiStrings.PostFieldFormKey() & AppState.myFormKey & UiStrings.PhotoFieldBlogName() & AppState.myBLOGNAME & UiStrings.PostFieldState() & strState & UiStrings.PhotoFieldFileSize() & strNumberPhotos & UiStrings.PhotoFieldCaption() & strQUEUE & UiStrings.PostFieldTags() & strTags & UiStrings.PostFieldScheduleDate() & CType(dteDate, Date).ToString(UiStrings.ScheduleDateFormat()) & UiStrings.PhotoFieldScheduledSourceUrl() & strQUEUE_URL & UiStrings.PhotoFieldEnd()
+                    strQueueReblog(2) = UiStrings.PostFieldFormKey() & AppState.myFormKey & UiStrings.PhotoFieldBlogName() & AppState.CurrentBlog & UiStrings.PostFieldState() & strState & UiStrings.PhotoFieldFileSize() & strNumberPhotos & UiStrings.PhotoFieldCaption() & strQUEUE & UiStrings.PostFieldTags() & strTags & UiStrings.PostFieldScheduleDate() & CType(dteDate, Date).ToString(UiStrings.ScheduleDateFormat()) & UiStrings.PhotoFieldScheduledSourceUrl() & strQUEUE_URL & UiStrings.PhotoFieldEnd()
                 End If
             End If
         End If
@@ -347,7 +346,7 @@ Partial Public Class MainForm
 
     Private Sub OpenOptionsDialog(ByVal sender As Object, ByVal e As EventArgs) Handles btnSchedulePosts.Click
 
-        Dim newfrom As New OptionsDialog
+        Dim newfrom As New SchedulingDialog
         newfrom.ShowDialog()
     End Sub
 
@@ -420,7 +419,7 @@ Partial Public Class MainForm
                     strLink & UiStrings.RecordBreakAlt() & type & UiStrings.RecordBreak() & intSourceBlog & UiStrings.RecordEnd()
 
 
-                AppState.WriteTextFile(UiStrings.ImportLogFile(), True, strBlogType)
+                AppState.WriteLog(UiStrings.ImportLogFile(), True, strBlogType)
             Else
 
                 MsgBox(UiStrings.EmptyText())
@@ -438,7 +437,7 @@ Partial Public Class MainForm
 
     Private Sub ShowPopupAndProcess(ByVal sender As Object, ByVal e As EventArgs) Handles SyncFollowersToolStripMenuItem.Click
 
-        PopUp(False, UiStrings.SyncFollowersTitle())
+        EnablePanel(False, UiStrings.SyncFollowersTitle())
 
         pnlPopup.Left = (Width / 2) - (pnlPopup.Width / 2)
         pnlPopup.Top = (Height / 2) - (pnlPopup.Height / 2)
@@ -451,11 +450,11 @@ Partial Public Class MainForm
 
         lblPopupText.Text = UiStrings.SyncLoadingText()
 
-        GatherItems(UiStrings.SyncFollowersTitle(), False, followers, UiStrings.GatherMode(),
-                 UiStrings.DashboardPage(), AppState.myBLOGNAME, 99999999, UiStrings.EmptyText())
+        GatherItems(UiStrings.SyncFollowersTitle(), False, followers, UiStrings.DashboardPage(),
+                 UiStrings.GatherMode(), AppState.CurrentBlog, 99999999, UiStrings.EmptyText())
 
         DatabaseHelper.InsertDelimitedRecords(UiStrings.FollowersDatabase(), UiStrings.FollowersUpdateStatement(), UiStrings.AlternateValue(),
-            UiStrings.BlogFilterStart() & AppState.myBLOGNAME & UiStrings.QuoteText(), Nothing, Nothing)
+            UiStrings.BlogFilterStart() & AppState.CurrentBlog & UiStrings.QuoteText(), Nothing, Nothing)
 
 
         Dim blackHoleitem As String
@@ -470,17 +469,17 @@ Partial Public Class MainForm
 
             blackHoleitem = followers(i)
 
-            If DatabaseHelper.SelectInteger(UiStrings.FollowersDatabase(), UiStrings.FollowerCountQuery(), UiStrings.NameFilterStart() & LCase(blackHoleitem) & UiStrings.BlogFilterJoin() & AppState.myBLOGNAME & UiStrings.QuoteText()) = 0 Then
-                DatabaseHelper.ExecuteWithBlobs(UiStrings.FollowersDatabase(), UiStrings.FollowersInsertStatement(), UiStrings.QuoteText() & blackHoleitem & UiStrings.ValueSeparator() & AppState.myBLOGNAME & UiStrings.QuoteText(), Nothing, Nothing, False)
+            If DatabaseHelper.SelectInteger(UiStrings.FollowersDatabase(), UiStrings.FollowerCountQuery(), UiStrings.NameFilterStart() & LCase(blackHoleitem) & UiStrings.BlogFilterJoin() & AppState.CurrentBlog & UiStrings.QuoteText()) = 0 Then
+                DatabaseHelper.ExecuteWithBlobs(UiStrings.FollowersDatabase(), UiStrings.FollowersInsertStatement(), UiStrings.QuoteText() & blackHoleitem & UiStrings.ValueSeparator() & AppState.CurrentBlog & UiStrings.QuoteText(), Nothing, Nothing, False)
             Else
-                DatabaseHelper.InsertDelimitedRecords(UiStrings.FollowersDatabase(), UiStrings.FollowersUpdateStatement(), UiStrings.DefaultValue(), UiStrings.ExistingNameFilterStart() & blackHoleitem & UiStrings.BlogFilterJoin() & AppState.myBLOGNAME & UiStrings.QuoteText(), Nothing, Nothing)
+                DatabaseHelper.InsertDelimitedRecords(UiStrings.FollowersDatabase(), UiStrings.FollowersUpdateStatement(), UiStrings.DefaultValue(), UiStrings.ExistingNameFilterStart() & blackHoleitem & UiStrings.BlogFilterJoin() & AppState.CurrentBlog & UiStrings.QuoteText(), Nothing, Nothing)
 
             End If
             i += 1
         End While
 
         pnlPopup.Visible = False
-        PopUp(True, UiStrings.SyncFollowersTitle())
+        EnablePanel(True, UiStrings.SyncFollowersTitle())
     End Sub
 
     Private Sub OpenAboutDialog(ByVal sender As Object, ByVal e As EventArgs) Handles _
@@ -493,7 +492,7 @@ Partial Public Class MainForm
     Private Sub OpenSettingsDialog(ByVal sender As Object, ByVal e As EventArgs) Handles _
         btnEditPostingSchedule.Click
 
-        Dim frmMaxReblog As New OptionsDialog()
+        Dim frmMaxReblog As New SchedulingDialog()
         frmMaxReblog.ShowDialog()
     End Sub
 

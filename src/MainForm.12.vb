@@ -24,14 +24,7 @@ Partial Public Class MainForm
     ''' once when the form is constructed.
     ''' </summary>
     Private _flashCount As Integer = CommandIds.RegisterUserCommand(UiStrings.ContextCommandName())
-    Private _dataFolder As String = UiStrings.DataFolderName()
 
-    ''' <summary>
-    ''' Win32 PostMessage with ANSI marshalling: the message is queued to the thread owning hWnd and
-    ''' the call returns at once without waiting for it to be handled; a zero result means it was
-    ''' not posted.
-    ''' </summary>
-    Private Declare Ansi Function PostMessageA Lib "user32" (ByVal hWnd As IntPtr, ByVal msg As Integer, ByVal wParam As IntPtr, ByVal lParam As IntPtr) As Integer
 
     ''' <summary>
     ''' Registers the component licenses and then builds the designer layout.

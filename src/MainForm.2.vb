@@ -15,24 +15,17 @@ Partial Public Class MainForm
 
     ' True while the browser engine is being restarted.
 
-    ''' <summary>
-    ''' Binds the ANSI PostMessage entry point of user32. The four arguments are passed as window
-    ''' handle, message number and the two message parameters.
-    ''' </summary>
-    <Runtime.InteropServices.DllImport("user32", EntryPoint:="PostMessageA", ExactSpelling:=True, SetLastError:=True, CharSet:=Runtime.InteropServices.CharSet.Ansi)>
-    Private Shared Function PostMessageA(ByVal p0 As System.IntPtr, ByVal p1 As Integer, ByVal p2 As System.IntPtr, ByVal p3 As System.IntPtr) As Integer
-    End Function
 
     ''' <summary>
     ''' Runs after the form has closed. When AppState.aje is False, it ends the current process at
     ''' once with Process.Kill instead of going through the normal application exit.
     ''' </summary>
     Private Sub OnFormClosed(ByVal sender As Object, ByVal e As FormClosedEventArgs) Handles Me.FormClosed
-        AppState.ajg(AppState.aio & UiStrings.bbx(), True, UiStrings.bby())
+        AppState.WriteLog(AppState.AppDirectory & UiStrings.bbx(), True, UiStrings.bby())
         If AppState.aje = False Then
-            AppState.ajg(AppState.aio & UiStrings.bbx(), True, UiStrings.bbz())
+            AppState.WriteLog(AppState.AppDirectory & UiStrings.bbx(), True, UiStrings.bbz())
             System.Diagnostics.Process.GetCurrentProcess.Kill()
-            AppState.ajg(AppState.aio & UiStrings.bbx(), True, UiStrings.bca())
+            AppState.WriteLog(AppState.AppDirectory & UiStrings.bbx(), True, UiStrings.bca())
         End If
 
     End Sub
@@ -44,23 +37,23 @@ Partial Public Class MainForm
     ''' </summary>
     Private Sub OnFormClosing(ByVal sender As Object, ByVal e As FormClosingEventArgs) Handles Me.FormClosing
         _isClosing = True
-        AppState.ajg(AppState.aio & UiStrings.bbx(), True, UiStrings.bcb())
+        AppState.WriteLog(AppState.AppDirectory & UiStrings.bbx(), True, UiStrings.bcb())
         SaveSettings()
 
-        AppState.ajg(AppState.aio & UiStrings.bbx(), True, UiStrings.bcc())
+        AppState.WriteLog(AppState.AppDirectory & UiStrings.bbx(), True, UiStrings.bcc())
 
         If AppState.aje = False Then
-            AppState.ajg(AppState.aio & UiStrings.bbx(), True, UiStrings.bcd())
-            AppState.ajg(AppState.aio & UiStrings.bbx(), True, UiStrings.bce())
+            AppState.WriteLog(AppState.AppDirectory & UiStrings.bbx(), True, UiStrings.bcd())
+            AppState.WriteLog(AppState.AppDirectory & UiStrings.bbx(), True, UiStrings.bce())
         End If
 
-        AppState.ajg(AppState.aio & UiStrings.bbx(), True, UiStrings.bcf())
+        AppState.WriteLog(AppState.AppDirectory & UiStrings.bbx(), True, UiStrings.bcf())
     End Sub
 
     ''' <summary>
     ''' Runs start-up in a fixed order: logging, data folder, OS check, splash, database connection
     ''' and upgrade, licence, layout, update checks, login dialog, then the registration timer.
-    ''' Before each stage AppState.aix is set to a step number, and the catch block traces that
+    ''' Before each stage AppState.StartupStage is set to a step number, and the catch block traces that
     ''' number, so a failed start shows which stage broke.
     ''' </summary>
     Private Sub HandleFormLoad(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
@@ -71,7 +64,7 @@ Partial Public Class MainForm
             AddHandler Log.Initializing, AddressOf OnLogInitializing
             Log.StartSession(UiStrings.bcg())
             Trace.TraceInformation(UiStrings.bch())
-            AppState.aix = 1
+            AppState.StartupStage = 1
 
             Trace.TraceInformation(UiStrings.bci() & 35)
             ' This single check drives later behaviour: the upload button's visibility and whether
@@ -80,15 +73,15 @@ Partial Public Class MainForm
 
             ' The data folder sits under the machine-wide application data folder, not the user
             ' profile. Every later path (log, database, cache, cleanup folders) is built from
-            ' AppState.aio.
-            AppState.aio = Environment.GetFolderPath(Environment.SpecialFolder.CommonApplicationData) & UiStrings.bck()
-            If Not Directory.Exists(AppState.aio) Then Directory.CreateDirectory(AppState.aio)
+            ' AppState.AppDirectory.
+            AppState.AppDirectory = Environment.GetFolderPath(Environment.SpecialFolder.CommonApplicationData) & UiStrings.bck()
+            If Not Directory.Exists(AppState.AppDirectory) Then Directory.CreateDirectory(AppState.AppDirectory)
 
             Try
                 ' Removes this subfolder and its contents on each start. A failure, for example a
                 ' locked file, is traced and does not stop the load. A message box appears only
                 ' when _isAvailable is True.
-                If Directory.Exists(AppState.aio & UiStrings.bcl()) Then Directory.Delete(AppState.aio & UiStrings.bcl(), True)
+                If Directory.Exists(AppState.AppDirectory & UiStrings.bcl()) Then Directory.Delete(AppState.AppDirectory & UiStrings.bcl(), True)
             Catch ex As Exception
                 Trace.TraceInformation(UiStrings.bcm() & ex.Message)
                 If _isAvailable Then MsgBox(UiStrings.ata())
@@ -98,16 +91,16 @@ Partial Public Class MainForm
             ' responsive.
             Application.DoEvents()
 
-            If Not Directory.Exists(AppState.aio & UiStrings.bcn()) Then Directory.CreateDirectory(AppState.aio & UiStrings.bcn())
-            AppState.ajg(AppState.aio & UiStrings.bbx(), False, UiStrings.bco())
+            If Not Directory.Exists(AppState.AppDirectory & UiStrings.bcn()) Then Directory.CreateDirectory(AppState.AppDirectory & UiStrings.bcn())
+            AppState.WriteLog(AppState.AppDirectory & UiStrings.bbx(), False, UiStrings.bco())
 
             Try
                 Trace.TraceInformation(UiStrings.bcp() & My.Computer.Info.OSFullName)
                 ' If the OS name contains the marker string, the user is shown a message and
-                ' AppState.aji() is called before anything else loads.
+                ' AppState.ExitApplication() is called before anything else loads.
                 If My.Computer.Info.OSFullName.Contains(UiStrings.bcq()) Then
                     MsgBox(UiStrings.bcr())
-                    AppState.aji()
+                    AppState.ExitApplication()
                 End If
 
             Catch ex As Exception
@@ -120,41 +113,41 @@ Partial Public Class MainForm
             Dim frmLoading As New SplashForm
             frmLoading.Show()
 
-            AppState.ajg(AppState.aio & UiStrings.bbx(), True, UiStrings.bct())
+            AppState.WriteLog(AppState.AppDirectory & UiStrings.bbx(), True, UiStrings.bct())
 
             DatabaseHelper.Connection = New SQLite.SQLiteConnection
             ' The database file must already exist. If it is missing, a message is shown and
-            ' AppState.aji() runs before the connection string is set.
-            If File.Exists(AppState.aio & UiStrings.bcu()) = False Then
+            ' AppState.ExitApplication() runs before the connection string is set.
+            If File.Exists(AppState.AppDirectory & UiStrings.bcu()) = False Then
                 MsgBox(UiStrings.bcv())
-                AppState.aji()
+                AppState.ExitApplication()
             End If
             ' The connection string is the data folder path wrapped between two fixed parts. The
-            ' database therefore always lives inside AppState.aio.
-            DatabaseHelper.Connection.ConnectionString = UiStrings.bcw() & AppState.aio & UiStrings.bcx()
+            ' database therefore always lives inside AppState.AppDirectory.
+            DatabaseHelper.Connection.ConnectionString = UiStrings.bcw() & AppState.AppDirectory & UiStrings.bcx()
             DatabaseHelper.Connection.Open()
 
-            AppState.ajg(AppState.aio & UiStrings.bbx(), True, UiStrings.bcy())
+            AppState.WriteLog(AppState.AppDirectory & UiStrings.bbx(), True, UiStrings.bcy())
 
-            AppState.aix = 4
+            AppState.StartupStage = 4
             Trace.TraceInformation(UiStrings.bcz())
             AppState.ajg()
-            AppState.ajg(AppState.aio & UiStrings.bbx(), True, UiStrings.bda())
-            AppState.ajg(AppState.aio & UiStrings.bbx(), True, UiStrings.bdb())
+            AppState.WriteLog(AppState.AppDirectory & UiStrings.bbx(), True, UiStrings.bda())
+            AppState.WriteLog(AppState.AppDirectory & UiStrings.bbx(), True, UiStrings.bdb())
 
-            AppState.aix = 5
+            AppState.StartupStage = 5
             ' Runs after the connection is open and after the parameterless AppState.ajg() call,
             ' so any upgrade works on the open connection.
             DatabaseHelper.UpgradeDatabase()
 
-            AppState.ajg(AppState.aio & UiStrings.bbx(), True, UiStrings.bdc())
+            AppState.WriteLog(AppState.AppDirectory & UiStrings.bbx(), True, UiStrings.bdc())
 
-            AppState.aix = 6
+            AppState.StartupStage = 6
             ' The licence check comes after the upgrade, so whatever it reads from the database is
             ' already in the current layout.
             Me.CheckLicense()
 
-            AppState.ajg(AppState.aio & UiStrings.bbx(), True, UiStrings.bdd())
+            AppState.WriteLog(AppState.AppDirectory & UiStrings.bbx(), True, UiStrings.bdd())
 
             Me.ApplyLayoutAndFilters()
 
@@ -163,59 +156,59 @@ Partial Public Class MainForm
             ' Number of running instances of the program
             Trace.TraceInformation(UiStrings.bde() & Process.GetProcessesByName(Process.GetCurrentProcess.ProcessName).Length)
 
-            AppState.ajg(AppState.aio & UiStrings.bbx(), True, UiStrings.bdf())
-            AppState.aix = 7
+            AppState.WriteLog(AppState.AppDirectory & UiStrings.bbx(), True, UiStrings.bdf())
+            AppState.StartupStage = 7
 
-            AppState.ajg(AppState.aio & UiStrings.bbx(), True, UiStrings.bdg())
+            AppState.WriteLog(AppState.AppDirectory & UiStrings.bbx(), True, UiStrings.bdg())
 
             Trace.TraceInformation(UiStrings.bdh())
             ' Two update routines run back to back, each bracketed by trace lines. A failure in
-            ' either falls through to the catch below with AppState.aix still at 7.
+            ' either falls through to the catch below with AppState.StartupStage still at 7.
             Me.CheckForUpdates()
 
-            AppState.ajg(AppState.aio & UiStrings.bbx(), True, UiStrings.bdi())
+            AppState.WriteLog(AppState.AppDirectory & UiStrings.bbx(), True, UiStrings.bdi())
 
             Trace.TraceInformation(UiStrings.bdj())
             Me.CheckForUpdate()
-            AppState.ajg(AppState.aio & UiStrings.bbx(), True, UiStrings.bdk())
+            AppState.WriteLog(AppState.AppDirectory & UiStrings.bbx(), True, UiStrings.bdk())
 
-            AppState.aix = 8
+            AppState.StartupStage = 8
             AppState.ajg(False)
-            AppState.aix = 9
+            AppState.StartupStage = 9
             Trace.TraceInformation(UiStrings.bdl())
 
-            AppState.ajg(AppState.aio & UiStrings.bbx(), True, UiStrings.bdm())
+            AppState.WriteLog(AppState.AppDirectory & UiStrings.bbx(), True, UiStrings.bdm())
 
             frmLoading.Close()
             ' The login dialog is shown only after the splash has closed and all checks have
             ' passed.
             ShowLoginDialog(False)
-            AppState.aix = 10
+            AppState.StartupStage = 10
             Trace.TraceInformation(UiStrings.bdn() & AppState.aiu)
 
-            AppState.ajg(AppState.aio & UiStrings.bbx(), True, UiStrings.bdo())
+            AppState.WriteLog(AppState.AppDirectory & UiStrings.bbx(), True, UiStrings.bdo())
 
-            AppState.aix = 11
+            AppState.StartupStage = 11
             Trace.TraceInformation(UiStrings.bdp() & AppState.aiu)
 
             ' The timer is enabled last, so its ticks never run against a half-loaded form.
             tmrCheckReg.Enabled = True
 
         Catch ex As Exception
-            AppState.ajg(AppState.aio & UiStrings.bbx(), True, UiStrings.bdq() & ex.Message)
-            Trace.TraceInformation(UiStrings.bdr() & AppState.aix & UiStrings.bds() & ex.Message)
+            AppState.WriteLog(AppState.AppDirectory & UiStrings.bbx(), True, UiStrings.bdq() & ex.Message)
+            Trace.TraceInformation(UiStrings.bdr() & AppState.StartupStage & UiStrings.bds() & ex.Message)
             ' Exceptions whose message contains the marker text get a message naming the data
             ' folder path. All others first go through CaptureStateAndOpenOptions(False, False).
-            ' Both paths end with AppState.aji().
+            ' Both paths end with AppState.ExitApplication().
             If InStr(ex.Message, UiStrings.bdt(), CompareMethod.Text) > 0 Then
-                MsgBox(UiStrings.bdu() & AppState.aio)
+                MsgBox(UiStrings.bdu() & AppState.AppDirectory)
             Else
-                Trace.TraceInformation(UiStrings.bdv() & AppState.aix)
+                Trace.TraceInformation(UiStrings.bdv() & AppState.StartupStage)
                 Me.CaptureStateAndOpenOptions(False, False) 'critical problem, kill program
-                AppState.aji()
+                AppState.ExitApplication()
             End If
 
-            AppState.aji()
+            AppState.ExitApplication()
 
         End Try
 
@@ -224,6 +217,16 @@ Partial Public Class MainForm
             Dim iZero As Integer = CInt(UiStrings.bdx())
         End If
         Trace.TraceInformation(UiStrings.bdy())
+    End Sub
+
+    ' Traces an alert raised by the Gibraltar log.
+    Private Sub OnLogMessageAlert(ByVal sender As Object, ByVal e As LogMessageAlertEventArgs)
+        Trace.TraceInformation("Log message alert")
+    End Sub
+
+    ' Traces the start of the Gibraltar log session.
+    Private Sub OnLogInitializing(ByVal sender As Object, ByVal e As LogInitializingEventArgs)
+        Trace.TraceInformation("Log initializing")
     End Sub
 
 #Region "1. Initialize AutoLogin Browsers"
@@ -238,7 +241,7 @@ Partial Public Class MainForm
         Dim turnout, turnoutPort, turnoutUsername, turnoutPassword As String
         turnout = UiStrings.ata() : turnoutPort = UiStrings.ata() : turnoutUsername = UiStrings.axu() : turnoutPassword = UiStrings.ata()
 
-        AppState.aix = 8311
+        AppState.StartupStage = 8311
         ' Only the first call fills the count. After that it is non-zero and keeps that value.
         If _dailyActionCount = 0 Then
             ' Number of processes with this name
@@ -275,9 +278,9 @@ Partial Public Class MainForm
         End If
 
         Try
-            ' The same AppState.aiq value keys every settings lookup in this routine. A failed
+            ' The same AppState.CurrentAccount value keys every settings lookup in this routine. A failed
             ' read, or a value CBool cannot convert, is treated as proxy off.
-            iProxyEnabled = CBool(DatabaseHelper.SelectString(UiStrings.bed(), UiStrings.bee(), UiStrings.bef() & AppState.aiq & UiStrings.axu(), UiStrings.ata()))
+            iProxyEnabled = CBool(DatabaseHelper.SelectString(UiStrings.bed(), UiStrings.bee(), UiStrings.bef() & AppState.CurrentAccount & UiStrings.axu(), UiStrings.ata()))
         Catch ex As Exception
             Trace.TraceInformation(UiStrings.beg())
             iProxyEnabled = False
@@ -290,26 +293,26 @@ Partial Public Class MainForm
         ' Every call therefore reads the proxy settings anew.
         If _browserEngine Is Nothing Then
             ' Create a new engine
-            AppState.aix = 934
+            AppState.StartupStage = 934
 
             EO.Base.Runtime.EnableEOWP = True
             ' The browser runtime's log file is placed in the data folder next to the other
             ' program files.
-            EO.Base.Runtime.LogFileName = AppState.aio & UiStrings.bei()
+            EO.Base.Runtime.LogFileName = AppState.AppDirectory & UiStrings.bei()
 
             _browserEngine = EO.WebEngine.Engine.Create(UiStrings.bej())
-            AppState.aix = 935
+            AppState.StartupStage = 935
 
             ' PROXY RELATED WORK
             If iProxyEnabled = True Then
                 Try
-                    turnout = DatabaseHelper.SelectString(UiStrings.bed(), UiStrings.bek(), UiStrings.bef() & AppState.aiq & UiStrings.axu(), UiStrings.ata())
+                    turnout = DatabaseHelper.SelectString(UiStrings.bed(), UiStrings.bek(), UiStrings.bef() & AppState.CurrentAccount & UiStrings.axu(), UiStrings.ata())
                     Trace.TraceInformation(UiStrings.bel() & turnout)
-                    turnoutPort = DatabaseHelper.SelectString(UiStrings.bed(), UiStrings.bem(), UiStrings.bef() & AppState.aiq & UiStrings.axu(), UiStrings.ata())
+                    turnoutPort = DatabaseHelper.SelectString(UiStrings.bed(), UiStrings.bem(), UiStrings.bef() & AppState.CurrentAccount & UiStrings.axu(), UiStrings.ata())
                     Trace.TraceInformation(UiStrings.ben() & turnoutPort)
-                    turnoutUsername = DatabaseHelper.SelectString(UiStrings.bed(), UiStrings.beo(), UiStrings.bef() & AppState.aiq & UiStrings.axu(), UiStrings.ata())
+                    turnoutUsername = DatabaseHelper.SelectString(UiStrings.bed(), UiStrings.beo(), UiStrings.bef() & AppState.CurrentAccount & UiStrings.axu(), UiStrings.ata())
                     Trace.TraceInformation(UiStrings.ben() & turnoutUsername)
-                    turnoutPassword = DatabaseHelper.SelectString(UiStrings.bed(), UiStrings.bep(), UiStrings.bef() & AppState.aiq & UiStrings.axu(), UiStrings.ata())
+                    turnoutPassword = DatabaseHelper.SelectString(UiStrings.bed(), UiStrings.bep(), UiStrings.bef() & AppState.CurrentAccount & UiStrings.axu(), UiStrings.ata())
                     Trace.TraceInformation(UiStrings.ben() & "********")
                     ' The port is converted with CInt, so a non-numeric port raises here. Any
                     ' failure in this block is traced and shown in a message box.
@@ -325,13 +328,13 @@ Partial Public Class MainForm
         End If
 
         ' Write the following always.
-        Dim sCachePath As String = AppState.aio & UiStrings.bet() & AppState.aiq
+        Dim sCachePath As String = AppState.AppDirectory & UiStrings.bet() & AppState.CurrentAccount
 
         _browserEngine.Options.CachePath = sCachePath
 
         ' IMPORTANT
         Dim bo As EO.WebEngine.BrowserOptions = New EO.WebEngine.BrowserOptions()
-        AppState.aix = 8319
+        AppState.StartupStage = 8319
         bo.AllowJavaScript = True
         ' Images load unless the disable-images setting is checked. JavaScript is always on.
         bo.LoadImages = Not AppSettingsModule.Settings.chkDisableBrowserImages
@@ -341,17 +344,17 @@ Partial Public Class MainForm
         _browserEngine.Options.SetDefaultBrowserOptions(bo)
         _browserEngine.Options.UILanguage = UiStrings.bev()
 
-        AppState.aix = 8323
+        AppState.StartupStage = 8323
         _mainBrowser = New EO.WebBrowser.WebView()
         _secondaryBrowser = New EO.WebBrowser.WebView()
-        AppState.aix = 8324
+        AppState.StartupStage = 8324
 
         ' The engine is assigned before Create is called. Create binds each view to its picture
         ' box using the options and proxy already set on this engine.
         _mainBrowser.Engine = _browserEngine
         _secondaryBrowser.Engine = _browserEngine
 
-        AppState.aix = 8325
+        AppState.StartupStage = 8325
         Trace.TraceInformation(UiStrings.beh() & iProxyEnabled)
         If iProxyEnabled = True Then
             ' The proxy is set both runtime-wide and on the engine options. Since both views share
@@ -369,10 +372,10 @@ Partial Public Class MainForm
         ' Each view is hosted in the window handle of its own picture box. The boxes' stacking
         ' order below decides which one is visible.
         _mainBrowser.Create(picBrowser1.Handle)
-        AppState.aix = 83253
+        AppState.StartupStage = 83253
         _secondaryBrowser.Create(picBrowser2.Handle)
 
-        AppState.aix = 8326
+        AppState.StartupStage = 8326
         ' Only the main view gets navigation, status, header-capture, dialog and context-menu
         ' handlers. The secondary view only reports certificate errors and recreates itself when
         ' closed.
@@ -557,7 +560,7 @@ Partial Public Class MainForm
     End Function
 
     ''' <summary>
-    ''' Reads the whole stream as text. On a read error it traces the message, calls AppState.ajh(1)
+    ''' Reads the whole stream as text. On a read error it traces the message, calls AppState.Delay(1)
     ''' and retries from the ReRead label. The reader is closed only after a successful read.
     ''' </summary>
     Private Function ReadStreamToEnd(ByVal abc As IO.Stream) As String
@@ -573,7 +576,7 @@ ReRead:
             End If
 
             Trace.TraceInformation(UiStrings.bfs() & ex.Message)
-            AppState.ajh(1)
+            AppState.Delay(1)
             GoTo ReRead
         End Try
 

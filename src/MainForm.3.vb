@@ -30,10 +30,9 @@ Partial Public Class MainForm
     ''' path; the wizard methods search it for the activated and "Prepopulated" markers to decide
     ''' which fields to hide.
     ''' </summary>
-    Dim _dataFolder As String
+    Dim _dataFolder As String = UiStrings.DataFolderName()
     Friend WithEvents lblHeader As System.Windows.Forms.Label
 
-    Private Declare Ansi Function PostMessageA Lib "user32" (ByVal hWnd As IntPtr, ByVal wMsg As Integer, ByVal wParam As IntPtr, ByVal lParam As IntPtr) As Integer
 #End Region
 
 #Region " Properties "
@@ -64,18 +63,18 @@ Partial Public Class MainForm
 
             ' The URL and the error text go to the load-error log as two separate lines in the
             ' application folder, before any proxy-specific handling.
-            Call AppState.ReportMessage(AppState.AppDirectory & UiStrings.LoadErrorLogFile(), True, " " & e.Url)
-            Call AppState.ReportMessage(AppState.AppDirectory & UiStrings.LoadErrorLogFile(), True, " " & e.ErrorMessage)
+            Call AppState.WriteLog(AppState.AppDirectory & UiStrings.LoadErrorLogFile(), True, " " & e.Url)
+            Call AppState.WriteLog(AppState.AppDirectory & UiStrings.LoadErrorLogFile(), True, " " & e.ErrorMessage)
             'ability to tell what proxy issue is
             If e.ErrorMessage = "ERR_PROXY_CONNECTION_FAILED" Then
                 Try
-                    Call AppState.ReportMessage(AppState.AppDirectory & UiStrings.LoadErrorLogFile(), True, " " & DatabaseHelper.SelectString(UiStrings.ProxyQueryTable(), UiStrings.ProxyQueryColumn(), UiStrings.ProxyQueryFilter() & AppState.ProxyProfile & UiStrings.ProxyQueryFilterEnd(), UiStrings.EmptyValue()))
-                    Call AppState.ReportMessage(AppState.AppDirectory & UiStrings.LoadErrorLogFile(), True, " Proxy Null (True/False) " & (_mainBrowser.Engine.Options.Proxy Is Nothing))
+                    Call AppState.WriteLog(AppState.AppDirectory & UiStrings.LoadErrorLogFile(), True, " " & DatabaseHelper.SelectString(UiStrings.ProxyQueryTable(), UiStrings.ProxyQueryColumn(), UiStrings.ProxyQueryFilter() & AppState.CurrentAccount & UiStrings.ProxyQueryFilterEnd(), UiStrings.EmptyValue()))
+                    Call AppState.WriteLog(AppState.AppDirectory & UiStrings.LoadErrorLogFile(), True, " Proxy Null (True/False) " & (_mainBrowser.Engine.Options.Proxy Is Nothing))
                     If Not _mainBrowser.Engine.Options.Proxy Is Nothing Then
-                        Call AppState.ReportMessage(AppState.AppDirectory & UiStrings.LoadErrorLogFile(), True, " Proxy User Name " & _mainBrowser.Engine.Options.Proxy.UserName)
+                        Call AppState.WriteLog(AppState.AppDirectory & UiStrings.LoadErrorLogFile(), True, " Proxy User Name " & _mainBrowser.Engine.Options.Proxy.UserName)
                     End If
                 Catch
-                    Call AppState.ReportMessage(AppState.AppDirectory & UiStrings.LoadErrorLogFile(), True, " Proxy Null 2")
+                    Call AppState.WriteLog(AppState.AppDirectory & UiStrings.LoadErrorLogFile(), True, " Proxy Null 2")
                 End Try
                 MsgBox("Failed to connect to proxy. A new window will appear, where your proxy credentials are stored. " _
                     + "Please store your proxy username and password.")
@@ -136,7 +135,7 @@ Partial Public Class MainForm
 
         HasFixedActivationsIssued = False
 
-        CurrentVersion = AppState.ReportMessage(UiStrings.VersionFile(), False)
+        CurrentVersion = AppState.DownloadText(UiStrings.VersionFile(), False)
         Trace.TraceInformation("Currently Installed Version: " & CurrentVersion)
 
         _currentTarget = CStr(LastVersionLaunchedVersion.Major & UiStrings.VersionSeparator() & LastVersionLaunchedVersion.Minor & UiStrings.VersionSeparator() & LastVersionLaunchedVersion.Build & UiStrings.VersionSeparator() & LastVersionLaunchedVersion.Revision)
@@ -144,7 +143,7 @@ Partial Public Class MainForm
         ' numeric, for example when it is empty.
         If IsNumeric(Replace(CurrentVersion, UiStrings.VersionSeparator(), UiStrings.EmptyValue(), 1, -1, CompareMethod.Binary)) Then
             If CInt(Replace(CurrentVersion, UiStrings.VersionSeparator(), UiStrings.EmptyValue(), 1, -1, CompareMethod.Binary)) > (CInt(Replace(_currentTarget, UiStrings.VersionSeparator(), UiStrings.EmptyValue(), 1, -1, CompareMethod.Binary))) Then
-                Dim Form2 = New UpdateDialog
+                Dim Form2 = New UpdateForm
                 Form2.ShowDialog()
                 AppState.IsFreeTrialUsed()
             End If
@@ -157,14 +156,14 @@ Partial Public Class MainForm
 
         If HasFixedActivationsIssued = True Then
             'QLM Log report when activation key is pulled on this particular instance
-            AppState.ReportMessage(AppState.AppDirectory & UiStrings.ActivationLogFile(), False, UiStrings.LogLinePrefix() & CStr(Now) & " Current License Key: " & MaskKey(CurrentLicenseKey))
-            AppState.ReportMessage(AppState.AppDirectory & UiStrings.ActivationLogFile(), True, " Current License Key: " & MaskKey(CurrentLicenseKey))
-            AppState.ReportMessage(AppState.AppDirectory & UiStrings.ActivationLogFile(), True, " Current Activation Key: " & MaskKey(CurrentActivationKey))
+            AppState.WriteLog(AppState.AppDirectory & UiStrings.ActivationLogFile(), False, UiStrings.LogLinePrefix() & CStr(Now) & " Current License Key: " & MaskKey(CurrentLicenseKey))
+            AppState.WriteLog(AppState.AppDirectory & UiStrings.ActivationLogFile(), True, " Current License Key: " & MaskKey(CurrentLicenseKey))
+            AppState.WriteLog(AppState.AppDirectory & UiStrings.ActivationLogFile(), True, " Current Activation Key: " & MaskKey(CurrentActivationKey))
 
         End If
 
         If HasFixedActivationsIssued = True Then
-            AppState.ReportMessage(AppState.AppDirectory & UiStrings.ActivationLogFile(), True, UiStrings.LogKeysRead())
+            AppState.WriteLog(AppState.AppDirectory & UiStrings.ActivationLogFile(), True, UiStrings.LogKeysRead())
         End If
 
         ' CheckActivationStatus returns False when the machine is not activated and passes its
@@ -173,7 +172,7 @@ Partial Public Class MainForm
         If AppState.License.CheckActivationStatus(System.Environment.MachineName, AttemptToActivate, ErrorMessage) = False Then
             Trace.TraceInformation("New Error Message: " & ErrorMessage)
             If HasFixedActivationsIssued = True Then
-                AppState.ReportMessage(AppState.AppDirectory & UiStrings.ActivationLogFile(), True, " Trait: " & ErrorMessage)
+                AppState.WriteLog(AppState.AppDirectory & UiStrings.ActivationLogFile(), True, " Trait: " & ErrorMessage)
             End If
 
             _dataFolder = ErrorMessage
@@ -192,7 +191,7 @@ Partial Public Class MainForm
             Trace.TraceInformation("Altered Error Message==1: " & ErrorMessage)
 
             If HasFixedActivationsIssued = True Then
-                AppState.ReportMessage(AppState.AppDirectory & UiStrings.ActivationLogFile(), True, " Trait2: " & ErrorMessage)
+                AppState.WriteLog(AppState.AppDirectory & UiStrings.ActivationLogFile(), True, " Trait2: " & ErrorMessage)
 
             End If
 
@@ -204,7 +203,7 @@ Partial Public Class MainForm
 
         Else
             If HasFixedActivationsIssued = True Then
-                AppState.ReportMessage(AppState.AppDirectory & UiStrings.ActivationLogFile(), True, " Fix Failure: ")
+                AppState.WriteLog(AppState.AppDirectory & UiStrings.ActivationLogFile(), True, " Fix Failure: ")
 
             End If
 
@@ -238,7 +237,7 @@ Partial Public Class MainForm
         If AppState.License.IsEvaluation = True And LicenseFormsAllowed = False Then
             Trace.TraceInformation("Check License")
             If HasFixedActivationsIssued = True Then
-                AppState.ReportMessage(AppState.AppDirectory & UiStrings.ActivationLogFile(), True, " Valid License!")
+                AppState.WriteLog(AppState.AppDirectory & UiStrings.ActivationLogFile(), True, " Valid License!")
 
             End If
             AppState.LicenseOver = UiStrings.TrialStatus()
@@ -266,8 +265,8 @@ Partial Public Class MainForm
                 Trace.TraceInformation("Get User Name: " & UserNumbers)
 
                 If HasFixedActivationsIssued = True Then
-                    AppState.ReportMessage(AppState.AppDirectory & UiStrings.ActivationLogFile(), True, " Activation Variable: " & UserDataMessage)
-                    AppState.ReportMessage(AppState.AppDirectory & UiStrings.ActivationLogFile(), True, " Get UserName: " & UserNumbers)
+                    AppState.WriteLog(AppState.AppDirectory & UiStrings.ActivationLogFile(), True, " Activation Variable: " & UserDataMessage)
+                    AppState.WriteLog(AppState.AppDirectory & UiStrings.ActivationLogFile(), True, " Get UserName: " & UserNumbers)
 
                 End If
 
@@ -276,8 +275,8 @@ Partial Public Class MainForm
                     AppState.LicenseOver = UiStrings.TrialStatus()
                     Exit While
                 Else
-                    AppState.LicenseOver = CStr(AppState.ExtractFromXML(UserNumbers, "<Last>", "</Last>", False))
-                    AppState.TrialOverLicense = CStr(AppState.ExtractFromXML(UserNumbers, "<TotalActivations>", "</TotalActivations>", False))
+                    AppState.LicenseOver = CStr(AppState.GetBetween(UserNumbers, "<Last>", "</Last>", False))
+                    AppState.TrialOverLicense = CStr(AppState.GetBetween(UserNumbers, "<TotalActivations>", "</TotalActivations>", False))
 
                     If AppState.LicenseOver.Contains("Yes") And AppState.TrialOverLicense = UiStrings.EmptyValue() Then
                         Dim Form2 As AccountRegistrationForm = New AccountRegistrationForm()
@@ -298,7 +297,7 @@ Partial Public Class MainForm
             ' Any failure while querying or parsing the user data leaves the licence marked "ERROR
             ' SYSTEM" and not paid, so start-up continues instead of stopping.
             Trace.TraceInformation("Error Updating License: " & ex.Message)
-            AppState.ReportMessage(AppState.AppDirectory & UiStrings.ActivationLogFile(), True, UiStrings.LicenseUpdateError())
+            AppState.WriteLog(AppState.AppDirectory & UiStrings.ActivationLogFile(), True, UiStrings.LicenseUpdateError())
             AppState.LicenseOver = "ERROR SYSTEM"
             AppState.PaidOrSerialKey = False
 
@@ -568,7 +567,7 @@ Partial Public Class MainForm
 
             ' The activation key is the text between the start tag and "</ActivationKey>" in the
             ' reply, and StoreKeys saves it with the licence key that was used.
-            ActivationKey = CStr(AppState.ExtractFromXML(remark, UiStrings.ActivationKeyStartTag(), "</ActivationKey>", False))
+            ActivationKey = CStr(AppState.GetBetween(remark, UiStrings.ActivationKeyStartTag(), "</ActivationKey>", False))
             AppState.License.QlmLicenseObject.StoreKeys(LicenseKey, ActivationKey)
             _licenseWizard.Close()
             Exit Sub
@@ -588,7 +587,7 @@ Partial Public Class MainForm
             If remark.Contains(UiStrings.ActivationKeyStartTag()) Then
                 Trace.TraceInformation("We Have a SUCCESS!!!")
 
-                ActivationKey = CStr(AppState.ExtractFromXML(remark, UiStrings.ActivationKeyStartTag(), "</ActivationKey>", False))
+                ActivationKey = CStr(AppState.GetBetween(remark, UiStrings.ActivationKeyStartTag(), "</ActivationKey>", False))
                 AppState.License.QlmLicenseObject.StoreKeys(LicenseKey, ActivationKey)
                 _licenseWizard.Close()
             End If
@@ -643,49 +642,49 @@ Partial Public Class MainForm
     Private Sub CheckRegistryAccess()
 
         Try
-            AppState.TotalShutdowns = 31
+            AppState.StartupStage = 31
             Trace.TraceInformation("Checking Registry Temp Locked")
 
             ' Opening with writable set to True is what makes this a write-access test; without
             ' that permission the call throws instead of returning Nothing.
             Dim currentUserKey As RegistryKey = Registry.CurrentUser.OpenSubKey("SOFTWARE\Microsoft\Windows\Shell\BagMRU", True)
 
-            AppState.TotalShutdowns = 32
+            AppState.StartupStage = 32
 
             Trace.TraceInformation("RXmn60aR2if")
             If currentUserKey Is Nothing Then
-                AppState.TotalShutdowns = 33
+                AppState.StartupStage = 33
 
                 Trace.TraceInformation(UiStrings.RegistryUserKeyMissing())
             Else
-                AppState.TotalShutdowns = 34
+                AppState.StartupStage = 34
                 Trace.TraceInformation(UiStrings.RegistryUserKeyFound())
 
             End If
 
-            AppState.TotalShutdowns = 35
+            AppState.StartupStage = 35
             Trace.TraceInformation(UiStrings.RegistryMachineKeyCheck())
 
             Dim localMachineKey As RegistryKey = Registry.LocalMachine.OpenSubKey(UiStrings.MachineRegistryPath(), True)
 
-            AppState.TotalShutdowns = 36
+            AppState.StartupStage = 36
             Trace.TraceInformation(UiStrings.RegistryMachineKeyOpened())
 
             If localMachineKey Is Nothing Then
-                AppState.TotalShutdowns = 37
+                AppState.StartupStage = 37
                 Trace.TraceInformation(UiStrings.RegistryMachineKeyMissing())
             Else
-                AppState.TotalShutdowns = 38
+                AppState.StartupStage = 38
                 Trace.TraceInformation(UiStrings.RegistryMachineKeyFound())
 
             End If
 
-            AppState.TotalShutdowns = 39
+            AppState.StartupStage = 39
             Trace.TraceInformation(UiStrings.RegistryCheckDone())
 
         Catch ex As Exception
 
-            AppState.TotalShutdowns = 399
+            AppState.StartupStage = 399
             Trace.TraceInformation("RX3n56b0: " & ex.Message)
         End Try
 
@@ -744,7 +743,7 @@ Partial Public Class MainForm
             Trace.TraceInformation("Current Version: " & _currentTarget)
             Trace.TraceInformation("Release Version: " & Revision)
 
-            NewVersion = AppState.ExtractFromXML(Revision, "<Build>", "</Build>", False).ToString
+            NewVersion = AppState.GetBetween(Revision, "<Build>", "</Build>", False).ToString
 
             _currentTarget = Replace(_currentTarget, UiStrings.VersionSeparator(), UiStrings.EmptyValue(), 1, -1, CompareMethod.Binary)
             NewVersion = Replace(NewVersion, UiStrings.VersionSeparator(), UiStrings.EmptyValue(), 1, -1, CompareMethod.Binary)

@@ -26,7 +26,8 @@ Partial Public Class MainForm
             If MsgBox(UiStrings.UpdatePromptText(), MsgBoxStyle.OkCancel, UiStrings.UpdatePromptTitle()) = MsgBoxResult.Cancel Then
                 End
             Else
-                ShowOptionsDialog(False, False, UiStrings.EmptyText(), UiStrings.EmptyText(), UiStrings.EmptyText())
+                Dim frmUpdate As New UpdateForm
+                frmUpdate.ShowDialog()
             End If
         Else
             blnReturn = False
@@ -254,7 +255,7 @@ Partial Public Class MainForm
         ' tmrLogin stays enabled for the whole loop and is disabled only at the normal exit below;
         ' the early Return on a cancelled reconnect leaves it enabled.
         tmrLogin.Enabled = True
-        AppState.WriteLog(AppState.DataFolder & UiStrings.SessionLogFileName(), True, UiStrings.LoginDialogOpeningLog())
+        AppState.WriteLog(AppState.AppDirectory & UiStrings.SessionLogFileName(), True, UiStrings.LoginDialogOpeningLog())
         While blnLoginComplete = False
             AppState.StartupStage = 92
             ' The account is cleared before each dialog, so after ShowDialog it holds only what
@@ -265,11 +266,11 @@ Partial Public Class MainForm
             Trace.TraceInformation(UiStrings.LoginDialogClosedTrace() & AppState.CurrentAccount)
             AppState.StartupStage = 93
             AppState.StatusText = UiStrings.InitializingBrowsersStatus()
-            AppState.WriteLog(AppState.DataFolder & UiStrings.SessionLogFileName(), True, UiStrings.InitializingBrowsersLog())
+            AppState.WriteLog(AppState.AppDirectory & UiStrings.SessionLogFileName(), True, UiStrings.InitializingBrowsersLog())
             ' Browsers are initialized even when the dialog was cancelled, because this call comes
             ' before the Cancelled check.
             InitializeBrowsers(reconnect)
-            AppState.WriteLog(AppState.DataFolder & UiStrings.SessionLogFileName(), True, UiStrings.BrowsersInitializedLog())
+            AppState.WriteLog(AppState.AppDirectory & UiStrings.SessionLogFileName(), True, UiStrings.BrowsersInitializedLog())
             If Not frmLogin.Cancelled Then
                 ' On a reconnect the panel is still visible from the earlier session setup, so
                 ' this branch shows the failure message and exits the application.
@@ -283,9 +284,9 @@ Partial Public Class MainForm
                 lblSettingsHeader.Text = UiStrings.EmptyText()
                 Dim versionLocal As New Version(Application.ProductVersion)
                 ' The title is built from the same four version parts as CheckForUpdate, then an
-                ' edition word chosen by IIf from AppState.IsLicensed, and the account name is
+                ' edition word chosen by IIf from AppState.PaidOrSerialKey, and the account name is
                 ' appended on the next line.
-                Text = UiStrings.TitlePrefix() & versionLocal.Major & UiStrings.VersionSeparator() & versionLocal.Minor & UiStrings.VersionSeparator() & versionLocal.Build & UiStrings.VersionSeparator() & versionLocal.Revision & UiStrings.TitleEditionSeparator() & IIf(AppState.IsLicensed, UiStrings.LicensedEditionText(), UiStrings.TrialEditionText())
+                Text = UiStrings.TitlePrefix() & versionLocal.Major & UiStrings.VersionSeparator() & versionLocal.Minor & UiStrings.VersionSeparator() & versionLocal.Build & UiStrings.VersionSeparator() & versionLocal.Revision & UiStrings.TitleEditionSeparator() & IIf(AppState.PaidOrSerialKey, UiStrings.LicensedEditionText(), UiStrings.TrialEditionText())
                 Text = Text & UiStrings.TitleAccountPrefix() & AppState.CurrentAccount & UiStrings.TitleAccountSuffix()
                 AppState.StartupStage = 100
                 AppState.StartupStage = 101
@@ -326,6 +327,55 @@ Partial Public Class MainForm
         End While
         tmrLogin.Enabled = False
     End Sub
+
+    ''' <summary>
+    ''' Signs the account in through the main view: the login form gets the account's e-mail and
+    ''' saved password and is submitted, then the dashboard must load within 60 seconds. On success
+    ''' the blog name and form key are read from the dashboard and its stats parsed. It always
+    ''' clears _dialogConfirmed, so a failed sign-in goes back to the login dialog.
+    ''' </summary>
+    Private Function RunBrowserFlow() As Boolean
+        _dialogConfirmed = False
+        Dim password As String
+        Using command As System.Data.SQLite.SQLiteCommand = DatabaseHelper.Connection.CreateCommand()
+            command.CommandText = "SELECT password FROM " & UiStrings.AccountDatabase() & " WHERE username = @username"
+            command.Parameters.AddWithValue("@username", DatabaseHelper.EscapeText(AppState.CurrentAccount))
+            password = DatabaseHelper.UnescapeText(Convert.ToString(command.ExecuteScalar()))
+        End Using
+
+        _mainBrowser.LoadUrl(UiStrings.bfm & UiStrings.bfu()).WaitOne()
+        If Not _mainBrowser.Url.Contains(UiStrings.bft()) Then
+            Try
+                _mainBrowser.EvalScript("document.getElementById('signup_email').value = " & System.Web.HttpUtility.JavaScriptStringEncode(AppState.CurrentAccount, True), False)
+                _mainBrowser.EvalScript("document.getElementById('signup_password').value = " & System.Web.HttpUtility.JavaScriptStringEncode(password, True), False)
+                _mainBrowser.EvalScript("document.getElementById('signup_forms_submit').click()", False)
+            Catch ex As Exception
+                Trace.TraceInformation("Login form: " & ex.Message)
+            End Try
+            Dim started As DateTime = Now()
+            While Not _mainBrowser.Url.Contains(UiStrings.bft()) And AppState.GetTimeTaken(started) < 60
+                Application.DoEvents()
+                Threading.Thread.Sleep(10)
+            End While
+            WaitWhileLoading()
+        End If
+        If Not _mainBrowser.Url.Contains(UiStrings.bft()) Then
+            MsgBox(UiStrings.NotLoggedInStatus())
+            Return False
+        End If
+
+        _lastStatus = If(CStr(_mainBrowser.EvalScript(UiStrings.bnx, False)), UiStrings.EmptyText())
+        Dim doc As New HtmlAgilityPack.HtmlDocument
+        doc.LoadHtml(_lastStatus)
+        Dim node As HtmlAgilityPack.HtmlNode = doc.DocumentNode.SelectSingleNode("//meta[@id='tumblr_form_key']")
+        If node IsNot Nothing Then AppState.myFormKey = node.GetAttributeValue("content", UiStrings.EmptyText())
+        node = doc.DocumentNode.SelectSingleNode("//a[@class='posts']")
+        If node IsNot Nothing Then AppState.CurrentBlog = node.GetAttributeValue("data-blog", UiStrings.EmptyText())
+        ParseBlogStats()
+        AppState.aiu = AppState.CurrentAccount
+        _isLoggedIn = True
+        Return True
+    End Function
 
     ''' <summary>
     ''' Reads the post, following, likes and followers counts from the HTML in _lastStatus. It
@@ -397,7 +447,7 @@ Partial Public Class MainForm
                 _failedCount = CInt(followers)
             End If
             Trace.TraceInformation(UiStrings.BlogStatsCollectedTrace())
-            AppState.WriteLog(AppState.DataFolder & UiStrings.SessionLogFileName(), True, UiStrings.BlogStatsCollectedLog())
+            AppState.WriteLog(AppState.AppDirectory & UiStrings.SessionLogFileName(), True, UiStrings.BlogStatsCollectedLog())
         End If
         ' Drops the reference to the parsed document as soon as the counts have been read.
         doc = Nothing

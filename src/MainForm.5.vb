@@ -327,7 +327,7 @@ Partial Public Class MainForm
         ' Mimic resize to enabled features only.
 
         ' set top of header 2 to bottom of nnavigationpane1 less its minimum client height
-        If AppState.LicenseProvider.QlmLicenseObject.IsFeatureEnabledEx(0, 1) Then
+        If AppState.License.QlmLicenseObject.IsFeatureEnabledEx(0, 1) Then
             ' With the licence feature enabled, header 2 sits at the pane's bottom edge minus its
             ' minimum client height. For example, Top 100, Height 400 and MinClientSize.Height 150
             ' give 350.

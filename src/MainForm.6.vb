@@ -9,7 +9,6 @@ Imports Resources
 Partial Public Class MainForm
     Inherits Form
 
-    Private Declare Function PostMessageA Lib "user32" (ByVal hwnd As IntPtr, ByVal wMsg As Integer, ByVal wParam As IntPtr, ByVal lParam As IntPtr) As Integer
 
     Private Sub ShuffleList(ByRef alTarget As ArrayList)
 
@@ -284,7 +283,7 @@ Partial Public Class MainForm
             .LoadUrl(UiStrings.bgj()).WaitOne()
             .LoadUrl(UiStrings.byp() & HttpUtility.UrlEncode(Replace(strTagClickingOn, UiStrings.bvo(), UiStrings.ata(), 1, -1, CompareMethod.Binary)) & UiStrings.byq()).WaitOne()
 
-            AppState.SetTaskBarElapsed(1)
+            AppState.Delay(1)
 
             Trace.TraceInformation(UiStrings.byr())
             Dim iSoFar As Integer
@@ -369,7 +368,7 @@ Partial Public Class MainForm
                             Thread.Sleep(100)
                         End While
 
-                        AppState.SetTaskBarElapsed(3)
+                        AppState.Delay(3)
 
                         Exit While
 
@@ -427,7 +426,7 @@ Partial Public Class MainForm
 
                             Application.DoEvents()
                             Thread.Sleep(10)
-                            AppState.SetTaskBarElapsed(1)
+                            AppState.Delay(1)
                             strHtml.LoadHtml(.EvalScript(UiStrings.bnx(), False))
 
                             Application.DoEvents()
@@ -456,7 +455,7 @@ Partial Public Class MainForm
 
                             Application.DoEvents()
                             Thread.Sleep(10)
-                            AppState.SetTaskBarElapsed(1)
+                            AppState.Delay(1)
                             strHtml.LoadHtml(.EvalScript(UiStrings.bnx(), False))
                             Application.DoEvents()
 
@@ -475,7 +474,7 @@ Partial Public Class MainForm
 
                     Trace.TraceInformation(UiStrings.bkr() & e.Message)
 
-                    AppState.SetTaskBarElapsed(2)
+                    AppState.Delay(2)
 
                     ' Continue While restarts the outer pass without reaching the scrolling step
                     ' below.
@@ -683,7 +682,7 @@ Partial Public Class MainForm
 
                         If IsNumeric(strPauseSeconds) And strPauseSeconds <> UiStrings.blk() Then
                             ' The pause applies only to numeric text that differs from blk.
-                            AppState.SetTaskBarElapsed(strPauseSeconds)
+                            AppState.Delay(strPauseSeconds)
                         End If
 
                         bLimitReached = False
@@ -772,6 +771,39 @@ Partial Public Class MainForm
 
 
 #End Region
+
+    ''' <summary>
+    ''' Reports whether the main view's page HTML contains text; matchCase picks an exact-case
+    ''' comparison. A page that can't be read counts as not containing it.
+    ''' </summary>
+    Private Function PageContainsText(ByVal text As String, ByVal matchCase As Boolean) As Boolean
+        Dim html As String
+        Try
+            html = CStr(_mainBrowser.EvalScript(UiStrings.bnx, False))
+        Catch
+            Return False
+        End Try
+        If html Is Nothing Then Return False
+        Return html.IndexOf(text, If(matchCase, StringComparison.Ordinal, StringComparison.OrdinalIgnoreCase)) >= 0
+    End Function
+
+    ' Waits up to 60 seconds for the main view's page to contain text.
+    Private Sub WaitForPage(ByVal text As String, ByVal matchCase As Boolean)
+        Dim started As DateTime = Now()
+        While Not PageContainsText(text, matchCase) And AppState.GetTimeTaken(started) < 60
+            Application.DoEvents()
+            Thread.Sleep(10)
+        End While
+    End Sub
+
+    ' Waits up to 60 seconds while the main view is loading.
+    Private Sub WaitWhileLoading()
+        Dim started As DateTime = Now()
+        While _mainBrowser.IsLoading And AppState.GetTimeTaken(started) < 60
+            Application.DoEvents()
+            Thread.Sleep(10)
+        End While
+    End Sub
 
 
     Private Sub CancelBackgroundWork()

@@ -4,6 +4,60 @@ Partial Public Class MainForm
     Inherits System.Windows.Forms.Form
 
     ''' <summary>
+    ''' Gathers up to limit entries into items, page by page in the main view, from the page that
+    ''' source and target name. ScrapeEntries parses each page in gatherMode and gives the next
+    ''' page; stopAtLast stops at the entry saved in LastBlogPostID. The result then goes through
+    ''' FilterList with mode and startAfter.
+    ''' </summary>
+    Private Sub GatherItems(ByVal mode As String, ByVal stopAtLast As Boolean, ByRef items As ArrayList, ByVal source As String, ByVal gatherMode As String, ByVal target As String, ByVal limit As Integer, ByVal startAfter As String)
+        Dim counter As Integer
+        Dim countBefore As Integer
+        Dim nextUrl As String
+        Dim url As String
+        Dim baseUrl As String = target
+
+        ' The post type entries are keyed by is the job type named in mode.
+        Dim postType As String = mode
+        For Each kind As String In New String() {Resources.UiStrings.buz, Resources.UiStrings.buy, Resources.UiStrings.bva, Resources.UiStrings.bvb}
+            If mode.Contains(kind) Then postType = kind
+        Next
+
+        ' Follower and following lists hold users, whatever the caller's gather mode.
+        If source = Resources.UiStrings.bvm Or source = Resources.UiStrings.bvl Then gatherMode = Resources.UiStrings.cbe
+
+        If target.StartsWith(Resources.UiStrings.bab) Then
+            url = target
+        ElseIf source = Resources.UiStrings.buu Or source.StartsWith(Resources.UiStrings.buj) Then
+            url = Resources.UiStrings.byp() & HttpUtility.UrlEncode(target) & Resources.UiStrings.byq()
+        ElseIf source = Resources.UiStrings.buk Then
+            url = Resources.UiStrings.cdj & Resources.UiStrings.cdi & HttpUtility.UrlEncode(target)
+        ElseIf source = Resources.UiStrings.bul Then
+            baseUrl = Resources.UiStrings.brs & target & ".tumblr.com"
+            url = baseUrl
+        ElseIf source = Resources.UiStrings.bvl Then
+            url = Resources.UiStrings.bfm & "/blog/" & target & "/followers"
+        ElseIf source = Resources.UiStrings.bvm Then
+            url = Resources.UiStrings.bfm & "/following"
+        Else
+            url = Resources.UiStrings.bfm & Resources.UiStrings.bft()
+        End If
+
+        ' Stops at the limit, at the last page, or at a page that adds nothing new.
+        Do
+            Trace.TraceInformation("Gather page: " & url)
+            _mainBrowser.LoadUrl(url).WaitOne()
+            _lastStatus = If(CStr(_mainBrowser.EvalScript(Resources.UiStrings.bnx, False)), Resources.UiStrings.ata)
+            countBefore = items.Count
+            _captchaText = Resources.UiStrings.ata
+            nextUrl = ScrapeEntries(gatherMode, source, False, items, stopAtLast, baseUrl, counter, limit, 1, postType)
+            If items.Count >= limit Or items.Count = countBefore Or nextUrl = Resources.UiStrings.ata Or nextUrl = url Then Exit Do
+            url = nextUrl
+        Loop
+
+        FilterList(items, mode, limit, startAfter)
+    End Sub
+
+    ''' <summary>
     ''' Collects candidate entries from one page into items and returns the next-page value kept in
     ''' _captchaText. Mode picks the branch family, source picks the page layout, and
     ''' _hasSecondaryPage picks between two layouts. items is ByRef and is never cleared here, so
@@ -192,10 +246,10 @@ Partial Public Class MainForm
                             ' so UI events can run between nodes.
                             System.Windows.Forms.Application.DoEvents()
                             Try
-                                ' Any failure while reading or reshaping the attribute through ajg
+                                ' Any failure while reading or reshaping the attribute through GetBetween
                                 ' skips only this node.
                                 sNewFeed = node.GetAttributeValue(Resources.UiStrings.bzq, Resources.UiStrings.ata)
-                                sNewFeed = CStr(AppState.ajg(sNewFeed, Resources.UiStrings.cat, Resources.UiStrings.bha, False))
+                                sNewFeed = CStr(AppState.GetBetween(sNewFeed, Resources.UiStrings.cat, Resources.UiStrings.bha, False))
                             Catch
                                 Continue For
                             End Try
@@ -218,17 +272,17 @@ Partial Public Class MainForm
                     Trace.TraceInformation(Resources.UiStrings.cbs & AppState.ajg(_lastStatus, Resources.UiStrings.cbt))
 
                     For loopvar As Integer = 0 To AppState.ajg(_lastStatus, Resources.UiStrings.cbt)
-                        ' Each pass asks ajg for a fragment of the current _lastStatus. That
+                        ' Each pass asks GetBetween for a fragment of the current _lastStatus. That
                         ' fragment is removed below, which changes what the next pass gets back.
-                        sNewFeed = CStr(AppState.ajg(_lastStatus, Resources.UiStrings.cbt, Resources.UiStrings.awb, True))
+                        sNewFeed = CStr(AppState.GetBetween(_lastStatus, Resources.UiStrings.cbt, Resources.UiStrings.awb, True))
                         Trace.TraceInformation(Resources.UiStrings.cbu & sNewFeed)
                         If sNewFeed.Contains(Resources.UiStrings.bfe) Then
                             ' Removing the matched fragment from _lastStatus changes the cached
                             ' page for later passes. It also changes the page for the next-page
                             ' step below, which reads _lastStatus again.
                             _lastStatus = Replace(_lastStatus, sNewFeed, Resources.UiStrings.ata)
-                            sNewFeed = CStr(AppState.ajg(sNewFeed, Resources.UiStrings.bfe, Resources.UiStrings.awb, False))
-                            ' The fragment is narrowed with ajg, and cbv is stripped before the
+                            sNewFeed = CStr(AppState.GetBetween(sNewFeed, Resources.UiStrings.bfe, Resources.UiStrings.awb, False))
+                            ' The fragment is narrowed with GetBetween, and cbv is stripped before the
                             ' duplicate check.
                             sNewFeed = Replace(sNewFeed, Resources.UiStrings.cbv, Resources.UiStrings.ata)
                             If items.Contains(sNewFeed) = False And sNewFeed.Contains(Resources.UiStrings.bbp) = False Then
@@ -569,9 +623,9 @@ Partial Public Class MainForm
                             sNewFeedTerminator = node.GetAttributeValue(Resources.UiStrings.bzq, Resources.UiStrings.ata)
 
                             If sNewFeedTerminator.StartsWith(Resources.UiStrings.cdc) Then
-                                ' Addresses starting with cdc are narrowed through ajg with bab
+                                ' Addresses starting with cdc are narrowed through GetBetween with bab
                                 ' and axu, and any trailing apostrophes are removed.
-                                sNewFeedTerminator = AppState.ajg(sNewFeedTerminator, Resources.UiStrings.bab, Resources.UiStrings.axu, True).ToString.TrimEnd(New Char() {"'"c})
+                                sNewFeedTerminator = AppState.GetBetween(sNewFeedTerminator, Resources.UiStrings.bab, Resources.UiStrings.axu, True).ToString.TrimEnd(New Char() {"'"c})
                             End If
 
                             sNewFeed = ExtractCount(sNewFeedTerminator)
@@ -652,7 +706,7 @@ Partial Public Class MainForm
                     ' in this call are no longer in it.
                     If _lastStatus.Contains(Resources.UiStrings.cdh) Then
                         ' get last video link from video page here
-                        _captchaText = CStr(AppState.ajg(_lastStatus, Resources.UiStrings.cdi, Resources.UiStrings.awb, True))
+                        _captchaText = CStr(AppState.GetBetween(_lastStatus, Resources.UiStrings.cdi, Resources.UiStrings.awb, True))
                         ' The value is cut just before cbv. If cbv is absent, IndexOf gives -1 and
                         ' Mid throws into the outer Catch.
                         _captchaText = Mid(_captchaText, 1, _captchaText.IndexOf(Resources.UiStrings.cbv))

@@ -18,7 +18,6 @@ Imports System.Web
 Partial Public Class MainForm
     Inherits Form
 
-    Private Declare Function PostMessageA Lib "user32" Alias "PostMessageA" (ByVal hWnd As IntPtr, ByVal msg As Integer, ByVal wParam As IntPtr, ByVal lParam As IntPtr) As Integer
 
 
     Private Sub StartFollowing(ByVal resumeFromList As Boolean, ByVal previousIds As ArrayList)
@@ -49,7 +48,7 @@ Partial Public Class MainForm
         End If
 
         If resumeFromList = False Then
-            LinkPanelToButton(pnlAutoFollow, btnStartFollowing)
+            SetCurrentPage(pnlAutoFollow, btnStartFollowing)
             FollowTarget = CInt(txtFollowSendAmount.Text)
         Else
             FollowTarget = previousIds.Count
@@ -149,7 +148,7 @@ Partial Public Class MainForm
             _secondaryBrowser.LoadUrl("about:home").WaitOne()
             _secondaryBrowser.LoadUrl("http://www.tumblr.com/dashboard/iframe?url=%2Fsvc%2Fpost%2Ftinyfollow&post_id=" + f &
                                                        "&can_reblog=1&in_reply_to=&state=all&action=follow&t_url=%2Fsvc%2Fpost%2Ftinyfollow" + f).WaitOne()
-            AppState.WaitSeconds(1)
+            AppState.Delay(1)
             Dim aiiTime As Date = Now
             Dim follow As String
 
@@ -180,10 +179,10 @@ Partial Public Class MainForm
 
 
                 If follow = "" Then
-                    AppState.WaitSeconds(1)
+                    AppState.Delay(1)
                 End If
 
-                If AppState.SecondsSince(aiiTime) >= 10 Then
+                If AppState.GetTimeTaken(aiiTime) >= 10 Then
 
                     Trace.TraceInformation("10 seconds")
                     Trace.TraceInformation(_secondaryBrowser.Url)
@@ -196,7 +195,7 @@ Partial Public Class MainForm
 
             Loop While follow = "" And Not AppState.StopRequested
 
-            AppState.WaitSeconds(1)
+            AppState.Delay(1)
 
 
             _secondaryBrowser.LoadUrl("about:home")
@@ -320,7 +319,7 @@ FailedToGetID:
         End If
 
 
-        If AppState.StopRequested = False And AppSettingsModule.Settings.chkPlaySound = True And System.IO.File.Exists("sounds\done_follow.wav") Then MyServices.Computer.Audio.Play("sounds\done_follow.wav")
+        If AppState.StopRequested = False And AppSettingsModule.Settings.chkPlaySound = True And System.IO.File.Exists("sounds\done_follow.wav") Then My.Computer.Audio.Play("sounds\done_follow.wav")
 
     End Sub
     Private Function RequestPage(ByVal content As String) As String
@@ -381,14 +380,14 @@ FailedToGetID:
                 value = HttpUtility.HtmlDecode(ReadProfileValue("", "", " QueueButtonOrig", Chr(34), False))
 
 
-                value = AppState.ExtractBetween(value, "'>", Chr(34), False) & "   " & AppState.ExtractBetween(value, "data-form-state=" + Chr(34), Chr(34), False)
+                value = AppState.GetBetween(value, "'>", Chr(34), False) & "   " & AppState.GetBetween(value, "data-form-state=" + Chr(34), Chr(34), False)
 
 
             ElseIf InStr(1, _lastStatus, " Dropdown_Btn_Background", CompareMethod.Text) <> 0 Then
 
                 value = HttpUtility.HtmlDecode(ReadProfileValue("", "", " Dropdown_Btn_Background", Chr(34), True))
 
-                value = AppState.ExtractBetween(value, "value=" + Chr(34), Chr(34), False) & "   " & AppState.ExtractBetween(value, "data-form-state=" + Chr(34), Chr(34), False)
+                value = AppState.GetBetween(value, "value=" + Chr(34), Chr(34), False) & "   " & AppState.GetBetween(value, "data-form-state=" + Chr(34), Chr(34), False)
 
             Else
 
@@ -419,7 +418,7 @@ FailedToGetID:
 
 
 
-        Dim postID As String = AppState.ExtractBetween(url, "/post/", "", False)
+        Dim postID As String = AppState.GetBetween(url, "/post/", "", False)
         Dim postgibberish As String = Mid(url, url.IndexOf("/post") + 6)
 
         If Not IsNumeric(postgibberish) Then
@@ -546,6 +545,91 @@ FailedToGetID:
 
     End Sub
 
+    ''' <summary>
+    ''' Loads the dashboard in view and returns its following and followers counts as
+    ''' "following|followers". A count that can't be read is 0.
+    ''' </summary>
+    Private Function ReadResultFromView(ByVal view As WebView) As String
+        Dim doc As New HtmlDocument
+        Dim counts(1) As String
+        Dim paths() As String = {UiStrings.FollowingXPath(), UiStrings.FollowersXPath()}
+
+        view.LoadUrl(UiStrings.bfm & UiStrings.bft()).WaitOne()
+        doc.LoadHtml(If(CStr(view.EvalScript(UiStrings.bnx, False)), ""))
+        For i As Integer = 0 To 1
+            Dim node As HtmlNode = doc.DocumentNode.SelectSingleNode(paths(i))
+            If node IsNot Nothing Then counts(i) = System.Text.RegularExpressions.Regex.Replace(node.InnerText, "[^0-9]", "")
+            If counts(i) = "" Then counts(i) = "0"
+        Next
+        Return counts(0) & "|" & counts(1)
+    End Function
+
+    ''' <summary>
+    ''' Locks panel's options while its job runs; only button (the job's start/stop button) stays
+    ''' usable. EnablePanel(True, panel name) unlocks them.
+    ''' </summary>
+    Private Sub SetCurrentPage(ByVal panel As Panel, ByVal button As NButton)
+        For Each c As Control In panel.Controls
+            c.Enabled = c Is button OrElse c.Contains(button)
+        Next
+    End Sub
+
+    ''' <summary>
+    ''' Likes up to the like amount of posts gathered from the like source and target: each post
+    ''' page is loaded in the main view and its like button clicked, the post's blog is recorded in
+    ''' the likes table, then the interval is waited. A pause (StopRequested) ends the run.
+    ''' </summary>
+    Private Sub StartLiking()
+        Dim posts As New ArrayList
+        Dim liked As Integer = 0
+
+        txtLikeSendAmount.Text = Trim(txtLikeSendAmount.Text)
+        If txtLikeSendAmount.Text = "0" Or Len(txtLikeSendAmount.Text) > 8 Or Not IsNumeric(txtLikeSendAmount.Text) Then
+            txtLikeSendAmount.Text = 100
+        End If
+        Dim likeTarget As Integer = CInt(txtLikeSendAmount.Text)
+
+        AppState.StopRequested = False
+        NProgressBar1.Visible = True
+        NProgressBar1.Properties.Value = 0
+        NProgressBar1.Properties.Maximum = likeTarget
+        NProgressBar1.Properties.Text = "Getting posts to like"
+
+        GatherItems(UiStrings.buy, False, posts, cboLikeGatherFrom.SelectedItem.ToString(), UiStrings.GatherMode, txtLikeTarget.Text.Trim(), likeTarget, "")
+
+        For Each post As String In posts
+            If AppState.StopRequested Or liked >= likeTarget Then Exit For
+            NProgressBar1.Properties.Text = "Liking post " & (liked + 1) & "/" & likeTarget
+            Trace.TraceInformation(NProgressBar1.Properties.Text & ": " & post)
+
+            _mainBrowser.LoadUrl(post.Split("|"c)(0)).WaitOne()
+            Try
+                _mainBrowser.EvalScript("document.getElementById('like_button').click()", False)
+            Catch ex As Exception
+                Trace.TraceInformation("No like button: " & ex.Message)
+                Continue For
+            End Try
+
+            Using command As System.Data.SQLite.SQLiteCommand = DatabaseHelper.Connection.CreateCommand()
+                command.CommandText = "INSERT INTO " & UiStrings.byg() & " (" & UiStrings.bxy() & ") VALUES (@username)"
+                command.Parameters.AddWithValue("@username", LCase(post.Split("|"c)(post.Split("|"c).Length - 1)))
+                command.ExecuteNonQuery()
+            End Using
+
+            liked += 1
+            Try
+                NProgressBar1.Properties.Value = liked
+            Catch
+            End Try
+
+            If liked < likeTarget Then
+                RunCountdown(True, "Liked post [" & liked & "/" & likeTarget & "], waiting ", "", AppSettingsModule.Settings.txtInterval, AppSettingsModule.Settings.txtInterval2, NProgressBar1)
+            End If
+        Next
+
+        NProgressBar1.Properties.Text = If(AppState.StopRequested, "Stopped!", "Complete!")
+    End Sub
+
     Private Sub ToggleLiking(ByVal sender As Object, ByVal e As EventArgs) Handles btnStartLiking.Click
         If btnStartLiking.Text.StartsWith("&Start") Then
 
@@ -555,11 +639,11 @@ FailedToGetID:
 
             btnStartLiking.Text = "&Pause Liking"
             ApplyButtonPalette(btnStartLiking, False)
-            SetWorkingState(False, "checkForLikes")
+            EnablePanel(False, "checkForLikes")
             StartLiking()
 
-            If AppState.StopRequested = False And AppSettingsModule.Settings.chkPlaySound = True And System.IO.File.Exists("sounds\done_follow.wav") Then MyServices.Computer.Audio.Play("sounds\done_follow.wav")
-            SetWorkingState(True, "checkForLikes")
+            If AppState.StopRequested = False And AppSettingsModule.Settings.chkPlaySound = True And System.IO.File.Exists("sounds\done_follow.wav") Then My.Computer.Audio.Play("sounds\done_follow.wav")
+            EnablePanel(True, "checkForLikes")
             btnStartLiking.Text = "&Start Liking"
             ApplyButtonPalette(btnStartLiking, True)
 

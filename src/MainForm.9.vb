@@ -7,6 +7,34 @@ Imports Nevron.UI.WinForm.Controls
 Partial Public Class MainForm
     Inherits Form
 
+    Private Const BACKPAGE_PAGE As String = "findvalueoftext"
+    Private Const CLOUDFLARE_ERROR As String = "The request failed."
+    Private Const COL_ERROR As String = "Error"
+    Private Const COL_RESULT As String = "is_following"
+    Private Const COL_SUCCESS As String = "No"
+    Private Const HTTP_HEADER_ANSIPC As String = "X-AnsiPC"
+    Private Const JAVASCRIPT_AJAXFUNCTION_IMAGE As String = "document.getElementById('unfollow_status') ? document.getElementById('unfollow_status').textContent : 'ready: waiting for post or answer'"
+    Private Const LINK_HTTP As String = "http://www.tumblr.com/dashboard/iframe?url=%2Fsvc%2Fpost%2Ftinyfollow&post_id="
+    Private Const SQL_AND_SITE As String = "' AND is_following = '"
+    Private Const STOR_FOLLOW As String = "Follow"
+    Private Const STOR_FOLLOWED As String = "WHERE is_following = '"
+    Private Const ULTIMATE_POST_HEADER As String = "https://www.tumblr.com/svc/post/upload_photo"
+    Private Const WEBCLIENT_DOWNLOAD_FILE As String = "WebClientDownloadFile"
+    Private Const WEBCLIENT_POST_ARRAY As String = "WebClientPostArray"
+    Private Const btnStartButtonText As String = "stop"
+    Private Const eHTMLAGILITY As String = "HtmlAgility"
+    Private Const eREADY As String = "ready"
+    Private Const eURL_QUERY_CHECK As String = "UrlQueryCheck"
+    Private Const postWindowFunctionName As String = "data"
+    Private Const sBACKUP As String = "ErrorReport"
+    Private Const sBACKUP_EXT As String = ".glp"
+    Private Const sLog As String = "error.log"
+    Private Const sTUMBLENINJA_PREFIX As String = "errorreport"
+    Private Const sUNFOLLOW_ERROR As String = "unfollowed"
+    Private Const strDefaultUnfollowDays As String = "7"
+    Private Const strFollowingPageEnd As String = "%26action%3Dunfollow"
+    Private Const strFollowingPageStart As String = "&can_reblog=1&in_reply_to=&state=all&action=unfollow&t_url=%2Fsvc%2Fpost%2Ftinyfollow%3Fpost_id%3D"
+
 #Region "AutoUnfollow"
 
     ''' <summary>
@@ -75,7 +103,7 @@ Partial Public Class MainForm
 
             ' Returns directly rather than jumping to Cancel_Unfollow, so the progress bar keeps
             ' its "Starting..." text.
-            If blnStopAllButtonPressed Then Exit Sub
+            If AppState.StopRequested Then Exit Sub
 
             Trace.TraceInformation("strUnFollowCount = " & strUnFollowCount)
             intUnFollowCount = strUnFollowCount.Split("|")(0)
@@ -96,10 +124,10 @@ Partial Public Class MainForm
         ' Lets a pending stop click be processed before the storage read begins.
         Application.DoEvents()
 
-        If blnStopAllButtonPressed Then GoTo Cancel_Unfollow
+        If AppState.StopRequested Then GoTo Cancel_Unfollow
 
         'Get currently following from storage
-        arrUnfollowList = DatabaseHelper.SelectList(STOR_CURRENTLY_FOLLOWING, COL_USERNAME, STOR_FOLLOWED & CurrentSiteID & STOR_DELIM)
+        arrUnfollowList = DatabaseHelper.SelectList(UiStrings.bmb(), UiStrings.bxt(), STOR_FOLLOWED & AppState.YES & UiStrings.axu())
 
         Trace.TraceInformation("arrUnfollowList count = " & arrNonFollowersList.Count)
 
@@ -108,9 +136,9 @@ Partial Public Class MainForm
             arrNonFollowersList.Clear()
             ' Collects names from the LINK_NONFOLLOWERS_LIST page into arrNonFollowersList,
             ' passing 99999 as the item limit.
-            GatherItems(LINK_NONFOLLOWERS_LIST, False, arrNonFollowersList, strTumblrNonFollowersListStart, strTumblrNonFollowersListEnd, NULLSTRING, 99999, NULLSTRING)
+            GatherItems(UiStrings.bur(), False, arrNonFollowersList, UiStrings.FollowersSource(), UiStrings.cbe(), AppState.CurrentBlog, 99999, UiStrings.ata())
 
-            If blnStopAllButtonPressed Then Exit Sub
+            If AppState.StopRequested Then Exit Sub
 
             Trace.TraceInformation("arrNonFollowersList count = " & arrNonFollowersList.Count)
             Trace.TraceInformation("arrNonFollowersList count = " & arrNonFollowersList.Count)
@@ -130,15 +158,15 @@ Partial Public Class MainForm
 
         ' The flag is cleared so that FilterList and the checks after it start from a clean state.
         ' Any stop during gathering has already returned above.
-        blnStopAllButtonPressed = False
+        AppState.StopRequested = False
 
         Trace.TraceInformation("arrUnfollowList count = " & arrUnfollowList.Count)
         ' The list and the requested count go to FilterList together with UnfollowsGet. Only the
         ' stop flag is checked afterwards.
-        FilterList(arrUnfollowList, UnfollowsGet, intUnFollowCount, NULLSTRING)
+        FilterList(arrUnfollowList, UiStrings.bur(), intUnFollowCount, UiStrings.ata())
         Trace.TraceInformation("Done updating unfollow list")
 
-        If blnStopAllButtonPressed Then GoTo Cancel_Unfollow
+        If AppState.StopRequested Then GoTo Cancel_Unfollow
 
         If intUnFollowCount = 99999999 Then  'Unfollowing all
             intUnFollowCount = arrUnfollowList.Count
@@ -165,7 +193,7 @@ Partial Public Class MainForm
 
             For intIndex As Integer = 0 To arrUnfollowList.Count - 1
 
-                If blnStopAllButtonPressed Then
+                If AppState.StopRequested Then
                     Exit For
                 End If
 
@@ -186,10 +214,10 @@ unfollow_start:
                 Trace.TraceInformation(strCurrentUser & " - starting unfollow")
                 ' Loading a blank page first means the script below cannot read a result left over
                 ' from the previous user's page.
-                _secondaryBrowser.LoadUrl(LINK_BLANK).WaitOne()
+                _secondaryBrowser.LoadUrl(UiStrings.bgj()).WaitOne()
                 _secondaryBrowser.LoadUrl(LINK_HTTP + strCurrentUser + strFollowingPageStart + strCurrentUser + strFollowingPageEnd).WaitOne()
 
-                doRandomPause(1)
+                AppState.Delay(1)
 
                 startTime2 = Now
 
@@ -198,7 +226,7 @@ unfollow_start:
                 Do
 
                     'If pause/stop button was pressed
-                    If (blnStopAllButtonPressed) Then
+                    If (AppState.StopRequested) Then
                         ' A stop during the wait leaves the whole routine without reaching
                         ' Cancel_Unfollow. The progress bar keeps its current text.
                         Exit Sub
@@ -220,11 +248,11 @@ unfollow_start:
                             Trace.TraceInformation("Got 'ready' response with no post/ans message")
                             Exit Do
                         End If
-                        doRandomPause(1)
+                        AppState.Delay(1)
                     End If
 
                     'If > 15 seconds elapsed, start over for this user
-                    If timeElapsed(startTime2) > 15 Then
+                    If GetTimeTaken(startTime2) > 15 Then
                         Trace.TraceInformation("15 seconds elapsed with no 'ready' response.  Exiting wait loop.")
                         GoTo unfollow_start
                     End If
@@ -233,8 +261,8 @@ unfollow_start:
 
                 ' The loop also ends on any answer not starting with eREADY, so strResults here
                 ' holds either that answer or a clean ready answer.
-                doRandomPause(1)
-                _secondaryBrowser.LoadUrl(LINK_BLANK)
+                AppState.Delay(1)
+                _secondaryBrowser.LoadUrl(UiStrings.bgj())
 
                 ' Only an answer exactly equal to sUNFOLLOW_ERROR leaves _commentPosted False. Any
                 ' other answer, including a clean ready one, is recorded as an error below and not
@@ -245,15 +273,15 @@ unfollow_start:
                 End If
 
                 'If the stop all button has been pressed, get out and clean up
-                If blnStopAllButtonPressed Then Exit For
+                If AppState.StopRequested Then Exit For
 
-                If blnStopAllButtonPressed And _commentPosted Then
-                    blnStopAllButtonPressed = False
+                If AppState.StopRequested And _commentPosted Then
+                    AppState.StopRequested = False
                 End If
 
                 ' Success path: advance the count, update the all-time total kept as text in
                 ' Settings, and mark the user COL_SUCCESS in storage.
-                If Not blnStopAllButtonPressed And Not _commentPosted Then
+                If Not AppState.StopRequested And Not _commentPosted Then
                     lngCurrent += 1
                     ' The bar's maximum may be lower than the success count, so an out-of-range
                     ' value is ignored rather than stopping the session.
@@ -266,7 +294,7 @@ unfollow_start:
                     Settings.lngUnfollowsAllTime = CStr(CLng(Settings.lngUnfollowsAllTime) + 1)
                     Settings.Save()
                     'Add to storage for user
-                    DatabaseHelper.InsertDelimitedRecords(STOR_CURRENTLY_FOLLOWING, COL_RESULT, COL_SUCCESS, SQL_WHERE_USERNAME & Replace(strCurrentUser, "'", "''") & SQL_AND_SITE & CurrentSiteID & SQL_QUOTE, Nothing, Nothing)
+                    DatabaseHelper.InsertDelimitedRecords(UiStrings.bmb(), COL_RESULT, COL_SUCCESS, UiStrings.ExistingNameFilterStart() & Replace(strCurrentUser, "'", "''") & SQL_AND_SITE & AppState.YES & UiStrings.SqlQuote(), Nothing, Nothing)
 
                     ' No pause follows the last unfollow, since the loop ends immediately
                     ' afterwards.
@@ -291,10 +319,10 @@ unfollow_start:
                                                 NProgressBar1)
                         End If
                     End If
-                ElseIf Not blnStopAllButtonPressed And _commentPosted Then
+                ElseIf Not AppState.StopRequested And _commentPosted Then
                     ' A user not counted is still marked COL_ERROR in storage, so the stored
                     ' result reflects this attempt.
-                    DatabaseHelper.InsertDelimitedRecords(STOR_CURRENTLY_FOLLOWING, COL_RESULT, COL_ERROR, SQL_WHERE_USERNAME & Replace(strCurrentUser, "'", "''") & SQL_AND_SITE & CurrentSiteID & SQL_QUOTE, Nothing, Nothing)
+                    DatabaseHelper.InsertDelimitedRecords(UiStrings.bmb(), COL_RESULT, COL_ERROR, UiStrings.ExistingNameFilterStart() & Replace(strCurrentUser, "'", "''") & SQL_AND_SITE & AppState.YES & UiStrings.SqlQuote(), Nothing, Nothing)
                 End If
 
                 ' Ends the session once the target number of successes is reached, even if
@@ -311,7 +339,7 @@ unfollow_start:
 ' session was stopped.
 Cancel_Unfollow:
         NProgressBar1.Properties.Value = NProgressBar1.Properties.Maximum
-        If Not blnStopAllButtonPressed Then
+        If Not AppState.StopRequested Then
             NProgressBar1.Properties.Text = "Complete!"
         Else
             NProgressBar1.Properties.Text = "Stopped!"
@@ -342,7 +370,7 @@ Cancel_Unfollow:
     ''' neither counted nor marked in storage.
     ''' </summary>
     Private Sub OnStopClicked(ByVal sender As Object, ByVal e As EventArgs) Handles btnNavSkip.Click
-        blnStopAllButtonPressed = True
+        AppState.StopRequested = True
         _commentPosted = True
         Trace.TraceInformation("skip button pressed")
     End Sub
@@ -366,7 +394,7 @@ Cancel_Unfollow:
     Private Sub ShowBrowserDialog(ByVal strTabName As String)
 
         Dim blnImagesDisabled As Boolean
-        Dim blnProxyWasEnabled As Boolean = CBool(DatabaseHelper.SelectString(APP_DB, COL_PROXY_ENABLED, SQL_WHERE_USERNAME & CurrentModuleName & SQL_QUOTE, NULLSTRING))
+        Dim blnProxyWasEnabled As Boolean = CBool(DatabaseHelper.SelectString(UiStrings.AccountDatabase(), UiStrings.ProxyEnabledColumn(), UiStrings.AccountWhereUsername() & AppState.CurrentAccount & UiStrings.SqlQuote(), UiStrings.ata()))
 
         blnImagesDisabled = Settings.chkDisableBrowserImages
 
@@ -376,10 +404,10 @@ Cancel_Unfollow:
 
         ' A proxy enabled after the dialog is always reapplied from the stored host and port,
         ' changed or not. It is cleared only when it was on before and is off now.
-        If CBool(DatabaseHelper.SelectString(APP_DB, COL_PROXY_ENABLED, SQL_WHERE_USERNAME & CurrentModuleName & SQL_QUOTE, NULLSTRING)) Then
-            WebNavigator.SetProxy(DatabaseHelper.SelectString(APP_DB, COL_PROXY_HOST, SQL_WHERE_USERNAME & CurrentModuleName & SQL_QUOTE, NULLSTRING), CInt(DatabaseHelper.SelectString(APP_DB, COL_PROXY_PORT, SQL_WHERE_USERNAME & CurrentModuleName & SQL_QUOTE, NULLSTRING)), False, Nothing, Nothing)
-        ElseIf blnProxyWasEnabled And Not CBool(DatabaseHelper.SelectString(APP_DB, COL_PROXY_ENABLED, SQL_WHERE_USERNAME & CurrentModuleName & SQL_QUOTE, NULLSTRING)) Then
-            WebNavigator.ClearProxy()
+        If CBool(DatabaseHelper.SelectString(UiStrings.AccountDatabase(), UiStrings.ProxyEnabledColumn(), UiStrings.AccountWhereUsername() & AppState.CurrentAccount & UiStrings.SqlQuote(), UiStrings.ata())) Then
+            _activeProfile.SetProxy(DatabaseHelper.SelectString(UiStrings.AccountDatabase(), UiStrings.ProxyHostColumn(), UiStrings.AccountWhereUsername() & AppState.CurrentAccount & UiStrings.SqlQuote(), UiStrings.ata()), CInt(DatabaseHelper.SelectString(UiStrings.AccountDatabase(), UiStrings.ProxyPortColumn(), UiStrings.AccountWhereUsername() & AppState.CurrentAccount & UiStrings.SqlQuote(), UiStrings.ata())), False, Nothing, Nothing)
+        ElseIf blnProxyWasEnabled And Not CBool(DatabaseHelper.SelectString(UiStrings.AccountDatabase(), UiStrings.ProxyEnabledColumn(), UiStrings.AccountWhereUsername() & AppState.CurrentAccount & UiStrings.SqlQuote(), UiStrings.ata())) Then
+            _activeProfile.ClearProxy()
         End If
 
         Dim blnRestart As Boolean
@@ -484,14 +512,14 @@ Cancel_Unfollow:
             Threading.Thread.Sleep(10)
             ' The search runs while the elapsed count is a nonzero multiple of 3, so it repeats on
             ' each 10 ms pass within that unit rather than once.
-            If timeElapsed(dteStart) > 0 And timeElapsed(dteStart) Mod 3 = 0 Then
+            If GetTimeTaken(dteStart) > 0 And GetTimeTaken(dteStart) Mod 3 = 0 Then
                 currentWindowHWND = WindowFinder.FindWindowHandle("Browser.dll")
                 If Not currentWindowHWND = 0 Then
                     '16 = WM_CLOSE
                     PostMessageA(New IntPtr(currentWindowHWND), 16, IntPtr.Zero, IntPtr.Zero)
                     ' Closing the window also raises both flags, which ends any unfollow wait loop
                     ' in the same way as the skip button.
-                    blnStopAllButtonPressed = True
+                    AppState.StopRequested = True
                     _commentPosted = True
                 End If
             End If
@@ -552,10 +580,10 @@ Cancel_Unfollow:
                     ' A line must split into exactly two parts on ":", so "a:b:c" or a line
                     ' without a colon is skipped. It is also skipped when the SelectInteger lookup
                     ' for that name returns nonzero.
-                    If strParam.Length = 2 AndAlso DatabaseHelper.SelectInteger(APP_DB, COL_USERNAME, SQL_WHERE_USERNAME & Replace(strParam(0), "'", "''") & SQL_QUOTE) = 0 Then
+                    If strParam.Length = 2 AndAlso DatabaseHelper.SelectInteger(UiStrings.AccountDatabase(), UiStrings.AccountCountColumn(), UiStrings.AccountWhereUsername() & Replace(strParam(0), "'", "''") & UiStrings.SqlQuote()) = 0 Then
                         ' Both values have single quotes doubled before being placed between
                         ' SQL_QUOTE and SQL_VALUE_SEPARATOR in the insert.
-                        DatabaseHelper.ExecuteWithBlobs(APP_DB, SQL_INSERT_ACCOUNT, SQL_QUOTE & Replace(strParam(0), "'", "''") & SQL_VALUE_SEPARATOR & Replace(strParam(1), "'", "''") & SQL_VALUES_END, Nothing, Nothing, False)
+                        DatabaseHelper.ExecuteWithBlobs(UiStrings.AccountDatabase(), UiStrings.AccountInsertQuery(), UiStrings.SqlQuote() & Replace(strParam(0), "'", "''") & UiStrings.AccountInsertPasswordPart() & Replace(strParam(1), "'", "''") & UiStrings.AccountInsertEnd(), Nothing, Nothing, False)
                         counter = counter + 1
                     End If
                 End If
@@ -586,7 +614,7 @@ Cancel_Unfollow:
     ''' </summary>
     Private Sub OnWebWorkerDoWork(ByVal sender As Object, ByVal e As System.ComponentModel.DoWorkEventArgs) Handles bwGeneral.DoWork
 
-        If (e.Argument(0) = HTTP_WEBREQUEST) Then
+        If (e.Argument(0) = UiStrings.bfq()) Then
             Dim request As HttpWebRequest = CType(e.Argument(1), HttpWebRequest)
             Dim response As HttpWebResponse
 
@@ -604,26 +632,26 @@ Cancel_Unfollow:
 
             ' The HTTP_HEADER_ANSIPC header is stored only when _captchaText is empty, so the
             ' first value seen is kept until something else clears it.
-            If _captchaText = NULLSTRING Then
+            If _captchaText = UiStrings.ata() Then
                 Try
                     _captchaText = response.Headers.Get(HTTP_HEADER_ANSIPC)
                 Catch exAnsiPC As Exception
-                    _captchaText = NULLSTRING
+                    _captchaText = UiStrings.ata()
                 End Try
             End If
 
             _lastStatus = ReadStreamToEnd(response.GetResponseStream())
-        ElseIf e.Argument(0) = WEBCLIENT_PAGE Then
-            _lastStatus = WebNavigator.SendViaWebclient(CStr(e.Argument(1)), CStr(e.Argument(2)), True)
+        ElseIf e.Argument(0) = UiStrings.PostEndpoint() Then
+            _lastStatus = _activeProfile.SendRequest(CStr(e.Argument(1)), CStr(e.Argument(2)), True)
         ElseIf e.Argument(0) = BACKPAGE_PAGE Then
-            _lastStatus = WebNavigator.SendViaBackpage(CStr(e.Argument(1)))
+            _lastStatus = _activeProfile.GetPage(CStr(e.Argument(1)))
         ElseIf e.Argument(0) = eHTMLAGILITY Then
             Dim tPage As New HtmlAgilityPack.HtmlDocument
             Dim web As New HtmlAgilityPack.HtmlWeb
 
             ' When a stop is pending the page is not fetched and _pageDocument keeps its previous
             ' value. A failed load sets it to Nothing.
-            If Not blnStopAllButtonPressed Then
+            If Not AppState.StopRequested Then
                 Try
                     'Results = Load page with url
                     _pageDocument = web.Load(CStr(e.Argument(1)))
@@ -634,7 +662,7 @@ Cancel_Unfollow:
 
             web = Nothing
         ElseIf e.Argument(0) = eURL_QUERY_CHECK Then
-            _lastStatus = CheckUrlContents(CStr(e.Argument(1)), False)
+            _lastStatus = AppState.DownloadText(CStr(e.Argument(1)), False)
         ElseIf e.Argument(0) = WEBCLIENT_DOWNLOAD_FILE Then
             Trace.TraceInformation("strResults_BG = Download file")
             Dim wc As New WebClient
@@ -652,7 +680,7 @@ Cancel_Unfollow:
 
             Trace.TraceInformation("Done downloading file")
         ElseIf e.Argument(0) = WEBCLIENT_POST_ARRAY Then
-            _lastStatus = WebNavigator.PostArray(ULTIMATE_POST_HEADER, CStr(e.Argument(1)), postWindowFunctionName, postWindowName, CType(e.Argument(2), NameValueCollection))
+            _lastStatus = _activeProfile.UploadMultipart(ULTIMATE_POST_HEADER, CStr(e.Argument(1)), postWindowFunctionName, UiStrings.UploadMimeValue(), CType(e.Argument(2), NameValueCollection))
         End If
 
     End Sub
@@ -670,18 +698,18 @@ Cancel_Unfollow:
             Dim p As New Packager
             intFileCounter = 1
 
-            strFullErrorLogFilePathGibra = aGibraFolder & "\" & sBACKUP & "-" & strName & sBACKUP_EXT
+            AppState.g_sLastSentEmailFile = AppState.AppDirectory & "\" & sBACKUP & "-" & strName & sBACKUP_EXT
 
             ' If the base name is taken, "-2", then "-3" and so on are appended until a free file
             ' name is found.
-            Do While System.IO.File.Exists(strFullErrorLogFilePathGibra)
+            Do While System.IO.File.Exists(AppState.g_sLastSentEmailFile)
                 intFileCounter += 1
-                strFullErrorLogFilePathGibra = aGibraFolder & "\" & sBACKUP & "-" & strName & "-" & intFileCounter & sBACKUP_EXT
+                AppState.g_sLastSentEmailFile = AppState.AppDirectory & "\" & sBACKUP & "-" & strName & "-" & intFileCounter & sBACKUP_EXT
             Loop
 
-            p.SendToFile(SessionCriteria.ActiveSession, True, strFullErrorLogFilePathGibra)
+            p.SendToFile(SessionCriteria.ActiveSession, True, AppState.g_sLastSentEmailFile)
         Catch ex As Exception
-            WriteToLog(aGibraFolder & "\" & sLog, True, "Unable to create ERROR file: " & ex.Message.ToString)
+            WriteLog(AppState.AppDirectory & "\" & sLog, True, "Unable to create ERROR file: " & ex.Message.ToString)
 
         End Try
 
@@ -731,7 +759,7 @@ Cancel_Unfollow:
 
         ' Cleared first so that a job which never sets _lastStatus returns NULLSTRING rather than
         ' the previous request's result.
-        _lastStatus = NULLSTRING
+        _lastStatus = UiStrings.ata()
 
         bwGeneral.RunWorkerAsync(arrArguments)
 

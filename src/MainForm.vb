@@ -11,7 +11,6 @@ Imports EO.WebBrowser.DOM
 Partial Public Class MainForm
     Inherits System.Windows.Forms.Form
 
-    Private _currentTarget As String
     Private _commentPosted As Boolean
     Private _dialogConfirmed As Boolean
     Private _sessionState As WindowAutomation.WindowHandles
@@ -27,17 +26,14 @@ Partial Public Class MainForm
     Private _loadStatus As String
     Private _blogPostCount As Integer
     Private _failedCount As Integer
-    Private _isAvailable As Boolean
     Private _isCaptchaShown As Boolean
     Private _captchaText As String
-    Private _mainBrowser As WebView
     Private _secondaryBrowser As WebView
     Private _proxyAddress As String
     Public _cookies As EO.WebEngine.CookieCollection
     Private _dailyActionCount As Integer
     Private _lastUrl As String
     Private _isClosing As Boolean
-    Private _licenseWizard As QlmControls.QlmLicenseWizard
     Private _browserEngine As EO.WebEngine.Engine
     Private _isNavigating As Boolean
     Private _hasSecondaryPage As Boolean
@@ -57,7 +53,6 @@ Partial Public Class MainForm
     Friend WithEvents picGatherBusy As PictureBox
     Friend WithEvents lblSettingsHeader As Label
     Friend WithEvents pnlMainHeader As Panel
-    Friend WithEvents lblHeader As Label
     Friend WithEvents pnlAutoFollow As Panel
     Friend WithEvents btnStartFollowing As Nevron.UI.WinForm.Controls.NButton
     Friend WithEvents pnlAutoLike As Panel
@@ -168,5 +163,4 @@ Partial Public Class MainForm
     Friend WithEvents btnBrowseFileSCR As Nevron.UI.WinForm.Controls.NButton
     Friend WithEvents txtScrapeSaveToFile As Nevron.UI.WinForm.Controls.NTextBox
 
-    Private Declare Function PostMessageA Lib "user32" Alias "PostMessageA" (ByVal p0 As IntPtr, ByVal p1 As Integer, ByVal p2 As IntPtr, ByVal p3 As IntPtr) As Integer
 End Class

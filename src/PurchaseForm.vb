@@ -26,9 +26,9 @@ Public Class PurchaseForm
     End Sub
 
     Private Sub PurchaseForm_Load(sender As Object, e As EventArgs) Handles Me.Load
-        ' AppState.ajg receives the form before theming, so ApplyTheme runs afterwards and may
+        ' AppState.CenterForm receives the form before theming, so ApplyTheme runs afterwards and may
         ' overwrite any property the two both set.
-        AppState.ajg(Me)
+        AppState.CenterForm(Me)
         ApplyTheme()
     End Sub
 

@@ -101,7 +101,7 @@ Public Class SettingsForm
                          txtProxyUsername.Text & Global.Resources.UiStrings.awb() & txtProxyPassword.Text, Global.Resources.UiStrings.ata(), Nothing, Nothing)
         Else
             DatabaseHelper.InsertDelimitedRecords(Global.Resources.UiStrings.bed(), Global.Resources.UiStrings.dny(), IIf(chkEnableProxy.Checked = True, Global.Resources.UiStrings.awj(), Global.Resources.UiStrings.blk()) & Global.Resources.UiStrings.awb() & txtProxy.Text & Global.Resources.UiStrings.awb() & txtPort.Text & Global.Resources.UiStrings.awb() &
-                        txtProxyUsername.Text & Global.Resources.UiStrings.awb() & txtProxyPassword.Text, Global.Resources.UiStrings.bef() & AppState.Proxy & Global.Resources.UiStrings.axu(), Nothing, Nothing)
+                        txtProxyUsername.Text & Global.Resources.UiStrings.awb() & txtProxyPassword.Text, Global.Resources.UiStrings.bef() & AppState.CurrentAccount & Global.Resources.UiStrings.axu(), Nothing, Nothing)
         End If
         ' The flag is saved after the proxy record, and Settings.Save runs once at the end, so
         ' nothing is persisted until every field has been assigned.
@@ -121,7 +121,7 @@ Public Class SettingsForm
 
         ' The shared theme is applied first and ChangeTheme runs after it, so ChangeTheme's
         ' palette values are the ones that remain.
-        AppState.ThemeForm(Me)
+        AppState.CenterForm(Me)
 
         If ActiveTabName = Global.Resources.UiStrings.cnf() Then
             'time delay
@@ -163,11 +163,11 @@ Public Class SettingsForm
 
         ' Each proxy field is read separately with the per-account selector and ata() as the
         ' default. The stored flag string is converted to Boolean by Visual Basic.
-        chkEnableProxy.Checked = DatabaseHelper.SelectString(Global.Resources.UiStrings.bed(), Global.Resources.UiStrings.bee(), Global.Resources.UiStrings.bef() & AppState.Proxy & Global.Resources.UiStrings.axu(), Global.Resources.UiStrings.ata())
-        txtProxy.Text = DatabaseHelper.SelectString(Global.Resources.UiStrings.bed(), Global.Resources.UiStrings.bek(), Global.Resources.UiStrings.bef() & AppState.Proxy & Global.Resources.UiStrings.axu(), Global.Resources.UiStrings.ata())
-        txtPort.Text = DatabaseHelper.SelectString(Global.Resources.UiStrings.bed(), Global.Resources.UiStrings.bem(), Global.Resources.UiStrings.bef() & AppState.Proxy & Global.Resources.UiStrings.axu(), Global.Resources.UiStrings.ata())
-        txtProxyUsername.Text = DatabaseHelper.SelectString(Global.Resources.UiStrings.bed(), Global.Resources.UiStrings.beo(), Global.Resources.UiStrings.bef() & AppState.Proxy & Global.Resources.UiStrings.axu(), Global.Resources.UiStrings.ata())
-        txtProxyPassword.Text = DatabaseHelper.SelectString(Global.Resources.UiStrings.bed(), Global.Resources.UiStrings.bep(), Global.Resources.UiStrings.bef() & AppState.Proxy & Global.Resources.UiStrings.axu(), Global.Resources.UiStrings.ata())
+        chkEnableProxy.Checked = DatabaseHelper.SelectString(Global.Resources.UiStrings.bed(), Global.Resources.UiStrings.bee(), Global.Resources.UiStrings.bef() & AppState.CurrentAccount & Global.Resources.UiStrings.axu(), Global.Resources.UiStrings.ata())
+        txtProxy.Text = DatabaseHelper.SelectString(Global.Resources.UiStrings.bed(), Global.Resources.UiStrings.bek(), Global.Resources.UiStrings.bef() & AppState.CurrentAccount & Global.Resources.UiStrings.axu(), Global.Resources.UiStrings.ata())
+        txtPort.Text = DatabaseHelper.SelectString(Global.Resources.UiStrings.bed(), Global.Resources.UiStrings.bem(), Global.Resources.UiStrings.bef() & AppState.CurrentAccount & Global.Resources.UiStrings.axu(), Global.Resources.UiStrings.ata())
+        txtProxyUsername.Text = DatabaseHelper.SelectString(Global.Resources.UiStrings.bed(), Global.Resources.UiStrings.beo(), Global.Resources.UiStrings.bef() & AppState.CurrentAccount & Global.Resources.UiStrings.axu(), Global.Resources.UiStrings.ata())
+        txtProxyPassword.Text = DatabaseHelper.SelectString(Global.Resources.UiStrings.bed(), Global.Resources.UiStrings.bep(), Global.Resources.UiStrings.bef() & AppState.CurrentAccount & Global.Resources.UiStrings.axu(), Global.Resources.UiStrings.ata())
         ' The for-all-accounts checkbox comes from Settings, not from the database, while the
         ' proxy fields above always come from the current account's selector.
         chkUseProxyForAllAccounts.Checked = Settings.chkUseProxyForAllAccounts

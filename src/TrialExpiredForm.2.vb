@@ -2,7 +2,6 @@ Imports Gibraltar.Agent
 Imports System.IO
 Imports Resources
 
-<Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
 Partial Public Class TrialExpiredForm
     Inherits System.Windows.Forms.Form
 
@@ -40,7 +39,7 @@ Partial Public Class TrialExpiredForm
         Trace.TraceInformation(UiStrings.ErrorUrlLogPrefix() & CStr(AppState.ErrorURL))
         Trace.TraceInformation(UiStrings.OpeningErrorReportLog())
 
-        Call AppState.AppProcessStart(AppState.AppFolder & UiStrings.ErrorReportFileName())
+        Call AppState.AppProcessStart(AppState.AppDirectory & UiStrings.ErrorReportFileName())
 
         Dim objReportForm As New ErrorFilesDialog
 
@@ -58,7 +57,7 @@ Partial Public Class TrialExpiredForm
     Private Sub RefreshTrialState(ByVal sender As Object, ByVal e As System.EventArgs)
         Trace.TraceInformation(UiStrings.TrialFormLoadLogPrefix() & ExitOnClose)
 
-        Call AppState.CentreFormOverForm(Me)
+        Call AppState.CenterForm(Me)
         If ExitOnClose And Not IsActivated Then
             Me.lblLine1.Text = UiStrings.TrialExpiredHeading()
             Me.lblLine2.Height *= 2
@@ -103,13 +102,13 @@ Partial Public Class TrialExpiredForm
     ''' folder is copied instead.
     ''' </summary>
     Private Sub PackageLogsInBackground(sender As System.Object, e As System.ComponentModel.DoWorkEventArgs)
-        If File.Exists(AppState.AppFolder & UiStrings.SessionPackageFileName()) Then File.Delete(AppState.AppFolder & UiStrings.SessionPackageFileName())
-        If File.Exists(AppState.AppFolder & UiStrings.LastLogFileName()) Then File.Delete(AppState.AppFolder & UiStrings.LastLogFileName())
+        If File.Exists(AppState.AppDirectory & UiStrings.SessionPackageFileName()) Then File.Delete(AppState.AppDirectory & UiStrings.SessionPackageFileName())
+        If File.Exists(AppState.AppDirectory & UiStrings.LastLogFileName()) Then File.Delete(AppState.AppDirectory & UiStrings.LastLogFileName())
 
         Try
             Dim objPackage As Packager
             objPackage = New Packager
-            objPackage.SendToFile(SessionCriteria.ActiveSession, True, AppState.AppFolder & UiStrings.SessionPackagePath())
+            objPackage.SendToFile(SessionCriteria.ActiveSession, True, AppState.AppDirectory & UiStrings.SessionPackagePath())
         Catch ex As Exception
             Trace.TraceInformation(UiStrings.PackagingFailedLog())
             Try
@@ -117,7 +116,7 @@ Partial Public Class TrialExpiredForm
                 If Directory.Exists(strLogDir) Then
                     ' Any failure of this fallback copy is discarded, so the worker ends without
                     ' raising.
-                    File.Copy(FindMostRecentFile(New DirectoryInfo(strLogDir)).FullName, AppState.AppFolder & UiStrings.LastLogFileName())
+                    File.Copy(FindMostRecentFile(New DirectoryInfo(strLogDir)).FullName, AppState.AppDirectory & UiStrings.LastLogFileName())
                 End If
             Catch e1 As Exception
             End Try
@@ -126,12 +125,12 @@ Partial Public Class TrialExpiredForm
         ' Catches a SendToFile that returned without leaving a package. If the catch path already
         ' copied the log, File.Copy without overwrite throws here and the empty Catch keeps the
         ' first copy.
-        If Not File.Exists(AppState.AppFolder & UiStrings.SessionPackageFileName()) Then
+        If Not File.Exists(AppState.AppDirectory & UiStrings.SessionPackageFileName()) Then
             Trace.TraceInformation(UiStrings.PackagingFailedLog())
             Try
                 Dim strLogDir As String = System.Environment.GetFolderPath(Environment.SpecialFolder.CommonApplicationData) & UiStrings.LogFolderSubPath()
                 If Directory.Exists(strLogDir) Then
-                    File.Copy(FindMostRecentFile(New DirectoryInfo(strLogDir)).FullName, AppState.AppFolder & UiStrings.LastLogFileName())
+                    File.Copy(FindMostRecentFile(New DirectoryInfo(strLogDir)).FullName, AppState.AppDirectory & UiStrings.LastLogFileName())
                 End If
             Catch e2 As Exception
             End Try

@@ -3,7 +3,7 @@ Imports Resources
 
 Partial Public Class TrialExpiredForm
     ''' <summary>
-    ''' When True, closing the form by any route calls AppState.aji; set it before the form closes.
+    ''' When True, closing the form by any route calls AppState.ExitApplication; set it before the form closes.
     ''' </summary>
     Public ExitOnClose As Boolean
     Public IsActivated As Boolean
@@ -20,7 +20,7 @@ Partial Public Class TrialExpiredForm
     End Sub
 
     Private Overloads Sub OnFormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
-        If ExitOnClose Then AppState.aji()
+        If ExitOnClose Then AppState.ExitApplication()
     End Sub
 
     ''' <summary>

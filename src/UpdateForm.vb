@@ -415,7 +415,7 @@ Partial Public Class UpdateForm
 
         Me.BringToFront()
 
-        _ZipPathName = AppState.AppPath & UiStrings.Register_License
+        _ZipPathName = AppState.AppDirectory & UiStrings.Register_License
 
         Dim v As New Version(Application.ProductVersion)
         Dim x As String = v.Major & v.Minor & v.Build

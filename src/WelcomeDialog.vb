@@ -1,7 +1,7 @@
 ''' <summary>
 ''' Shows the welcome dialog and, when it is dismissed, stores whether it should appear again. Load
 ''' reads CompactMode once, so callers must set it before showing the form. Load then calls
-''' AppState.ajg and the parameterless btnOK_Click overload, which restyles the controls with fixed
+''' AppState.CenterForm and the parameterless btnOK_Click overload, which restyles the controls with fixed
 ''' colours. Only the OK click handler writes and saves the setting, then closes the form.
 ''' </summary>
 Public Class WelcomeDialog
@@ -21,7 +21,7 @@ Public Class WelcomeDialog
 
         End If
 
-        AppState.ajg(Me)
+        AppState.CenterForm(Me)
         btnOK_Click()
 
     End Sub

@@ -1,0 +1,29 @@
+Imports System.Data.SQLite
+
+Public Class DatabaseTests
+    Implements IDisposable
+
+    Private ReadOnly _file As String = Path.Combine(Path.GetTempPath(), Guid.NewGuid().ToString() & ".db")
+
+    Public Sub New()
+        File.Copy(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "automation.db"), _file)
+        DatabaseHelper.Connection = New SQLiteConnection("Data Source=" & _file)
+        DatabaseHelper.Connection.Open()
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        DatabaseHelper.Connection.Close()
+        SQLiteConnection.ClearAllPools()
+        File.Delete(_file)
+    End Sub
+
+    <Fact>
+    Public Sub AccountInsertedThroughTheHelperIsCountedAndRead()
+        DatabaseHelper.ExecuteWithBlobs(Resources.UiStrings.AccountDatabase(), Resources.UiStrings.AccountInsertQuery(),
+            "'anna" & Resources.UiStrings.AccountInsertPasswordPart() & "secret" & Resources.UiStrings.AccountInsertEnd(), Nothing, Nothing, False)
+
+        Dim criteria As String = Resources.UiStrings.AccountWhereUsername() & "anna" & Resources.UiStrings.SqlQuote()
+        Assert.Equal(1, DatabaseHelper.SelectInteger(Resources.UiStrings.AccountDatabase(), Resources.UiStrings.AccountCountColumn(), criteria))
+        Assert.Equal("0", DatabaseHelper.SelectString(Resources.UiStrings.AccountDatabase(), Resources.UiStrings.ProxyEnabledColumn(), criteria))
+    End Sub
+End Class
