@@ -36,7 +36,7 @@ Public Class LicenseValidator
         Dim response As String = String.Empty
         QlmLicenseObject.ActivateLicense(QlmLicenseObject.DefaultWebServiceUrl, key, QlmLicenseObject.ComputerID, computerName, QlmLicenseObject.Version, String.Empty, response)
         errorMessage = response
-        Return Not needsActivation AndAlso InStr(response, storedComputerKey) > 0
+        Return Not needsActivation AndAlso InStr(response, "<ActivationKey>" & storedComputerKey & "</ActivationKey>") > 0
     End Function
 
 End Class

@@ -18,6 +18,17 @@ Public Class DatabaseTests
     End Sub
 
     <Fact>
+    Public Sub StartUpUpgradesTheShippedDatabaseAndTheLicenceCheckRefuses()
+        DatabaseHelper.UpgradeDatabase()
+        Assert.Equal(5, DatabaseHelper.GetSchemaVersion())
+
+        Dim needsActivation As Boolean
+        Dim message As String = ""
+        Assert.False(AppState.License.CheckActivationStatus(Environment.MachineName, needsActivation, message))
+        Assert.NotEqual("", message)
+    End Sub
+
+    <Fact>
     Public Sub AccountInsertedThroughTheHelperIsCountedAndRead()
         DatabaseHelper.ExecuteWithBlobs(Resources.UiStrings.AccountDatabase(), Resources.UiStrings.AccountInsertQuery(),
             "'anna" & Resources.UiStrings.AccountInsertPasswordPart() & "secret" & Resources.UiStrings.AccountInsertEnd(), Nothing, Nothing, False)
