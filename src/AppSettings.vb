@@ -302,6 +302,16 @@ Partial Friend NotInheritable Class AppSettings
         End Set
     End Property
 
+    <UserScopedSetting(), DefaultSettingValue("http://127.0.0.1:8080/licence/")>
+    Public Property LicenceServerUrl As String
+        Get
+            Return CStr(Me("LicenceServerUrl"))
+        End Get
+        Set(value As String)
+            Me("LicenceServerUrl") = value
+        End Set
+    End Property
+
     <UserScopedSetting(), DefaultSettingValue("0")>
     Public Property lngBlogsAllTime As String
         Get
@@ -669,6 +679,16 @@ Partial Friend NotInheritable Class AppSettings
         End Get
         Set(value As String)
             Me("txtUnfollowSendAmount") = value
+        End Set
+    End Property
+
+    <UserScopedSetting(), DefaultSettingValue("http://127.0.0.1:8080/latestversion.xml")>
+    Public Property UpdateServerUrl As String
+        Get
+            Return CStr(Me("UpdateServerUrl"))
+        End Get
+        Set(value As String)
+            Me("UpdateServerUrl") = value
         End Set
     End Property
 

@@ -111,7 +111,11 @@ Module AppState
 
     Public Sub AppProcessStart(ByVal path As String)
         Try
-            Process.Start(path)
+            If Environment.OSVersion.Platform = PlatformID.Unix Then
+                Process.Start("xdg-open", """" & path & """")
+            Else
+                Process.Start(path)
+            End If
         Catch ex As Exception
             Trace.TraceInformation(ex.Message)
         End Try

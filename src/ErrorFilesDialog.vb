@@ -43,7 +43,7 @@ Public Class ErrorFilesDialog
     End Sub
 
     Private Sub lnlOpenFolder_Click(sender As Object, e As EventArgs) Handles lnlOpenFolder.Click
-        Process.Start(AppDirectory & Global.Resources.UiStrings.ExportSubfolder())
+        AppProcessStart(AppDirectory & Global.Resources.UiStrings.ExportSubfolder())
     End Sub
 
     Private Sub btnOK_Click(sender As Object, e As EventArgs) Handles btnOK.Click

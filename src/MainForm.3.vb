@@ -144,6 +144,7 @@ Partial Public Class MainForm
         If IsNumeric(Replace(CurrentVersion, UiStrings.VersionSeparator(), UiStrings.EmptyValue(), 1, -1, CompareMethod.Binary)) Then
             If CInt(Replace(CurrentVersion, UiStrings.VersionSeparator(), UiStrings.EmptyValue(), 1, -1, CompareMethod.Binary)) > (CInt(Replace(_currentTarget, UiStrings.VersionSeparator(), UiStrings.EmptyValue(), 1, -1, CompareMethod.Binary))) Then
                 Dim Form2 = New UpdateForm
+                Form2.AutoStart = True
                 Form2.ShowDialog()
                 AppState.IsFreeTrialUsed()
             End If
@@ -716,12 +717,12 @@ Partial Public Class MainForm
 
 
     ''' <summary>
-    ''' Runs on every click of the home navigation button. It asks the licence service for the
+    ''' Runs at start-up. It asks the licence service for the
     ''' latest release and compares its build with the running version, both as integers with the
     ''' separators removed. The result is stored in AppState.TotalNewVersionAvailable; when it is
     ''' True, CheckForUpdate runs and the header text changes.
     ''' </summary>
-    Private Sub CheckForUpdates() Handles btnNavHome.Click
+    Private Sub CheckForUpdates()
 
         Try
 
@@ -737,7 +738,7 @@ Partial Public Class MainForm
 
             ' The newest release comes back through the ByRef Revision argument, and its version
             ' is read from the <Build> element of that text.
-            AppState.License.QlmLicenseObject.GetLatestVersion(AppState.License.QlmLicenseObject.DefaultWebServiceUrl, 5, 3, 0,
+            AppState.License.QlmLicenseObject.GetLatestVersion(AppSettingsModule.Settings.UpdateServerUrl, 5, 3, 0,
             ProductVersion, Build, Revision)
 
             Trace.TraceInformation("Current Version: " & _currentTarget)
@@ -779,6 +780,22 @@ Partial Public Class MainForm
         End Try
 
 
+    End Sub
+
+    Private Sub CheckForUpdatesToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles CheckForUpdatesToolStripMenuItem.Click
+        Dim frmUpdate As New UpdateForm
+        frmUpdate.AutoStart = True
+        frmUpdate.ShowDialog()
+    End Sub
+
+    Private Sub LicenseInformationToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles LicenseInformationToolStripMenuItem.Click
+        Dim frmLicence As New LicenceKeyForm
+        frmLicence.ShowDialog()
+    End Sub
+
+    Private Sub BuyNowToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles BuyNowToolStripMenuItem.Click
+        Dim frmPurchase As New PurchaseForm
+        frmPurchase.ShowDialog()
     End Sub
 
 

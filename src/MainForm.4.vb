@@ -27,6 +27,7 @@ Partial Public Class MainForm
                 End
             Else
                 Dim frmUpdate As New UpdateForm
+                frmUpdate.AutoStart = True
                 frmUpdate.ShowDialog()
             End If
         Else

@@ -135,6 +135,10 @@ Partial Public Class MainForm
         frm.ShowDialog()
     End Sub
 
+    Private Sub SendErrorReportToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles SendErrorReportToolStripMenuItem.Click
+        CaptureStateAndOpenOptions(True, False)
+    End Sub
+
     ''' <summary>
     ''' Method for Invoking Form Invokes if necessary
     ''' </summary>
@@ -177,16 +181,19 @@ Partial Public Class MainForm
 
     ''' <summary>
     ''' Loops with no exit condition: it sleeps 10 ms, then processes queued window messages, so the
-    ''' window keeps repainting and responding while this runs. Clicking the exit menu item enters
-    ''' the same loop.
+    ''' window keeps repainting and responding while this runs.
     ''' </summary>
-    Private Sub PumpMessages() Handles ExitToolStripMenuItem.Click
+    Private Sub PumpMessages()
         Do
 
             Thread.Sleep(10)
             System.Windows.Forms.Application.DoEvents()
 
         Loop
+    End Sub
+
+    Private Sub OnExitClicked(ByVal sender As Object, ByVal e As EventArgs) Handles ExitToolStripMenuItem.Click
+        Close()
     End Sub
 
 #Region "Initial Operations"

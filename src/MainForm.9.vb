@@ -379,6 +379,26 @@ Cancel_Unfollow:
         System.Diagnostics.Process.Start("https://affiliates.example/courses/program")
     End Sub
 
+    Private Sub OnClearCookiesClicked(ByVal sender As Object, ByVal e As EventArgs) Handles ClearCookiesAndTemporaryFilesToolStripMenuItem.Click
+        _activeProfile.ResetCookies()
+    End Sub
+
+    Private Sub OnNavGoClicked(ByVal sender As Object, ByVal e As EventArgs) Handles NavGoButton.Click
+        _mainBrowser.LoadUrl(txtURL.Text)
+    End Sub
+
+    Private Sub OnUrlKeyDown(ByVal sender As Object, ByVal e As KeyEventArgs) Handles txtURL.KeyDown
+        If e.KeyCode = Keys.Return Then NavGoButton.PerformClick()
+    End Sub
+
+    Private Sub OnNavRefreshClicked(ByVal sender As Object, ByVal e As EventArgs) Handles btnNavRefresh.Click
+        _mainBrowser.Reload()
+    End Sub
+
+    Private Sub OnNavHomeClicked(ByVal sender As Object, ByVal e As EventArgs) Handles btnNavHome.Click
+        _mainBrowser.LoadUrl(UiStrings.bfm & UiStrings.bft())
+    End Sub
+
     ''' <summary>
     ''' Menu entry that opens the settings dialog on its GENERAL tab.
     ''' </summary>
@@ -394,6 +414,7 @@ Cancel_Unfollow:
     Private Sub ShowBrowserDialog(ByVal strTabName As String)
 
         Dim blnImagesDisabled As Boolean
+        SettingsForm.AddAbsentAccountRow()
         Dim blnProxyWasEnabled As Boolean = CBool(DatabaseHelper.SelectString(UiStrings.AccountDatabase(), UiStrings.ProxyEnabledColumn(), UiStrings.AccountWhereUsername() & AppState.CurrentAccount & UiStrings.SqlQuote(), UiStrings.ata()))
 
         blnImagesDisabled = Settings.chkDisableBrowserImages
@@ -430,7 +451,7 @@ Cancel_Unfollow:
     End Sub
 
     Private Sub OnBrowserDataClicked(ByVal sender As Object, ByVal e As EventArgs) Handles ProxyToolStripMenuItem2.Click
-        ShowBrowserDialog("URLS")
+        ShowBrowserDialog(UiStrings.ProxyTabName())
     End Sub
 
     Private Sub OnBrowserHelpClicked(ByVal sender As Object, ByVal e As EventArgs) Handles TimeDelayToolStripMenuItem2.Click

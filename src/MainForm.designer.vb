@@ -343,6 +343,15 @@ Partial Class MainForm
         '
         Me.pnlBottom.Anchor = CType((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Bottom Or System.Windows.Forms.AnchorStyles.Left Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
         Me.pnlBottom.Controls.Add(Me.pnlLogin)
+        Me.pnlBottom.Controls.Add(Me.pnlAutoFollow)
+        Me.pnlBottom.Controls.Add(Me.pnlAutoUnfollow)
+        Me.pnlBottom.Controls.Add(Me.pnlAutoLike)
+        Me.pnlBottom.Controls.Add(Me.pnlAutoMessage)
+        Me.pnlBottom.Controls.Add(Me.pnlAutoReblog)
+        Me.pnlBottom.Controls.Add(Me.pnlAutoBlog)
+        Me.pnlBottom.Controls.Add(Me.pnlAutoComment)
+        Me.pnlBottom.Controls.Add(Me.pnlMultiAction)
+        Me.pnlBottom.Controls.Add(Me.pnlScraper)
         Me.pnlBottom.Controls.Add(Me.NProgressBar1)
         Me.pnlBottom.Location = New System.Drawing.Point(0, 366)
         Me.pnlBottom.Name = "pnlBottom"
@@ -436,7 +445,6 @@ Partial Class MainForm
         '
         'bandAutoFollow
         '
-        Me.bandAutoFollow.Controls.Add(Me.pnlAutoFollow)
         Me.bandAutoFollow.Location = New System.Drawing.Point(0, 0)
         Me.bandAutoFollow.Name = "bandAutoFollow"
         Me.bandAutoFollow.Size = New System.Drawing.Size(330, 0)
@@ -453,6 +461,7 @@ Partial Class MainForm
         Me.pnlAutoFollow.Controls.Add(Me.chkAutoLikeLastPost)
         Me.pnlAutoFollow.Controls.Add(Me.btnStartFollowing)
         Me.pnlAutoFollow.Controls.Add(Me.LSTidS)
+        Me.pnlAutoFollow.Dock = System.Windows.Forms.DockStyle.Fill
         Me.pnlAutoFollow.Location = New System.Drawing.Point(0, 0)
         Me.pnlAutoFollow.Name = "pnlAutoFollow"
         Me.pnlAutoFollow.Size = New System.Drawing.Size(330, 340)
@@ -544,7 +553,6 @@ Partial Class MainForm
         '
         'bandUnfollow
         '
-        Me.bandUnfollow.Controls.Add(Me.pnlAutoUnfollow)
         Me.bandUnfollow.Location = New System.Drawing.Point(0, 0)
         Me.bandUnfollow.Name = "bandUnfollow"
         Me.bandUnfollow.Size = New System.Drawing.Size(330, 0)
@@ -561,6 +569,7 @@ Partial Class MainForm
         Me.pnlAutoUnfollow.Controls.Add(Me.lblUnfollowedCounter)
         Me.pnlAutoUnfollow.Controls.Add(Me.btnStartUnfollowing)
         Me.pnlAutoUnfollow.Controls.Add(Me.ProgressBar2)
+        Me.pnlAutoUnfollow.Dock = System.Windows.Forms.DockStyle.Fill
         Me.pnlAutoUnfollow.Location = New System.Drawing.Point(0, 0)
         Me.pnlAutoUnfollow.Name = "pnlAutoUnfollow"
         Me.pnlAutoUnfollow.Size = New System.Drawing.Size(330, 340)
@@ -648,7 +657,6 @@ Partial Class MainForm
         '
         'bandAutoLike
         '
-        Me.bandAutoLike.Controls.Add(Me.pnlAutoLike)
         Me.bandAutoLike.Location = New System.Drawing.Point(0, 0)
         Me.bandAutoLike.Name = "bandAutoLike"
         Me.bandAutoLike.Size = New System.Drawing.Size(330, 0)
@@ -665,6 +673,7 @@ Partial Class MainForm
         Me.pnlAutoLike.Controls.Add(Me.chkLikeMonitor)
         Me.pnlAutoLike.Controls.Add(Me.lblLikedCounter)
         Me.pnlAutoLike.Controls.Add(Me.btnStartLiking)
+        Me.pnlAutoLike.Dock = System.Windows.Forms.DockStyle.Fill
         Me.pnlAutoLike.Location = New System.Drawing.Point(0, 0)
         Me.pnlAutoLike.Name = "pnlAutoLike"
         Me.pnlAutoLike.Size = New System.Drawing.Size(330, 340)
@@ -755,7 +764,6 @@ Partial Class MainForm
         '
         'bandAutoMessage
         '
-        Me.bandAutoMessage.Controls.Add(Me.pnlAutoMessage)
         Me.bandAutoMessage.Location = New System.Drawing.Point(0, 0)
         Me.bandAutoMessage.Name = "bandAutoMessage"
         Me.bandAutoMessage.Size = New System.Drawing.Size(330, 0)
@@ -774,6 +782,7 @@ Partial Class MainForm
         Me.pnlAutoMessage.Controls.Add(Me.Label9)
         Me.pnlAutoMessage.Controls.Add(Me.btnSelectMessages)
         Me.pnlAutoMessage.Controls.Add(Me.btnStartMessaging)
+        Me.pnlAutoMessage.Dock = System.Windows.Forms.DockStyle.Fill
         Me.pnlAutoMessage.Location = New System.Drawing.Point(0, 0)
         Me.pnlAutoMessage.Name = "pnlAutoMessage"
         Me.pnlAutoMessage.Size = New System.Drawing.Size(330, 340)
@@ -880,7 +889,6 @@ Partial Class MainForm
         '
         'bandAutoReblog
         '
-        Me.bandAutoReblog.Controls.Add(Me.pnlAutoReblog)
         Me.bandAutoReblog.Location = New System.Drawing.Point(0, 0)
         Me.bandAutoReblog.Name = "bandAutoReblog"
         Me.bandAutoReblog.Size = New System.Drawing.Size(330, 0)
@@ -901,6 +909,7 @@ Partial Class MainForm
         Me.pnlAutoReblog.Controls.Add(Me.chkReblogSchedule)
         Me.pnlAutoReblog.Controls.Add(Me.btnEditPostingSchedule)
         Me.pnlAutoReblog.Controls.Add(Me.btnStartReblogging)
+        Me.pnlAutoReblog.Dock = System.Windows.Forms.DockStyle.Fill
         Me.pnlAutoReblog.Location = New System.Drawing.Point(0, 0)
         Me.pnlAutoReblog.Name = "pnlAutoReblog"
         Me.pnlAutoReblog.Size = New System.Drawing.Size(330, 340)
@@ -1028,7 +1037,6 @@ Partial Class MainForm
         '
         'bandAutoBlog
         '
-        Me.bandAutoBlog.Controls.Add(Me.pnlAutoBlog)
         Me.bandAutoBlog.Location = New System.Drawing.Point(0, 0)
         Me.bandAutoBlog.Name = "bandAutoBlog"
         Me.bandAutoBlog.Size = New System.Drawing.Size(330, 0)
@@ -1042,6 +1050,7 @@ Partial Class MainForm
         Me.pnlAutoBlog.Controls.Add(Me.btnSchedulePosts)
         Me.pnlAutoBlog.Controls.Add(Me.btnStartUploading)
         Me.pnlAutoBlog.Controls.Add(Me.btnStartBlogging)
+        Me.pnlAutoBlog.Dock = System.Windows.Forms.DockStyle.Fill
         Me.pnlAutoBlog.Location = New System.Drawing.Point(0, 0)
         Me.pnlAutoBlog.Name = "pnlAutoBlog"
         Me.pnlAutoBlog.Size = New System.Drawing.Size(330, 340)
@@ -1102,7 +1111,6 @@ Partial Class MainForm
         '
         'bandAutoComment
         '
-        Me.bandAutoComment.Controls.Add(Me.pnlAutoComment)
         Me.bandAutoComment.Location = New System.Drawing.Point(0, 0)
         Me.bandAutoComment.Name = "bandAutoComment"
         Me.bandAutoComment.Size = New System.Drawing.Size(330, 0)
@@ -1123,6 +1131,7 @@ Partial Class MainForm
         Me.pnlAutoComment.Controls.Add(Me.btnStartCommenting)
         Me.pnlAutoComment.Controls.Add(Me.Label16)
         Me.pnlAutoComment.Controls.Add(Me.NTextBox2)
+        Me.pnlAutoComment.Dock = System.Windows.Forms.DockStyle.Fill
         Me.pnlAutoComment.Location = New System.Drawing.Point(0, 0)
         Me.pnlAutoComment.Name = "pnlAutoComment"
         Me.pnlAutoComment.Size = New System.Drawing.Size(330, 340)
@@ -1249,7 +1258,6 @@ Partial Class MainForm
         '
         'bandMultiAction
         '
-        Me.bandMultiAction.Controls.Add(Me.pnlMultiAction)
         Me.bandMultiAction.Location = New System.Drawing.Point(0, 0)
         Me.bandMultiAction.Name = "bandMultiAction"
         Me.bandMultiAction.Size = New System.Drawing.Size(330, 0)
@@ -1265,6 +1273,7 @@ Partial Class MainForm
         Me.pnlMultiAction.Controls.Add(Me.chkComment)
         Me.pnlMultiAction.Controls.Add(Me.chkMultiActionDeleteWhenProcessed)
         Me.pnlMultiAction.Controls.Add(Me.btnStartMultiAction)
+        Me.pnlMultiAction.Dock = System.Windows.Forms.DockStyle.Fill
         Me.pnlMultiAction.Location = New System.Drawing.Point(0, 0)
         Me.pnlMultiAction.Name = "pnlMultiAction"
         Me.pnlMultiAction.Size = New System.Drawing.Size(330, 340)
@@ -1348,7 +1357,6 @@ Partial Class MainForm
         '
         'bandScraper
         '
-        Me.bandScraper.Controls.Add(Me.pnlScraper)
         Me.bandScraper.Location = New System.Drawing.Point(0, 0)
         Me.bandScraper.Name = "bandScraper"
         Me.bandScraper.Size = New System.Drawing.Size(330, 0)
@@ -1367,6 +1375,7 @@ Partial Class MainForm
         Me.pnlScraper.Controls.Add(Me.txtScrapeSaveToFile)
         Me.pnlScraper.Controls.Add(Me.btnBrowseFileSCR)
         Me.pnlScraper.Controls.Add(Me.btnStartScraping)
+        Me.pnlScraper.Dock = System.Windows.Forms.DockStyle.Fill
         Me.pnlScraper.Location = New System.Drawing.Point(0, 0)
         Me.pnlScraper.Name = "pnlScraper"
         Me.pnlScraper.Size = New System.Drawing.Size(330, 340)

@@ -1,4 +1,4 @@
-' Stand-in for the QLM licence library and wizard (QlmLicenseLib, QlmControls): a licence server that always refuses.
+' Stand-in for the QLM licence library and wizard (QlmLicenseLib, QlmControls): a licence server that always refuses; GetLatestVersion reads the release record (<Build>, <DownloadUrl>, <FileName>) from the address it is given.
 Imports System.IO
 Imports System.Net
 
@@ -74,9 +74,19 @@ Namespace QlmLicenseLib
                 Using response = request.GetResponse(), reader As New StreamReader(response.GetResponseStream())
                     latestVersion = reader.ReadToEnd()
                 End Using
+                downloadUrl = Element(latestVersion, "DownloadUrl")
+                fileName = Element(latestVersion, "FileName")
             Catch ex As WebException
             End Try
         End Sub
+
+        Private Shared Function Element(text As String, name As String) As String
+            Dim first As Integer = text.IndexOf("<" & name & ">", StringComparison.Ordinal)
+            If first < 0 Then Return String.Empty
+            first += name.Length + 2
+            Dim last As Integer = text.IndexOf("</" & name & ">", first, StringComparison.Ordinal)
+            Return If(last < 0, String.Empty, text.Substring(first, last - first).Trim())
+        End Function
     End Class
 
 End Namespace

@@ -1,21 +1,5 @@
-Imports System.Data.SQLite
-
 Public Class DatabaseTests
-    Implements IDisposable
-
-    Private ReadOnly _file As String = Path.Combine(Path.GetTempPath(), Guid.NewGuid().ToString() & ".db")
-
-    Public Sub New()
-        File.Copy(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "automation.db"), _file)
-        DatabaseHelper.Connection = New SQLiteConnection("Data Source=" & _file)
-        DatabaseHelper.Connection.Open()
-    End Sub
-
-    Public Sub Dispose() Implements IDisposable.Dispose
-        DatabaseHelper.Connection.Close()
-        SQLiteConnection.ClearAllPools()
-        File.Delete(_file)
-    End Sub
+    Inherits MainFormFixture
 
     <Fact>
     Public Sub StartUpUpgradesTheShippedDatabaseAndTheLicenceCheckRefuses()

@@ -1,0 +1,42 @@
+Imports System.Net.Sockets
+
+''' <summary>
+''' A job test behind the licence check with the stand-in site running on a free port of this machine
+''' (started from its build output, stopped at the end).
+''' </summary>
+Public Class SiteFixture
+    Inherits MainFormFixture
+
+    Public ReadOnly Port As Integer
+    Private ReadOnly _site As Process
+
+    Public Sub New()
+        Dim probe As New TcpListener(Net.IPAddress.Loopback, 0)
+        probe.Start()
+        Port = CType(probe.LocalEndpoint, Net.IPEndPoint).Port
+        probe.Stop()
+        Dim dir As String = AppDomain.CurrentDomain.BaseDirectory
+        While Not Directory.Exists(Path.Combine(dir, "stubs"))
+            dir = Path.GetDirectoryName(dir.TrimEnd(Path.DirectorySeparatorChar))
+        End While
+        Dim exe As String = Path.Combine(dir, "stubs", "Site", "bin", "Debug", "net48", "Site.exe")
+        _site = Process.Start(New ProcessStartInfo("mono", """" & exe & """ " & Port) With {.UseShellExecute = False, .RedirectStandardOutput = True})
+        For i As Integer = 1 To 100
+            Try
+                Using client As New TcpClient("127.0.0.1", Port)
+                End Using
+                Exit For
+            Catch ex As SocketException
+                Threading.Thread.Sleep(100)
+            End Try
+        Next
+    End Sub
+
+    Public Overrides Sub Dispose()
+        Try
+            _site.Kill()
+        Catch
+        End Try
+        MyBase.Dispose()
+    End Sub
+End Class
