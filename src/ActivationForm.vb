@@ -236,6 +236,7 @@ LoopBack:
         If File.Exists(AppState.AppDirectory & AppState.strErrorZipped) = True Then
             File.Delete(AppState.AppDirectory & AppState.strErrorZipped)
         End If
+        AppState.g_sLastSentEmailFile = AppState.AppDirectory & AppState.strErrorLatest
         Try
 
             Dim pkg = New Gibraltar.Agent.Packager()

@@ -679,7 +679,7 @@ NextPost:
             'Stop blogging
             Trace.TraceInformation("Stop reblogging")
             btnStartBlogging.Text = "Stopping reblogs..."
-            AppState.AlarmCancelled = True
+            AppState.isKilled = True
             ' Destroys _mainBrowser and pumps messages until the browser has nothing pending,
             ' before destroying _secondaryBrowser the same way.
             _mainBrowser.Destroy()

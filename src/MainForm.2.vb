@@ -317,6 +317,7 @@ Partial Public Class MainForm
                     ' The port is converted with CInt, so a non-numeric port raises here. Any
                     ' failure in this block is traced and shown in a message box.
                     proxyValue = New EO.Base.ProxyInfo(EO.Base.ProxyType.HTTP, turnout, CInt(turnoutPort), turnoutUsername, turnoutPassword)
+                    _activeProfile.SetProxy(turnout, CInt(turnoutPort), turnoutUsername <> UiStrings.ata(), turnoutUsername, turnoutPassword)
                 Catch ex As Exception
                     Trace.TraceInformation(UiStrings.beq() & ex.Message)
                     MsgBox(UiStrings.ber())

@@ -331,7 +331,7 @@ Partial Public Class MainForm
 
     ''' <summary>
     ''' Signs the account in through the main view: the login form gets the account's e-mail and
-    ''' saved password and is submitted, then the dashboard must load within 60 seconds. On success
+    ''' saved password and is submitted, then the page that loads must be the dashboard. On success
     ''' the blog name and form key are read from the dashboard and its stats parsed. It always
     ''' clears _dialogConfirmed, so a failed sign-in goes back to the login dialog.
     ''' </summary>
@@ -353,11 +353,6 @@ Partial Public Class MainForm
             Catch ex As Exception
                 Trace.TraceInformation("Login form: " & ex.Message)
             End Try
-            Dim started As DateTime = Now()
-            While Not _mainBrowser.Url.Contains(UiStrings.bft()) And AppState.GetTimeTaken(started) < 60
-                Application.DoEvents()
-                Threading.Thread.Sleep(10)
-            End While
             WaitWhileLoading()
         End If
         If Not _mainBrowser.Url.Contains(UiStrings.bft()) Then

@@ -207,7 +207,7 @@ Partial Public Class MainForm
     ''' Initial operations vbrowse that must be placed here to run on GUI thread.
     ''' </summary>
     ''' <remarks></remarks>
-    Private Sub ApplyLayoutAndFilters() Handles btnStartFollowing.Click
+    Private Sub ApplyLayoutAndFilters()
 
         ' These five traces record banner, header and navigation pane positions before any change.
         ' The matching traces after the header move allow a before-and-after comparison.
@@ -414,8 +414,7 @@ Partial Public Class MainForm
         'add liked by tags option to all following option
 
         cboMessageGatherFrom.Items.Add(Resources.UiStrings.LikedByOption())
-        ' Items.Add appends, so the liked-by option lands at the end of each list. Each click of
-        ' btnStartFollowing adds one more copy.
+        ' Items.Add appends, so the liked-by option lands at the end of each list.
         cboFollowGatherFrom.Items.Add(Resources.UiStrings.LikedByOption())
         cboCommentGatherFrom.Items.Add(Resources.UiStrings.LikedByOption())
 

@@ -6,7 +6,7 @@ Partial Public Class MainForm
     ''' <summary>
     ''' Gathers up to limit entries into items, page by page in the main view, from the page that
     ''' source and target name. ScrapeEntries parses each page in gatherMode and gives the next
-    ''' page; stopAtLast stops at the entry saved in LastBlogPostID. The result then goes through
+    ''' page; stopAtLast stops at the entry saved in LastBlogPostID. Each page's entries go through
     ''' FilterList with mode and startAfter.
     ''' </summary>
     Private Sub GatherItems(ByVal mode As String, ByVal stopAtLast As Boolean, ByRef items As ArrayList, ByVal source As String, ByVal gatherMode As String, ByVal target As String, ByVal limit As Integer, ByVal startAfter As String)
@@ -42,19 +42,21 @@ Partial Public Class MainForm
             url = Resources.UiStrings.bfm & Resources.UiStrings.bft()
         End If
 
-        ' Stops at the limit, at the last page, or at a page that adds nothing new.
+        ' Each page is read whole and filtered, so entries FilterList drops don't count toward the
+        ' limit. Stops at the limit, at the last page, or at a page that adds nothing new.
         Do
             Trace.TraceInformation("Gather page: " & url)
             _mainBrowser.LoadUrl(url).WaitOne()
             _lastStatus = If(CStr(_mainBrowser.EvalScript(Resources.UiStrings.bnx, False)), Resources.UiStrings.ata)
             countBefore = items.Count
             _captchaText = Resources.UiStrings.ata
-            nextUrl = ScrapeEntries(gatherMode, source, False, items, stopAtLast, baseUrl, counter, limit, 1, postType)
-            If items.Count >= limit Or items.Count = countBefore Or nextUrl = Resources.UiStrings.ata Or nextUrl = url Then Exit Do
+            nextUrl = ScrapeEntries(gatherMode, source, False, items, stopAtLast, baseUrl, counter, Integer.MaxValue, 1, postType)
+            If items.Count = countBefore Then nextUrl = url
+            FilterList(items, mode, limit, startAfter)
+            If items.Count >= limit Or nextUrl = Resources.UiStrings.ata Or nextUrl = url Then Exit Do
             url = nextUrl
         Loop
-
-        FilterList(items, mode, limit, startAfter)
+        If items.Count > limit Then items.RemoveRange(limit, items.Count - limit)
     End Sub
 
     ''' <summary>
@@ -734,5 +736,26 @@ Partial Public Class MainForm
         ' agree after the call.
         Return _captchaText
     End Function
+
+    ''' <summary>
+    ''' The scraper panel: gathers posts or usernames from its source and target, up to its amount,
+    ''' into its save-to file, one entry a line.
+    ''' </summary>
+    Private Sub StartScraping(ByVal sender As Object, ByVal e As EventArgs) Handles btnStartScraping.Click
+        Dim items As New ArrayList
+        If txtScrapeSaveToFile.Text = "" Or txtScrapeSaveToFile.Text.StartsWith("#") Then
+            MsgBox("Choose the file to save the scraped entries to before starting.")
+            Exit Sub
+        End If
+        If txtScrapeAmount.Text = "0" Or Len(txtScrapeAmount.Text) > 8 Or Not IsNumeric(txtScrapeAmount.Text) Then txtScrapeAmount.Text = 100
+        GatherItems(Resources.UiStrings.bvb, False, items, cboScrapeGatherFrom.SelectedItem.ToString(), If(radScrapeUsernames.Checked, Resources.UiStrings.cbe, Resources.UiStrings.bvc),
+                    If(txtScrapeTarget.Text.StartsWith("#"), "", txtScrapeTarget.Text.Trim()), CInt(txtScrapeAmount.Text), "")
+        IO.File.WriteAllLines(txtScrapeSaveToFile.Text, items.Cast(Of String)())
+        MsgBox(items.Count & " entries scraped")
+    End Sub
+
+    Private Sub BrowseScrapeFile(ByVal sender As Object, ByVal e As EventArgs) Handles btnBrowseFileSCR.Click
+        If SaveFileDialog1.ShowDialog() = DialogResult.OK Then txtScrapeSaveToFile.Text = SaveFileDialog1.FileName
+    End Sub
 
 End Class

@@ -18,7 +18,24 @@ Imports System.Web
 Partial Public Class MainForm
     Inherits Form
 
-
+    ''' <summary>
+    ''' Start buttons of the follow and unfollow panels: the caption reads Stop while the job runs,
+    ''' and a click on Stop ends it (as btnNavSkip does).
+    ''' </summary>
+    Private Sub ToggleFollowJobs(ByVal sender As Object, ByVal e As EventArgs) Handles btnStartFollowing.Click, btnStartUnfollowing.Click
+        Dim button As NButton = CType(sender, NButton)
+        If LCase(button.Text) = btnStartButtonText Then
+            AppState.StopRequested = True
+            Exit Sub
+        End If
+        Dim caption As String = button.Text
+        button.Text = "Stop"
+        EnablePanel(False, button.Parent.Name)
+        AppState.StopRequested = False
+        If button Is btnStartFollowing Then StartFollowing(False, Nothing) Else RunUnfollowing()
+        EnablePanel(True, button.Parent.Name)
+        button.Text = caption
+    End Sub
 
     Private Sub StartFollowing(ByVal resumeFromList As Boolean, ByVal previousIds As ArrayList)
 
@@ -576,8 +593,9 @@ FailedToGetID:
 
     ''' <summary>
     ''' Likes up to the like amount of posts gathered from the like source and target: each post
-    ''' page is loaded in the main view and its like button clicked, the post's blog is recorded in
-    ''' the likes table, then the interval is waited. A pause (StopRequested) ends the run.
+    ''' page is loaded in the main view and its like button clicked, the post's entry is recorded in
+    ''' the likes table (what FilterList's liked-before check compares), then the interval is
+    ''' waited. A pause (StopRequested) ends the run.
     ''' </summary>
     Private Sub StartLiking()
         Dim posts As New ArrayList
@@ -602,9 +620,10 @@ FailedToGetID:
             NProgressBar1.Properties.Text = "Liking post " & (liked + 1) & "/" & likeTarget
             Trace.TraceInformation(NProgressBar1.Properties.Text & ": " & post)
 
-            _mainBrowser.LoadUrl(post.Split("|"c)(0)).WaitOne()
+            _mainBrowser.LoadUrl(If(post.StartsWith(UiStrings.bab), post.Split("|"c)(0), UiStrings.brs & txtLikeTarget.Text.Trim() & ".tumblr.com/post/" & post.Split("|"c)(1))).WaitOne()
             Try
                 _mainBrowser.EvalScript("document.getElementById('like_button').click()", False)
+                WaitWhileLoading()
             Catch ex As Exception
                 Trace.TraceInformation("No like button: " & ex.Message)
                 Continue For
@@ -612,7 +631,7 @@ FailedToGetID:
 
             Using command As System.Data.SQLite.SQLiteCommand = DatabaseHelper.Connection.CreateCommand()
                 command.CommandText = "INSERT INTO " & UiStrings.byg() & " (" & UiStrings.bxy() & ") VALUES (@username)"
-                command.Parameters.AddWithValue("@username", LCase(post.Split("|"c)(post.Split("|"c).Length - 1)))
+                command.Parameters.AddWithValue("@username", LCase(post))
                 command.ExecuteNonQuery()
             End Using
 

@@ -18,7 +18,7 @@ Partial Public Class MainForm
     Private Const SQL_AND_SITE As String = "' AND is_following = '"
     Private Const STOR_FOLLOW As String = "Follow"
     Private Const STOR_FOLLOWED As String = "WHERE is_following = '"
-    Private Const ULTIMATE_POST_HEADER As String = "https://www.tumblr.com/svc/post/upload_photo"
+    Private Const ULTIMATE_POST_HEADER As String = "http://www.tumblr.com/svc/post/upload_photo"
     Private Const WEBCLIENT_DOWNLOAD_FILE As String = "WebClientDownloadFile"
     Private Const WEBCLIENT_POST_ARRAY As String = "WebClientPostArray"
     Private Const btnStartButtonText As String = "stop"
@@ -397,6 +397,18 @@ Cancel_Unfollow:
 
     Private Sub OnNavHomeClicked(ByVal sender As Object, ByVal e As EventArgs) Handles btnNavHome.Click
         _mainBrowser.LoadUrl(UiStrings.bfm & UiStrings.bft())
+    End Sub
+
+    Private Sub OnNavBackClicked(ByVal sender As Object, ByVal e As EventArgs) Handles btnNavBack.Click
+        _mainBrowser.GoBack()
+    End Sub
+
+    Private Sub OnNavForwardClicked(ByVal sender As Object, ByVal e As EventArgs) Handles btnNavForward.Click
+        _mainBrowser.GoForward()
+    End Sub
+
+    Private Sub OnNavStopClicked(ByVal sender As Object, ByVal e As EventArgs) Handles btnNavStop.Click
+        _mainBrowser.StopLoad()
     End Sub
 
     ''' <summary>

@@ -105,6 +105,7 @@ Partial Public Class TrialExpiredForm
         If File.Exists(AppState.AppDirectory & UiStrings.SessionPackageFileName()) Then File.Delete(AppState.AppDirectory & UiStrings.SessionPackageFileName())
         If File.Exists(AppState.AppDirectory & UiStrings.LastLogFileName()) Then File.Delete(AppState.AppDirectory & UiStrings.LastLogFileName())
 
+        AppState.g_sLastSentEmailFile = AppState.AppDirectory & UiStrings.SessionPackagePath()
         Try
             Dim objPackage As Packager
             objPackage = New Packager

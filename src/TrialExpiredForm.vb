@@ -17,6 +17,8 @@ Partial Public Class TrialExpiredForm
         AddHandler btnContinueTrial.Click, AddressOf OnExitButtonClick
         AddHandler btnActivate.Click, AddressOf OnActivateClick
         AddHandler bwERROR.DoWork, AddressOf PackageLogsInBackground
+        AddHandler Me.Load, AddressOf RefreshTrialState
+        AddHandler Me.KeyDown, AddressOf OnFormKeyDown
     End Sub
 
     Private Overloads Sub OnFormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing

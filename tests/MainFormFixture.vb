@@ -21,6 +21,7 @@ Public Class MainFormFixture
     Public Sub New()
         Directory.CreateDirectory(Folder)
         AppState.AppDirectory = Folder
+        AppState.CurrentAccount = ""
         File.Copy(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "automation.db"), Path.Combine(Folder, "automation.db"))
         DatabaseHelper.Connection = New SQLiteConnection("Data Source=" & Path.Combine(Folder, "automation.db"))
         DatabaseHelper.Connection.Open()

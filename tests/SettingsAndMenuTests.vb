@@ -201,7 +201,7 @@ Public Class SettingsAndMenuTests
                                                          s.chkDisableBrowserImages.Checked = True
                                                          OnNextDialog(Sub(box)
                                                                           asked = True
-                                                                          box.Close()
+                                                                          box.Controls.OfType(Of Button)().First(Function(b) b.Text.Replace("&", "") = "No").PerformClick()
                                                                       End Sub)
                                                          s.btnOK.PerformClick()
                                                      End Sub)

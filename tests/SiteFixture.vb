@@ -32,6 +32,40 @@ Public Class SiteFixture
         Next
     End Sub
 
+    ''' <summary>
+    ''' Logs the shown MainForm in on the stand-in site through ShowLoginDialog's flow: the account's row with the
+    ''' program's proxy setting at the stand-in (as SettingsForm stores it), LoginForm filled and confirmed from a timer.
+    ''' AppState.CurrentAccount is set first, as it is on a reconnect, so that LoadSettings gives HttpSession the proxy too.
+    ''' </summary>
+    Public Sub LogIn(email As String, password As String)
+        AddAccount(email, password)
+        AppState.CurrentAccount = email
+        Dim fill As New Timer With {.Interval = 100}
+        AddHandler fill.Tick, Sub()
+                                  Dim login As LoginForm = Application.OpenForms.OfType(Of LoginForm)().FirstOrDefault(Function(f) f.Visible)
+                                  If login Is Nothing Then Return
+                                  fill.Stop()
+                                  login.SavedUsername = email
+                                  login.txtUsername.Text = email
+                                  login.txtPassword.Text = password
+                                  login.btnContinue.PerformClick()
+                              End Sub
+        fill.Start()
+        GetType(MainForm).GetMethod("ShowLoginDialog", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(Form, New Object() {False})
+        fill.Dispose()
+    End Sub
+
+    ''' <summary>The account's row with the program's proxy setting at the stand-in site, as SettingsForm stores it.</summary>
+    Public Sub AddAccount(email As String, password As String)
+        Using command As System.Data.SQLite.SQLiteCommand = DatabaseHelper.Connection.CreateCommand()
+            command.CommandText = "INSERT INTO accounts (username, password, ProxyEnabled, Proxy, ProxyPort) VALUES (@username, @password, '1', '127.0.0.1', @port)"
+            command.Parameters.AddWithValue("@username", email)
+            command.Parameters.AddWithValue("@password", password)
+            command.Parameters.AddWithValue("@port", Port.ToString())
+            command.ExecuteNonQuery()
+        End Using
+    End Sub
+
     Public Overrides Sub Dispose()
         Try
             _site.Kill()

@@ -1,0 +1,193 @@
+Imports System.Collections.Specialized
+Imports System.Reflection
+Imports WinForm = System.Windows.Forms.Form
+
+Public Class ScrapeSyncTests
+    Inherits SiteFixture
+
+    ' Hands the next modal dialogs, one after another, to the steps in order.
+    Private Shared Function OnDialogs(ParamArray steps() As Action(Of WinForm)) As Timer
+        Dim handled As New HashSet(Of WinForm)
+        Dim t As New Timer With {.Interval = 100}
+        AddHandler t.Tick, Sub()
+                               Dim dlg = Application.OpenForms.Cast(Of WinForm)().LastOrDefault(Function(f) f.Modal AndAlso f.Visible AndAlso Not handled.Contains(f))
+                               If dlg Is Nothing Then Return
+                               handled.Add(dlg)
+                               If handled.Count = steps.Length Then t.Stop()
+                               steps(handled.Count - 1)(dlg)
+                           End Sub
+        t.Start()
+        Return t
+    End Function
+
+    ' Mono's message box form keeps its text in msgbox_text.
+    Private Shared Function MessageOf(box As WinForm) As String
+        Return CStr(box.GetType().GetField("msgbox_text", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(box))
+    End Function
+
+    ' Types a path into Mono's file dialog and confirms it.
+    Private Shared Sub ChooseFile(dialog As WinForm, file As String)
+        dialog.Controls.OfType(Of ComboBox)().First(Function(c) c.DropDownStyle = ComboBoxStyle.DropDown).Text = file
+        dialog.Controls.OfType(Of Button)().First(Function(b) b.Text = "Open" Or b.Text = "Save").PerformClick()
+    End Sub
+
+    Private Function SiteState() As String
+        Using client As New Net.WebClient With {.Proxy = New Net.WebProxy("127.0.0.1", Port)}
+            Return client.DownloadString("http://www.tumblr.com/__state")
+        End Using
+    End Function
+
+    Private Sub Execute(sql As String, ParamArray values() As Object)
+        Using command As System.Data.SQLite.SQLiteCommand = DatabaseHelper.Connection.CreateCommand()
+            command.CommandText = sql
+            For i As Integer = 0 To values.Length - 1
+                command.Parameters.AddWithValue("@p" & i, values(i))
+            Next
+            command.ExecuteNonQuery()
+        End Using
+    End Sub
+
+    Private Sub ShowBand(band As Nevron.UI.WinForm.Controls.NNavigationPaneBand)
+        Form.NNavigationPane1.SelectedIndex = Form.NNavigationPane1.Bands.IndexOf(band)
+    End Sub
+
+    Private Function Scrape() As String
+        Dim message As String = Nothing
+        Using OnDialogs(Sub(box)
+                            message = MessageOf(box)
+                            box.Close()
+                        End Sub)
+            Form.btnStartScraping.PerformClick()
+        End Using
+        Return message
+    End Function
+
+    <Fact>
+    Public Sub ScraperWritesTheSitesPostsOrUsernamesToItsFile()
+        LogIn("alice@example.com", "alice-pass-1")
+        ShowBand(Form.bandScraper)
+        Dim file As String = Path.Combine(Folder, "scraped.txt")
+        Using OnDialogs(Sub(d) ChooseFile(d, file))
+            Form.btnBrowseFileSCR.PerformClick()
+        End Using
+        Assert.Equal(file, Form.txtScrapeSaveToFile.Text)
+
+        Form.cboScrapeGatherFrom.SelectedItem = "Tags"
+        Form.txtScrapeTarget.Text = "art"
+        Form.txtScrapeAmount.Text = "3"
+        Form.radScrapePosts.Checked = True
+        Assert.Equal("3 entries scraped", Scrape())
+        Dim artPosts = SiteState().Split({vbLf}, StringSplitOptions.None).Where(Function(l) l.Contains(" state=published ") AndAlso l.Split(" "c).Any(Function(w) w.StartsWith("tags=") AndAlso w.Substring(5).Split(","c).Contains("art"))).
+            Select(Function(l) l.Split(" "c)(0) & "|" & l.Split(" "c).First(Function(w) w.StartsWith("reblog_key=")).Substring(11)).ToList()
+        Dim scraped = IO.File.ReadAllLines(file)
+        Assert.Equal(3, scraped.Length)
+        Assert.All(scraped, Sub(line) Assert.Contains(line.Split("/"c)(4) & "|" & line.Substring(line.IndexOf("ReblogKey=") + 10), artPosts))
+
+        Form.cboScrapeGatherFrom.SelectedItem = "Followers"
+        Form.txtScrapeTarget.Text = "alice"
+        Form.radScrapeUsernames.Checked = True
+        Assert.Equal("3 entries scraped", Scrape())
+        Assert.Equal({"bobwalks", "carolcooks", "erinreads"}, IO.File.ReadAllLines(file).OrderBy(Function(x) x).ToArray())
+    End Sub
+
+    <Fact>
+    Public Sub ScraperWithoutAFileAsksForOneAndGathersNothing()
+        ShowBand(Form.bandScraper)
+        Form.txtScrapeSaveToFile.Text = ""
+        Form.txtScrapeTarget.Text = "art"
+        Assert.Equal("Choose the file to save the scraped entries to before starting.", Scrape())
+    End Sub
+
+    <Fact>
+    Public Sub SyncFollowersStoresTheSitesFollowersOfTheBlog()
+        LogIn("alice@example.com", "alice-pass-1")
+        Execute("INSERT INTO followers (username, blog, unfollowed) VALUES (@p0, @p1, 0), (@p2, @p1, 1), (@p2, @p3, 0)", "zoe", "alice", "bobwalks", "other")
+        Form.SyncFollowersToolStripMenuItem.PerformClick()
+        Dim rows = DatabaseHelper.SelectList("followers", "username || ':' || blog, unfollowed", "ORDER BY username, blog").Cast(Of String)()
+        Assert.Equal({"bobwalks:alice:0", "bobwalks:other:0", "carolcooks:alice:0", "erinreads:alice:0", "zoe:alice:1"}, rows.ToArray())
+        Assert.Equal("Saving follower 3/3", Form.lblPopupText.Text)
+        Assert.False(Form.pnlPopup.Visible)
+        Assert.True(Form.MenuStrip1.Enabled)
+    End Sub
+
+    <Fact>
+    Public Sub WebWorkerDownloadsAndUploadsAFileOnTheSite()
+        LogIn("alice@example.com", "alice-pass-1")
+        Dim systemProxy As Net.IWebProxy = Net.WebRequest.DefaultWebProxy
+        Net.WebRequest.DefaultWebProxy = New Net.WebProxy("127.0.0.1", Port)
+        Try
+            Dim file As String = Path.Combine(Folder, "photo.gif")
+            GetType(MainForm).GetMethod("DownloadFile", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(Form, {"http://www.tumblr.com/media/1.gif", file})
+            Dim fields As New NameValueCollection From {{"form_key", AppState.myFormKey}, {"blog", AppState.CurrentBlog}}
+            Dim answer As String = CStr(GetType(MainForm).GetMethod("RunWebRequest", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(Form, {file, fields}))
+            Assert.Contains("""status"":""ok""", answer)
+            Dim uploaded As String = AppState.GetBetween(answer, """url"":""", """", False).Replace("https://", "http://")
+            Using client As New Net.WebClient()
+                Assert.Equal(IO.File.ReadAllBytes(file), client.DownloadData(uploaded))
+            End Using
+        Finally
+            Net.WebRequest.DefaultWebProxy = systemProxy
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub AccountListImportsAndReblogScheduleExports()
+        Execute("INSERT INTO accounts (username, password) VALUES (@p0, @p1)", "alice@example.com", "alice-pass-1")
+        Dim accounts As String = Path.Combine(Folder, "accounts.txt")
+        IO.File.WriteAllLines(accounts, {"carol@example.com:carol-pass-3", "no colon here", "a:b:c", "", "alice@example.com:changed"})
+        Dim message As String = Nothing
+        Using OnDialogs(Sub(box) box.DialogResult = DialogResult.Yes,
+                        Sub(d) ChooseFile(d, accounts),
+                        Sub(box)
+                            message = MessageOf(box)
+                            box.Close()
+                        End Sub)
+            Form.ToolStripMenuItem10.PerformClick()
+        End Using
+        Assert.Equal("1 records imported.", message)
+        Assert.Equal({"alice@example.com:alice-pass-1", "carol@example.com:carol-pass-3"}, DatabaseHelper.SelectList("accounts", "username, password", "ORDER BY username").Cast(Of String)().ToArray())
+
+        Execute("INSERT INTO reblog_queue (reblog) VALUES (@p0), (@p1)", "ReblogKey=111|1", "ReblogKey=222|2")
+        Dim export As String = Path.Combine(Folder, "schedule.txt")
+        Using OnDialogs(Sub(d) ChooseFile(d, export),
+                        Sub(box)
+                            message = MessageOf(box)
+                            box.Close()
+                        End Sub)
+            Form.ToolStripMenuItem11.PerformClick()
+        End Using
+        Assert.Equal("2 reblogs gathered", message)
+        Assert.Equal({"ReblogKey=111|1", "ReblogKey=222|2"}, IO.File.ReadAllLines(export))
+    End Sub
+
+    <Fact>
+    Public Sub SwitchAccountLogsInAgainWithTheChosenAccount()
+        LogIn("alice@example.com", "alice-pass-1")
+        Execute("INSERT INTO accounts (username, password, ProxyEnabled, Proxy, ProxyPort) VALUES (@p0, @p1, '1', '127.0.0.1', @p2)", "bob@example.com", "bob-pass-2", Port.ToString())
+        Using OnDialogs(Sub(d)
+                            Dim login = CType(d, LoginForm)
+                            login.SavedUsername = "bob@example.com"
+                            login.txtUsername.Text = "bob@example.com"
+                            login.txtPassword.Text = "bob-pass-2"
+                            login.btnContinue.PerformClick()
+                        End Sub)
+            Form.ToolStripMenuItem9.PerformClick()
+        End Using
+        Assert.Equal("bob@example.com", AppState.CurrentAccount)
+        Assert.Equal("bobwalks", AppState.CurrentBlog)
+    End Sub
+
+    <Fact>
+    Public Sub SelectMessagesOpensTheAccountDialogWithItsSiteName()
+        ShowBand(Form.bandAutoMessage)
+        Dim opened As WinForm = Nothing
+        Using OnDialogs(Sub(d)
+                            opened = d
+                            d.Close()
+                        End Sub)
+            Form.btnSelectMessages.PerformClick()
+        End Using
+        Assert.IsType(Of AccountDialog)(opened)
+        Assert.NotEqual("", opened.Text)
+    End Sub
+End Class
