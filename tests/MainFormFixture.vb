@@ -38,6 +38,19 @@ Public Class MainFormFixture
         End Get
     End Property
 
+    ' Acts on the next modal dialog (a form or a message box) once it is shown.
+    Protected Function OnNextDialog(act As Action(Of System.Windows.Forms.Form)) As Timer
+        Dim t As New Timer With {.Interval = 100}
+        AddHandler t.Tick, Sub()
+                               Dim dlg = Application.OpenForms.Cast(Of System.Windows.Forms.Form)().LastOrDefault(Function(f) f.Modal AndAlso f.Visible)
+                               If dlg Is Nothing Then Return
+                               t.Stop()
+                               act(dlg)
+                           End Sub
+        t.Start()
+        Return t
+    End Function
+
     Public Shared Sub Pump(seconds As Double)
         Dim until As Date = Now.AddSeconds(seconds)
         Do

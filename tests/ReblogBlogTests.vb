@@ -5,19 +5,6 @@ Imports WinForm = System.Windows.Forms.Form
 Public Class ReblogBlogTests
     Inherits SiteFixture
 
-    ' Acts on the next modal dialog (a form or a message box) once it is shown.
-    Private Function OnNextDialog(act As Action(Of WinForm)) As Timer
-        Dim t As New Timer With {.Interval = 100}
-        AddHandler t.Tick, Sub()
-                               Dim dlg = Application.OpenForms.Cast(Of WinForm)().LastOrDefault(Function(f) f.Modal AndAlso f.Visible)
-                               If dlg Is Nothing Then Return
-                               t.Stop()
-                               act(dlg)
-                           End Sub
-        t.Start()
-        Return t
-    End Function
-
     ' The text of a message box (Mono draws it from the box's own field).
     Private Shared Function MessageText(box As WinForm) As String
         Return CStr(box.GetType().GetField("msgbox_text", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).GetValue(box))

@@ -13,19 +13,6 @@ Public Class SettingsAndMenuTests
         GetType(MainForm).GetMethod(name, BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(Form, args)
     End Sub
 
-    ' Runs act on the next modal dialog (a form, or a message box) once it is shown.
-    Private Function OnNextDialog(act As Action(Of WinForm)) As Timer
-        Dim t As New Timer With {.Interval = 100}
-        AddHandler t.Tick, Sub()
-                               Dim dlg = Application.OpenForms.Cast(Of WinForm)().LastOrDefault(Function(f) f.Modal AndAlso f.Visible)
-                               If dlg Is Nothing Then Return
-                               t.Stop()
-                               act(dlg)
-                           End Sub
-        t.Start()
-        Return t
-    End Function
-
     Private Function OpenSettings(item As ToolStripMenuItem, act As Action(Of SettingsForm)) As Integer
         Dim tab As Integer = -1
         Using OnNextDialog(Sub(f)
