@@ -616,7 +616,7 @@ FailedToGetID:
         GatherItems(UiStrings.buy, False, posts, cboLikeGatherFrom.SelectedItem.ToString(), UiStrings.GatherMode, txtLikeTarget.Text.Trim(), likeTarget, "")
 
         For Each post As String In posts
-            If AppState.StopRequested Or liked >= likeTarget Then Exit For
+            If AppState.StopRequested Then Exit For
             NProgressBar1.Properties.Text = "Liking post " & (liked + 1) & "/" & likeTarget
             Trace.TraceInformation(NProgressBar1.Properties.Text & ": " & post)
 

@@ -2,20 +2,15 @@
 Namespace Nevron
 
     Public Class NLicense
-        Public ReadOnly Property Key As String
-
         Public Sub New(key As String)
-            Me.Key = key
         End Sub
     End Class
 
     Public NotInheritable Class NLicenseManager
         Public Shared ReadOnly Property Instance As New NLicenseManager()
-        Public Property License As NLicense
         Public Property LockLicense As Boolean
 
         Public Sub SetLicense(license As NLicense)
-            Me.License = license
         End Sub
     End Class
 

@@ -125,10 +125,6 @@ Public Module SiteState
         Return Posts.Where(Function(p) p.State = "published").OrderByDescending(Function(p) p.Created).ToList()
     End Function
 
-    Public Function PrimaryBlog(email As String) As String
-        Return Accounts(email).Blogs(0)
-    End Function
-
     Public Function LikersOf(post As Post) As List(Of String)
         Return Accounts.Values.Where(Function(a) a.Likes.Contains(post.Id)).Select(Function(a) a.Blogs(0)).ToList()
     End Function
