@@ -213,7 +213,7 @@ Public Class LicenceFormsTests
                 If f.GetType().Name = "MessageBoxForm" Then
                     boxOpen = True
                     If _closing.Add(f) Then
-                        Messages.Add(CStr(f.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(f)))
+                        Messages.Add(MainFormFixture.MessageText(f))
                         f.BeginInvoke(New MethodInvoker(AddressOf f.Close))
                     End If
                 ElseIf Now > _until AndAlso Not TypeOf f Is MainForm Then

@@ -1,34 +1,7 @@
 Imports System.Reflection
-Imports WinForm = System.Windows.Forms.Form
 
 Public Class LoginTests
     Inherits SiteFixture
-
-    ' Runs act on the next modal dialog of type T once it is shown.
-    Private Shared Sub OnDialog(Of T As WinForm)(act As Action(Of T))
-        Dim timer As New Timer With {.Interval = 100}
-        AddHandler timer.Tick, Sub()
-                                   Dim dlg As T = Application.OpenForms.OfType(Of T)().LastOrDefault(Function(f) f.Modal AndAlso f.Visible)
-                                   If dlg Is Nothing Then Return
-                                   timer.Dispose()
-                                   act(dlg)
-                               End Sub
-        timer.Start()
-    End Sub
-
-    ' Closes the next message box and hands on its text (Mono's message box form keeps it in msgbox_text).
-    Private Shared Sub OnMessage(act As Action(Of String))
-        Dim timer As New Timer With {.Interval = 100}
-        AddHandler timer.Tick, Sub()
-                                   Dim box As WinForm = Application.OpenForms.Cast(Of WinForm)().LastOrDefault(Function(f) f.GetType().Name = "MessageBoxForm")
-                                   If box Is Nothing Then Return
-                                   timer.Dispose()
-                                   Dim text As String = CStr(box.GetType().GetField("msgbox_text", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(box))
-                                   box.Close()
-                                   act(text)
-                               End Sub
-        timer.Start()
-    End Sub
 
     Private Sub ShowLoginDialog()
         GetType(MainForm).GetMethod("ShowLoginDialog", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(Form, New Object() {False})
@@ -51,19 +24,21 @@ Public Class LoginTests
     <Fact>
     Public Sub NewAccountWithItsProxyLogsInThroughTheLoginDialog()
         Dim tab As Integer = -1
-        OnDialog(Of LoginForm)(Sub(login)
-                                   login.txtUsername.Text = "alice@example.com"
-                                   login.txtPassword.Text = "alice-pass-1"
-                                   OnDialog(Of SettingsForm)(Sub(settings)
-                                                                 tab = settings.NTabControl1.SelectedIndex
-                                                                 settings.chkEnableProxy.Checked = True
-                                                                 settings.txtProxy.Text = "127.0.0.1"
-                                                                 settings.txtPort.Text = Port.ToString()
-                                                                 settings.btnOK.PerformClick()
-                                                             End Sub)
-                                   GetType(LinkLabel).GetMethod("OnLinkClicked", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(login.lblProxySettings, New Object() {New LinkLabelLinkClickedEventArgs(login.lblProxySettings.Links(0))})
-                                   login.btnContinue.PerformClick()
-                               End Sub)
+        OnNextDialog(Sub(f)
+                         Dim login = CType(f, LoginForm)
+                         login.txtUsername.Text = "alice@example.com"
+                         login.txtPassword.Text = "alice-pass-1"
+                         OnNextDialog(Sub(s)
+                                          Dim settings = CType(s, SettingsForm)
+                                          tab = settings.NTabControl1.SelectedIndex
+                                          settings.chkEnableProxy.Checked = True
+                                          settings.txtProxy.Text = "127.0.0.1"
+                                          settings.txtPort.Text = Port.ToString()
+                                          settings.btnOK.PerformClick()
+                                      End Sub)
+                         GetType(LinkLabel).GetMethod("OnLinkClicked", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(login.lblProxySettings, New Object() {New LinkLabelLinkClickedEventArgs(login.lblProxySettings.Links(0))})
+                         login.btnContinue.PerformClick()
+                     End Sub)
         ShowLoginDialog()
 
         Assert.Equal(2, tab)
@@ -80,19 +55,22 @@ Public Class LoginTests
     Public Sub WrongPasswordIsReportedAndTheDialogAskedAgain()
         AddAccount("bob@example.com", "")
         Dim message As String = Nothing
-        OnDialog(Of LoginForm)(Sub(login)
-                                   login.SavedUsername = "bob@example.com"
-                                   login.txtUsername.Text = "bob@example.com"
-                                   login.txtPassword.Text = "not-bobs"
-                                   OnMessage(Sub(text)
-                                                 message = text
-                                                 OnDialog(Of LoginForm)(Sub(again)
-                                                                            again.txtPassword.Text = "bob-pass-2"
-                                                                            again.btnContinue.PerformClick()
-                                                                        End Sub)
-                                             End Sub)
-                                   login.btnContinue.PerformClick()
-                               End Sub)
+        OnNextDialog(Sub(f)
+                         Dim login = CType(f, LoginForm)
+                         login.SavedUsername = "bob@example.com"
+                         login.txtUsername.Text = "bob@example.com"
+                         login.txtPassword.Text = "not-bobs"
+                         login.btnContinue.PerformClick()
+                     End Sub,
+                     Sub(box)
+                         message = MessageText(box)
+                         box.Close()
+                         OnNextDialog(Sub(f)
+                                          Dim again = CType(f, LoginForm)
+                                          again.txtPassword.Text = "bob-pass-2"
+                                          again.btnContinue.PerformClick()
+                                      End Sub)
+                     End Sub)
         ShowLoginDialog()
 
         Assert.Equal(Resources.UiStrings.NotLoggedInStatus(), message)
@@ -104,12 +82,15 @@ Public Class LoginTests
     Public Sub EmptyNameIsRefusedWithTheFormsMessage()
         Dim message As String = Nothing
         Using login As New LoginForm
-            OnDialog(Of LoginForm)(Sub(shown)
-                                       OnMessage(Sub(text) message = text)
-                                       shown.txtPassword.Text = "some-pass"
-                                       shown.btnContinue.PerformClick()
-                                       shown.btnCancel.PerformClick()
-                                   End Sub)
+            OnNextDialog(Sub(f)
+                             OnNextDialog(Sub(box)
+                                              message = MessageText(box)
+                                              box.Close()
+                                          End Sub)
+                             login.txtPassword.Text = "some-pass"
+                             login.btnContinue.PerformClick()
+                             login.btnCancel.PerformClick()
+                         End Sub)
             login.ShowDialog()
         End Using
 

@@ -38,18 +38,47 @@ Public Class MainFormFixture
         End Get
     End Property
 
-    ' Acts on the next modal dialog (a form or a message box) once it is shown.
-    Protected Function OnNextDialog(act As Action(Of System.Windows.Forms.Form)) As Timer
+    ' Hands the next modal dialogs (forms or message boxes), one after another, to the steps in order.
+    Protected Shared Function OnNextDialog(ParamArray steps() As Action(Of System.Windows.Forms.Form)) As Timer
+        Dim handled As New HashSet(Of System.Windows.Forms.Form)
         Dim t As New Timer With {.Interval = 100}
         AddHandler t.Tick, Sub()
-                               Dim dlg = Application.OpenForms.Cast(Of System.Windows.Forms.Form)().LastOrDefault(Function(f) f.Modal AndAlso f.Visible)
+                               Dim dlg = Application.OpenForms.Cast(Of System.Windows.Forms.Form)().LastOrDefault(Function(f) f.Modal AndAlso f.Visible AndAlso Not handled.Contains(f))
                                If dlg Is Nothing Then Return
-                               t.Stop()
-                               act(dlg)
+                               handled.Add(dlg)
+                               If handled.Count = steps.Length Then t.Stop()
+                               steps(handled.Count - 1)(dlg)
                            End Sub
         t.Start()
         Return t
     End Function
+
+    ' The click's dialog, closed at once.
+    Protected Shared Function DialogOpenedBy(click As Action) As System.Windows.Forms.Form
+        Dim opened As System.Windows.Forms.Form = Nothing
+        Using OnNextDialog(Sub(f)
+                               opened = f
+                               f.Close()
+                           End Sub)
+            click()
+        End Using
+        Return opened
+    End Function
+
+    ' Mono's message box form keeps its text in msgbox_text.
+    Public Shared Function MessageText(box As System.Windows.Forms.Form) As String
+        Return CStr(box.GetType().GetField("msgbox_text", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).GetValue(box))
+    End Function
+
+    Protected Shared Sub Answer(box As System.Windows.Forms.Form, button As String)
+        box.Controls.OfType(Of Button)().First(Function(b) b.Text.Replace("&", "") = button).PerformClick()
+    End Sub
+
+    ' Types a path into Mono's file dialog and confirms it.
+    Protected Shared Sub ChooseFile(dialog As System.Windows.Forms.Form, file As String)
+        dialog.Controls.OfType(Of ComboBox)().First(Function(c) c.DropDownStyle = ComboBoxStyle.DropDown).Text = file
+        dialog.Controls.OfType(Of Button)().First(Function(b) b.Text = "Open" Or b.Text = "Save").PerformClick()
+    End Sub
 
     Public Shared Sub Pump(seconds As Double)
         Dim until As Date = Now.AddSeconds(seconds)

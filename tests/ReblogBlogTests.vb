@@ -1,18 +1,8 @@
 Imports System.Data.SQLite
 Imports System.Net
-Imports WinForm = System.Windows.Forms.Form
 
 Public Class ReblogBlogTests
     Inherits SiteFixture
-
-    ' The text of a message box (Mono draws it from the box's own field).
-    Private Shared Function MessageText(box As WinForm) As String
-        Return CStr(box.GetType().GetField("msgbox_text", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).GetValue(box))
-    End Function
-
-    Private Shared Sub Answer(box As WinForm, button As String)
-        box.Controls.OfType(Of Button)().First(Function(b) b.Text.Replace("&", "") = button).PerformClick()
-    End Sub
 
     ' One section of the site's state, read through the proxy as the program reaches the site.
     Private Function SiteLines(section As String) As List(Of String)
@@ -127,12 +117,7 @@ Public Class ReblogBlogTests
         Dim id As String = post.Split(" "c)(0)
         Run("INSERT INTO reblog_queue (reblog) VALUES (@p0)", "ReblogKey=" & post.Split({" reblog_key="}, StringSplitOptions.None)(1).Split(" "c)(0) & "|" & id)
         Dim schedule As String = Path.Combine(Folder, "schedule.txt")
-        Using OnNextDialog(Sub(f)
-                               Dim all = f.Controls.Cast(Of Control)().SelectMany(Function(c) c.Controls.Cast(Of Control)().Concat({c})).ToList()
-                               all.OfType(Of ComboBox)().First(Function(c) c.Visible AndAlso c.DropDownStyle = ComboBoxStyle.DropDown).Text = schedule
-                               OnNextDialog(Sub(box) box.Close())
-                               all.OfType(Of Button)().First(Function(b) b.Text.Replace("&", "") = "Save").PerformClick()
-                           End Sub)
+        Using OnNextDialog(Sub(f) ChooseFile(f, schedule), Sub(box) box.Close())
             Form.ToolStripMenuItem11.PerformClick()
         End Using
         Form.cboReblogGatherFrom.SelectedItem = Resources.UiStrings.GatherFromFile
@@ -157,12 +142,10 @@ Public Class ReblogBlogTests
         Assert.Equal(2, DatabaseHelper.SelectInteger("reblog_queue", "*", ""))
 
         Dim done As String = ""
-        Using OnNextDialog(Sub(box)
-                               OnNextDialog(Sub(box2)
-                                                done = MessageText(box2)
-                                                box2.Close()
-                                            End Sub)
-                               Answer(box, "Yes")
+        Using OnNextDialog(Sub(box) Answer(box, "Yes"),
+                           Sub(box)
+                               done = MessageText(box)
+                               box.Close()
                            End Sub)
             Form.ToolStripMenuItem12.PerformClick()
         End Using
@@ -294,14 +277,7 @@ Public Class ReblogBlogTests
     <Fact>
     Public Sub SelectBlogsOpensTheConfigurationForm()
         Show(5)
-        Dim opened As WinForm = Nothing
-        Using OnNextDialog(Sub(f)
-                               opened = f
-                               f.Close()
-                           End Sub)
-            Form.btnSelectBlogs.PerformClick()
-        End Using
-        Assert.IsType(Of SettingsForm)(opened)
+        Assert.IsType(Of SettingsForm)(DialogOpenedBy(AddressOf Form.btnSelectBlogs.PerformClick))
     End Sub
 
     <Fact>

@@ -5,32 +5,6 @@ Imports WinForm = System.Windows.Forms.Form
 Public Class ScrapeSyncTests
     Inherits SiteFixture
 
-    ' Hands the next modal dialogs, one after another, to the steps in order.
-    Private Shared Function OnDialogs(ParamArray steps() As Action(Of WinForm)) As Timer
-        Dim handled As New HashSet(Of WinForm)
-        Dim t As New Timer With {.Interval = 100}
-        AddHandler t.Tick, Sub()
-                               Dim dlg = Application.OpenForms.Cast(Of WinForm)().LastOrDefault(Function(f) f.Modal AndAlso f.Visible AndAlso Not handled.Contains(f))
-                               If dlg Is Nothing Then Return
-                               handled.Add(dlg)
-                               If handled.Count = steps.Length Then t.Stop()
-                               steps(handled.Count - 1)(dlg)
-                           End Sub
-        t.Start()
-        Return t
-    End Function
-
-    ' Mono's message box form keeps its text in msgbox_text.
-    Private Shared Function MessageOf(box As WinForm) As String
-        Return CStr(box.GetType().GetField("msgbox_text", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(box))
-    End Function
-
-    ' Types a path into Mono's file dialog and confirms it.
-    Private Shared Sub ChooseFile(dialog As WinForm, file As String)
-        dialog.Controls.OfType(Of ComboBox)().First(Function(c) c.DropDownStyle = ComboBoxStyle.DropDown).Text = file
-        dialog.Controls.OfType(Of Button)().First(Function(b) b.Text = "Open" Or b.Text = "Save").PerformClick()
-    End Sub
-
     Private Function SiteState() As String
         Using client As New Net.WebClient With {.Proxy = New Net.WebProxy("127.0.0.1", Port)}
             Return client.DownloadString("http://www.tumblr.com/__state")
@@ -53,10 +27,10 @@ Public Class ScrapeSyncTests
 
     Private Function Scrape() As String
         Dim message As String = Nothing
-        Using OnDialogs(Sub(box)
-                            message = MessageOf(box)
-                            box.Close()
-                        End Sub)
+        Using OnNextDialog(Sub(box)
+                               message = MessageText(box)
+                               box.Close()
+                           End Sub)
             Form.btnStartScraping.PerformClick()
         End Using
         Return message
@@ -67,7 +41,7 @@ Public Class ScrapeSyncTests
         LogIn("alice@example.com", "alice-pass-1")
         ShowBand(Form.bandScraper)
         Dim file As String = Path.Combine(Folder, "scraped.txt")
-        Using OnDialogs(Sub(d) ChooseFile(d, file))
+        Using OnNextDialog(Sub(d) ChooseFile(d, file))
             Form.btnBrowseFileSCR.PerformClick()
         End Using
         Assert.Equal(file, Form.txtScrapeSaveToFile.Text)
@@ -136,12 +110,12 @@ Public Class ScrapeSyncTests
         Dim accounts As String = Path.Combine(Folder, "accounts.txt")
         IO.File.WriteAllLines(accounts, {"carol@example.com:carol-pass-3", "no colon here", "a:b:c", "", "alice@example.com:changed"})
         Dim message As String = Nothing
-        Using OnDialogs(Sub(box) box.DialogResult = DialogResult.Yes,
-                        Sub(d) ChooseFile(d, accounts),
-                        Sub(box)
-                            message = MessageOf(box)
-                            box.Close()
-                        End Sub)
+        Using OnNextDialog(Sub(box) box.DialogResult = DialogResult.Yes,
+                           Sub(d) ChooseFile(d, accounts),
+                           Sub(box)
+                               message = MessageText(box)
+                               box.Close()
+                           End Sub)
             Form.ToolStripMenuItem10.PerformClick()
         End Using
         Assert.Equal("1 records imported.", message)
@@ -149,11 +123,11 @@ Public Class ScrapeSyncTests
 
         Execute("INSERT INTO reblog_queue (reblog) VALUES (@p0), (@p1)", "ReblogKey=111|1", "ReblogKey=222|2")
         Dim export As String = Path.Combine(Folder, "schedule.txt")
-        Using OnDialogs(Sub(d) ChooseFile(d, export),
-                        Sub(box)
-                            message = MessageOf(box)
-                            box.Close()
-                        End Sub)
+        Using OnNextDialog(Sub(d) ChooseFile(d, export),
+                           Sub(box)
+                               message = MessageText(box)
+                               box.Close()
+                           End Sub)
             Form.ToolStripMenuItem11.PerformClick()
         End Using
         Assert.Equal("2 reblogs gathered", message)
@@ -164,13 +138,13 @@ Public Class ScrapeSyncTests
     Public Sub SwitchAccountLogsInAgainWithTheChosenAccount()
         LogIn("alice@example.com", "alice-pass-1")
         Execute("INSERT INTO accounts (username, password, ProxyEnabled, Proxy, ProxyPort) VALUES (@p0, @p1, '1', '127.0.0.1', @p2)", "bob@example.com", "bob-pass-2", Port.ToString())
-        Using OnDialogs(Sub(d)
-                            Dim login = CType(d, LoginForm)
-                            login.SavedUsername = "bob@example.com"
-                            login.txtUsername.Text = "bob@example.com"
-                            login.txtPassword.Text = "bob-pass-2"
-                            login.btnContinue.PerformClick()
-                        End Sub)
+        Using OnNextDialog(Sub(d)
+                               Dim login = CType(d, LoginForm)
+                               login.SavedUsername = "bob@example.com"
+                               login.txtUsername.Text = "bob@example.com"
+                               login.txtPassword.Text = "bob-pass-2"
+                               login.btnContinue.PerformClick()
+                           End Sub)
             Form.ToolStripMenuItem9.PerformClick()
         End Using
         Assert.Equal("bob@example.com", AppState.CurrentAccount)
@@ -180,13 +154,7 @@ Public Class ScrapeSyncTests
     <Fact>
     Public Sub SelectMessagesOpensTheAccountDialogWithItsSiteName()
         ShowBand(Form.bandAutoMessage)
-        Dim opened As WinForm = Nothing
-        Using OnDialogs(Sub(d)
-                            opened = d
-                            d.Close()
-                        End Sub)
-            Form.btnSelectMessages.PerformClick()
-        End Using
+        Dim opened As WinForm = DialogOpenedBy(AddressOf Form.btnSelectMessages.PerformClick)
         Assert.IsType(Of AccountDialog)(opened)
         Assert.NotEqual("", opened.Text)
     End Sub

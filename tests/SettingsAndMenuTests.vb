@@ -47,31 +47,14 @@ Public Class SettingsAndMenuTests
         Assert.Equal(1, OpenSettings(Form.TimeDelayToolStripMenuItem2, close))
         Assert.Equal(2, OpenSettings(Form.ProxyToolStripMenuItem2, close))
 
-        Dim login As New LoginForm()
-        login.Show()
-        login.txtUsername.Text = "linkuser"
-        login.txtPassword.Text = "pw"
-        Dim loginTab As Integer = -1
-        Using OnNextDialog(Sub(f)
-                               loginTab = CType(f, SettingsForm).NTabControl1.SelectedIndex
-                               f.Close()
-                           End Sub)
-            GetType(LinkLabel).GetMethod("OnLinkClicked", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(login.lblProxySettings,
-                {New LinkLabelLinkClickedEventArgs(login.lblProxySettings.Links(0))})
-        End Using
-        login.Dispose()
-        Assert.Equal(2, loginTab)
-
         AppState.aje = True
         Dim failureTab As Integer = -1
-        Using OnNextDialog(Sub(box)
-                               box.Close()
-                               OnNextDialog(Sub(f)
-                                                failureTab = CType(f, SettingsForm).NTabControl1.SelectedIndex
-                                                f.Close()
-                                                OnNextDialog(Sub(box2) box2.Close())
-                                            End Sub)
-                           End Sub)
+        Using OnNextDialog(Sub(box) box.Close(),
+                           Sub(f)
+                               failureTab = CType(f, SettingsForm).NTabControl1.SelectedIndex
+                               f.Close()
+                           End Sub,
+                           Sub(box) box.Close())
             Run("OnLoadFailed", Nothing, New EO.WebBrowser.LoadFailedEventArgs("http://127.0.0.1/", 130, "ERR_PROXY_CONNECTION_FAILED"))
         End Using
         AppState.aje = False
@@ -188,7 +171,7 @@ Public Class SettingsAndMenuTests
                                                          s.chkDisableBrowserImages.Checked = True
                                                          OnNextDialog(Sub(box)
                                                                           asked = True
-                                                                          box.Controls.OfType(Of Button)().First(Function(b) b.Text.Replace("&", "") = "No").PerformClick()
+                                                                          Answer(box, "No")
                                                                       End Sub)
                                                          s.btnOK.PerformClick()
                                                      End Sub)
@@ -243,14 +226,7 @@ Public Class SettingsAndMenuTests
 
     <Fact>
     Public Sub BlacklistOpensTheDialogItNames()
-        Dim opened As WinForm = Nothing
-        Using OnNextDialog(Sub(f)
-                               opened = f
-                               f.Close()
-                           End Sub)
-            Form.BlacklistToolStripMenuItem1.PerformClick()
-        End Using
-        Assert.IsType(Of AboutDialog)(opened)
+        Assert.IsType(Of AboutDialog)(DialogOpenedBy(AddressOf Form.BlacklistToolStripMenuItem1.PerformClick))
     End Sub
 
     <Fact>
