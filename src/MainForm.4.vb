@@ -252,6 +252,17 @@ Partial Public Class MainForm
         Dim frmLogin As New LoginForm
         frmLogin.UseProxy = _activeProfile.ProxyEnabled
         frmLogin.IsReconnect = reconnect
+        ' The stored account (on a reconnect the current one) fills the dialog.
+        Using command As System.Data.SQLite.SQLiteCommand = DatabaseHelper.Connection.CreateCommand()
+            command.CommandText = "SELECT username, password FROM " & UiStrings.AccountDatabase() & " WHERE username = @username OR coalesce(@username, '') = '' ORDER BY rowid LIMIT 1"
+            command.Parameters.AddWithValue("@username", DatabaseHelper.EscapeText(AppState.CurrentAccount))
+            Using reader As System.Data.SQLite.SQLiteDataReader = command.ExecuteReader()
+                If reader.Read() Then
+                    frmLogin.SavedUsername = DatabaseHelper.UnescapeText(Convert.ToString(reader(0)))
+                    frmLogin.SavedPassword = DatabaseHelper.UnescapeText(Convert.ToString(reader(1)))
+                End If
+            End Using
+        End Using
         AppState.ExitRequested = False
         ' tmrLogin stays enabled for the whole loop and is disabled only at the normal exit below;
         ' the early Return on a cancelled reconnect leaves it enabled.

@@ -383,34 +383,6 @@ Cancel_Unfollow:
         _activeProfile.ResetCookies()
     End Sub
 
-    Private Sub OnNavGoClicked(ByVal sender As Object, ByVal e As EventArgs) Handles NavGoButton.Click
-        _mainBrowser.LoadUrl(txtURL.Text)
-    End Sub
-
-    Private Sub OnUrlKeyDown(ByVal sender As Object, ByVal e As KeyEventArgs) Handles txtURL.KeyDown
-        If e.KeyCode = Keys.Return Then NavGoButton.PerformClick()
-    End Sub
-
-    Private Sub OnNavRefreshClicked(ByVal sender As Object, ByVal e As EventArgs) Handles btnNavRefresh.Click
-        _mainBrowser.Reload()
-    End Sub
-
-    Private Sub OnNavHomeClicked(ByVal sender As Object, ByVal e As EventArgs) Handles btnNavHome.Click
-        _mainBrowser.LoadUrl(UiStrings.bfm & UiStrings.bft())
-    End Sub
-
-    Private Sub OnNavBackClicked(ByVal sender As Object, ByVal e As EventArgs) Handles btnNavBack.Click
-        _mainBrowser.GoBack()
-    End Sub
-
-    Private Sub OnNavForwardClicked(ByVal sender As Object, ByVal e As EventArgs) Handles btnNavForward.Click
-        _mainBrowser.GoForward()
-    End Sub
-
-    Private Sub OnNavStopClicked(ByVal sender As Object, ByVal e As EventArgs) Handles btnNavStop.Click
-        _mainBrowser.StopLoad()
-    End Sub
-
     ''' <summary>
     ''' Menu entry that opens the settings dialog on its GENERAL tab.
     ''' </summary>

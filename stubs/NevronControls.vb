@@ -256,11 +256,13 @@ Namespace Nevron.UI.WinForm.Controls
             Return h
         End Function
 
-        Protected Overrides Sub OnLayout(e As LayoutEventArgs)
-            Dim p As New Padding(0, ItemHeight(HeaderItem), 0, ItemHeight(FooterItem))
-            If Padding <> p Then Padding = p
-            MyBase.OnLayout(e)
-        End Sub
+        ' Docked children fill the band between header and footer; anchored ones keep the places the designer gave them.
+        Public Overrides ReadOnly Property DisplayRectangle As Rectangle
+            Get
+                Dim top = ItemHeight(HeaderItem)
+                Return New Rectangle(0, top, ClientSize.Width, Math.Max(0, ClientSize.Height - top - ItemHeight(FooterItem)))
+            End Get
+        End Property
 
         Private Shared Sub Fill(g As Graphics, r As Rectangle, info As NRenderInfo)
             Dim c1 = If(info.Gradient1.IsEmpty, info.Color, info.Gradient1)
@@ -294,10 +296,10 @@ Namespace Nevron.UI.WinForm.Controls
 
         Protected Overrides Sub OnPaint(e As PaintEventArgs)
             MyBase.OnPaint(e)
-            Dim header As New Rectangle(0, 0, ClientSize.Width, Padding.Top)
+            Dim header As New Rectangle(0, 0, ClientSize.Width, DisplayRectangle.Top)
             Fill(e.Graphics, header, HeaderFillInfo)
             DrawItem(e.Graphics, HeaderItem, header, If(Palette.CaptionText.IsEmpty, ForeColor, Palette.CaptionText))
-            DrawItem(e.Graphics, FooterItem, New Rectangle(0, ClientSize.Height - Padding.Bottom, ClientSize.Width, Padding.Bottom), ForeColor)
+            DrawItem(e.Graphics, FooterItem, New Rectangle(0, DisplayRectangle.Bottom, ClientSize.Width, ClientSize.Height - DisplayRectangle.Bottom), ForeColor)
         End Sub
     End Class
 

@@ -52,13 +52,28 @@ Public Class LoginTests
     End Sub
 
     <Fact>
+    Public Sub SecondStartFillsTheStoredAccountAndLogsIn()
+        AddAccount("alice@example.com", "alice-pass-1")
+        Dim filled As String = Nothing
+        Using OnNextDialog(Sub(f)
+                               Dim login = CType(f, LoginForm)
+                               filled = login.txtUsername.Text & " " & login.txtPassword.Text
+                               login.btnContinue.PerformClick()
+                           End Sub)
+            ShowLoginDialog()
+        End Using
+
+        Assert.Equal("alice@example.com alice-pass-1", filled)
+        Assert.Equal("https://www.tumblr.com/dashboard", MainBrowser.Url)
+        Assert.Equal("alice", AppState.CurrentBlog)
+    End Sub
+
+    <Fact>
     Public Sub WrongPasswordIsReportedAndTheDialogAskedAgain()
         AddAccount("bob@example.com", "")
         Dim message As String = Nothing
         OnNextDialog(Sub(f)
                          Dim login = CType(f, LoginForm)
-                         login.SavedUsername = "bob@example.com"
-                         login.txtUsername.Text = "bob@example.com"
                          login.txtPassword.Text = "not-bobs"
                          login.btnContinue.PerformClick()
                      End Sub,

@@ -135,20 +135,31 @@ Public Class ScrapeSyncTests
     End Sub
 
     <Fact>
-    Public Sub SwitchAccountLogsInAgainWithTheChosenAccount()
+    Public Sub SwitchAccountAsksToChangeTheStoredAccountAndLogsInWithTheNewOne()
         LogIn("alice@example.com", "alice-pass-1")
-        Execute("INSERT INTO accounts (username, password, ProxyEnabled, Proxy, ProxyPort) VALUES (@p0, @p1, '1', '127.0.0.1', @p2)", "bob@example.com", "bob-pass-2", Port.ToString())
+        Dim filled As String = Nothing
+        Dim question As String = Nothing
         Using OnNextDialog(Sub(d)
                                Dim login = CType(d, LoginForm)
-                               login.SavedUsername = "bob@example.com"
+                               filled = login.txtUsername.Text
                                login.txtUsername.Text = "bob@example.com"
                                login.txtPassword.Text = "bob-pass-2"
+                               OnNextDialog(Sub(box)
+                                                question = MessageText(box)
+                                                Answer(box, "Yes")
+                                            End Sub)
                                login.btnContinue.PerformClick()
                            End Sub)
             Form.ToolStripMenuItem9.PerformClick()
         End Using
+        Assert.Equal("alice@example.com", filled)
+        Assert.Equal("Change the account 'alice@example.com' to 'bob@example.com'?", question)
         Assert.Equal("bob@example.com", AppState.CurrentAccount)
         Assert.Equal("bobwalks", AppState.CurrentBlog)
+        Using command As System.Data.SQLite.SQLiteCommand = DatabaseHelper.Connection.CreateCommand()
+            command.CommandText = "SELECT group_concat(username) FROM accounts"
+            Assert.Equal("bob@example.com", command.ExecuteScalar())
+        End Using
     End Sub
 
     <Fact>

@@ -33,26 +33,15 @@ Public Class SiteFixture
     End Sub
 
     ''' <summary>
-    ''' Logs the shown MainForm in on the stand-in site through ShowLoginDialog's flow: the account's row with the
-    ''' program's proxy setting at the stand-in (as SettingsForm stores it), LoginForm filled and confirmed from a timer.
-    ''' AppState.CurrentAccount is set first, as it is on a reconnect, so that LoadSettings gives HttpSession the proxy too.
+    ''' Logs the shown MainForm in on the stand-in site as on a later start: the account's row with the program's proxy
+    ''' setting at the stand-in (as SettingsForm stores it), then ShowLoginDialog's flow with LoginForm confirmed as the
+    ''' program fills it from that row.
     ''' </summary>
     Public Sub LogIn(email As String, password As String)
         AddAccount(email, password)
-        AppState.CurrentAccount = email
-        Dim fill As New Timer With {.Interval = 100}
-        AddHandler fill.Tick, Sub()
-                                  Dim login As LoginForm = Application.OpenForms.OfType(Of LoginForm)().FirstOrDefault(Function(f) f.Visible)
-                                  If login Is Nothing Then Return
-                                  fill.Stop()
-                                  login.SavedUsername = email
-                                  login.txtUsername.Text = email
-                                  login.txtPassword.Text = password
-                                  login.btnContinue.PerformClick()
-                              End Sub
-        fill.Start()
-        GetType(MainForm).GetMethod("ShowLoginDialog", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(Form, New Object() {False})
-        fill.Dispose()
+        Using OnNextDialog(Sub(f) CType(f, LoginForm).btnContinue.PerformClick())
+            GetType(MainForm).GetMethod("ShowLoginDialog", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(Form, New Object() {False})
+        End Using
     End Sub
 
     ''' <summary>The account's row with the program's proxy setting at the stand-in site, as SettingsForm stores it.</summary>
