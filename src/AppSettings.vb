@@ -682,16 +682,6 @@ Partial Friend NotInheritable Class AppSettings
         End Set
     End Property
 
-    <UserScopedSetting(), DefaultSettingValue("http://127.0.0.1:8080/latestversion.xml")>
-    Public Property UpdateServerUrl As String
-        Get
-            Return CStr(Me("UpdateServerUrl"))
-        End Get
-        Set(value As String)
-            Me("UpdateServerUrl") = value
-        End Set
-    End Property
-
     <UserScopedSetting(), DefaultSettingValue("False")>
     Public Property WelcomeDontShowAgain As Boolean
         Get

@@ -198,9 +198,8 @@ Public Class HttpSession
         request.ContentType = UiStrings.aty() & boundary
         request.Method = UiStrings.atd()
         request.KeepAlive = True
-        ' The upload shares the session cookies and proxy but not its Referer or user agent.
+        ' The upload shares the session cookies but not its Referer, user agent or proxy settings.
         request.CookieContainer = Me.Cookies
-        request.Proxy = If(Me.ProxyEnabled, Me.ProxyConfig, Nothing)
         request.UserAgent = UiStrings.atz()
 
         Dim response As WebResponse = Nothing

@@ -173,7 +173,7 @@ Partial Public Class MainForm
             NProgressBar1.Visible = False
         Else
             ' Disable Reblogging options until running completes
-            SetCurrentPage(pnlAutoReblog, btnStartReblogging)
+            LockPanel(pnlAutoReblog, btnStartReblogging)
 
             'If the amount is zero, too long or not a number then default it to 100
             If txtReblogSendAmount.Text = "0" Or Len(txtReblogSendAmount.Text) > 8 Then
@@ -240,7 +240,7 @@ Partial Public Class MainForm
                     End If
 
                     ' Disable Reblogging options until running completes
-                    SetCurrentPage(pnlAutoReblog, btnStartReblogging)
+                    LockPanel(pnlAutoReblog, btnStartReblogging)
 
                     ' Gathers up to the limit of entries from the monitored blogs into
                     ' ReblogScheduleList.

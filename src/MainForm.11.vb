@@ -10,7 +10,7 @@ Partial Public Class MainForm
 #Region "Auto Blog"
     Private Sub StartBlogging()
 
-        SetCurrentPage(pnlAutoBlog, btnStartBlogging)
+        LockPanel(pnlAutoBlog, btnStartBlogging)
 
         If txtBlogTotalPosts.Text = UiStrings.DefaultValue() Or Len(txtBlogTotalPosts.Text) > 8 Then
             txtBlogTotalPosts.Text = 100

@@ -717,12 +717,12 @@ Partial Public Class MainForm
 
 
     ''' <summary>
-    ''' Runs at start-up. It asks the licence service for the
+    ''' Runs on every click of the home navigation button. It asks the licence service for the
     ''' latest release and compares its build with the running version, both as integers with the
     ''' separators removed. The result is stored in AppState.TotalNewVersionAvailable; when it is
     ''' True, CheckForUpdate runs and the header text changes.
     ''' </summary>
-    Private Sub CheckForUpdates()
+    Private Sub CheckForUpdates() Handles btnNavHome.Click
 
         Try
 
@@ -738,7 +738,7 @@ Partial Public Class MainForm
 
             ' The newest release comes back through the ByRef Revision argument, and its version
             ' is read from the <Build> element of that text.
-            AppState.License.QlmLicenseObject.GetLatestVersion(AppSettingsModule.Settings.UpdateServerUrl, 5, 3, 0,
+            AppState.License.QlmLicenseObject.GetLatestVersion(AppState.License.QlmLicenseObject.DefaultWebServiceUrl, 5, 3, 0,
             ProductVersion, Build, Revision)
 
             Trace.TraceInformation("Current Version: " & _currentTarget)

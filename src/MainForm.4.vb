@@ -4,7 +4,7 @@ Partial Public Class MainForm
     ''' <summary>
     ''' Builds the running version string, downloads the latest version text for it, and compares
     ''' the two. On a match the user gets an OK/Cancel prompt: Cancel ends the process and OK opens
-    ''' the options dialog. blnReturn is never set to True here, so callers get False on every path
+    ''' the update dialog. blnReturn is never set to True here, so callers get False on every path
     ''' that returns.
     ''' </summary>
     Private Function CheckForUpdate() As Boolean

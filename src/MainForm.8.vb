@@ -65,7 +65,7 @@ Partial Public Class MainForm
         End If
 
         If resumeFromList = False Then
-            SetCurrentPage(pnlAutoFollow, btnStartFollowing)
+            LockPanel(pnlAutoFollow, btnStartFollowing)
             FollowTarget = CInt(txtFollowSendAmount.Text)
         Else
             FollowTarget = previousIds.Count
@@ -585,7 +585,7 @@ FailedToGetID:
     ''' Locks panel's options while its job runs; only button (the job's start/stop button) stays
     ''' usable. EnablePanel(True, panel name) unlocks them.
     ''' </summary>
-    Private Sub SetCurrentPage(ByVal panel As Panel, ByVal button As NButton)
+    Private Sub LockPanel(ByVal panel As Panel, ByVal button As NButton)
         For Each c As Control In panel.Controls
             c.Enabled = c Is button OrElse c.Contains(button)
         Next

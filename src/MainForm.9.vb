@@ -66,7 +66,7 @@ Partial Public Class MainForm
         Trace.TraceInformation("auto unfollow - days to consider follow expired = " & txtUnfollowExcludeDays.Text)
 
         'Set current page flag and enable/disable controls
-        setCurrentPage(pnlAutoUnfollow, btnStartUnfollowing)
+        LockPanel(pnlAutoUnfollow, btnStartUnfollowing)
 
         ' The inputs are trimmed in place so the numeric checks below and the "max" test see the
         ' same text the user sees.
@@ -398,7 +398,6 @@ Cancel_Unfollow:
     Private Sub ShowBrowserDialog(ByVal strTabName As String)
 
         Dim blnImagesDisabled As Boolean
-        SettingsForm.AddAbsentAccountRow()
         Dim blnProxyWasEnabled As Boolean = CBool(DatabaseHelper.SelectString(UiStrings.AccountDatabase(), UiStrings.ProxyEnabledColumn(), UiStrings.AccountWhereUsername() & AppState.CurrentAccount & UiStrings.SqlQuote(), UiStrings.ata()))
 
         blnImagesDisabled = Settings.chkDisableBrowserImages

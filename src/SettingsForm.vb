@@ -14,14 +14,6 @@ Public Class SettingsForm
     ''' </summary>
     Public ActiveTabName As String
 
-    Friend Shared Sub AddAbsentAccountRow()
-        Using command As System.Data.SQLite.SQLiteCommand = DatabaseHelper.Connection.CreateCommand()
-            command.CommandText = "INSERT INTO " & Global.Resources.UiStrings.bed() & " (username) SELECT @username WHERE NOT EXISTS (SELECT 1 FROM " & Global.Resources.UiStrings.bed() & " WHERE username = @username)"
-            command.Parameters.AddWithValue("@username", AppState.CurrentAccount)
-            command.ExecuteNonQuery()
-        End Using
-    End Sub
-
     ''' <summary>
     ''' Only btnOK writes anything, so closing here discards every edit.
     ''' </summary>
@@ -84,8 +76,9 @@ Public Class SettingsForm
         Try
             If chkWindowsStartup.Checked = True Then
                 Trace.TraceInformation(Global.Resources.UiStrings.dnu())
-                ' Opens the same current-user key in both branches, with write access, and stores
-                ' the running executable's path under the bbw() value name.
+                ' Opens the current-user key that the other branch opens, creating it when it is
+                ' missing, with write access, and stores the running executable's path under the
+                ' bbw() value name.
                 Dim rkApp As Microsoft.Win32.RegistryKey = Microsoft.Win32.Registry.CurrentUser.CreateSubKey(Global.Resources.UiStrings.dnv())
                 rkApp.SetValue(Global.Resources.UiStrings.bbw(), Application.ExecutablePath)
                 rkApp.Close()
@@ -130,7 +123,6 @@ Public Class SettingsForm
         ' The shared theme is applied first and ChangeTheme runs after it, so ChangeTheme's
         ' palette values are the ones that remain.
         AppState.CenterForm(Me)
-        AddAbsentAccountRow()
 
         If ActiveTabName = Global.Resources.UiStrings.cnf() Then
             'time delay

@@ -485,7 +485,7 @@ Partial Public Class UpdateForm
         Dim DownloadUrl As String
         Dim FileName As String
         Dim LatestVersion As String
-        AppState.License.QlmLicenseObject.GetLatestVersion(AppSettingsModule.Settings.UpdateServerUrl, 5, 3, 0, DownloadUrl, FileName, LatestVersion)
+        AppState.License.QlmLicenseObject.GetLatestVersion(AppState.License.QlmLicenseObject.DefaultWebServiceUrl, 5, 3, 0, DownloadUrl, FileName, LatestVersion)
 
         System.Diagnostics.Trace.TraceInformation(UiStrings.TraceMessage160_CheckingForVersion & xx)
 

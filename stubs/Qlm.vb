@@ -1,4 +1,4 @@
-' Stand-in for the QLM licence library and wizard (QlmLicenseLib, QlmControls): a licence server that always refuses; GetLatestVersion reads the release record (<Build>, <DownloadUrl>, <FileName>) from the address it is given.
+' Stand-in for the QLM licence library and wizard (QlmLicenseLib, QlmControls): a licence server that always refuses; GetLatestVersion reads the release record (<Build>, <DownloadUrl>, <FileName>) from latestversion.xml at the service's address.
 Imports System.IO
 Imports System.Net
 
@@ -10,7 +10,8 @@ Namespace QlmLicenseLib
         Private _licenseKey As String = String.Empty
         Private _activationKey As String = String.Empty
 
-        Public Property DefaultWebServiceUrl As String = String.Empty
+        ' The licence web service's address: the program's setting QlmWebServiceUrl (App.config), the stand-in server on this machine.
+        Public Property DefaultWebServiceUrl As String = If(Global.System.Configuration.ConfigurationManager.AppSettings("QlmWebServiceUrl"), String.Empty)
         Public Property ComputerID As String = String.Empty
         Public Property ComputerIdentifier As String = String.Empty
         Public Property Version As String = String.Empty
@@ -69,7 +70,7 @@ Namespace QlmLicenseLib
             latestVersion = String.Empty
             If Not (webServiceUrl.StartsWith("http://", StringComparison.OrdinalIgnoreCase) Or webServiceUrl.StartsWith("https://", StringComparison.OrdinalIgnoreCase)) Then Return
             Try
-                Dim request = CType(WebRequest.Create(webServiceUrl), HttpWebRequest)
+                Dim request = CType(WebRequest.Create(New Uri(New Uri(webServiceUrl), "latestversion.xml")), HttpWebRequest)
                 request.Timeout = 15000
                 Using response = request.GetResponse(), reader As New StreamReader(response.GetResponseStream())
                     latestVersion = reader.ReadToEnd()

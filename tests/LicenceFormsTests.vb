@@ -121,7 +121,7 @@ Public Class LicenceFormsTests
         Using update As New Server(), ui As New Modals()
             update.Files("/latestversion.xml") = Text.Encoding.UTF8.GetBytes("<Build>1.0.0.1</Build><DownloadUrl>" & update.Url & "UpdateSetup.exe</DownloadUrl><FileName>UpdateSetup.exe</FileName>")
             update.Files("/UpdateSetup.exe") = payload
-            Settings.UpdateServerUrl = update.Url & "latestversion.xml"
+            AppState.License.QlmLicenseObject.DefaultWebServiceUrl = update.Url
             Dim offer As String = Nothing, maximum As Integer, progress As Integer
             Dim target As String = Path.Combine(Folder, "UpdateSetup.exe")
             ui.When(Of UpdateForm)(Sub(f)
@@ -148,7 +148,7 @@ Public Class LicenceFormsTests
     Public Sub CheckForUpdatesSaysSoWhenTheServedVersionIsTheRunningOne()
         Using update As New Server(), ui As New Modals()
             update.Files("/latestversion.xml") = Text.Encoding.UTF8.GetBytes("<Build>1.0.0.0</Build>")
-            Settings.UpdateServerUrl = update.Url & "latestversion.xml"
+            AppState.License.QlmLicenseObject.DefaultWebServiceUrl = update.Url
             Dim answer As String = Nothing
             ui.When(Of UpdateForm)(Sub(f)
                                        answer = f.lblProgress.Text

@@ -168,7 +168,14 @@ Public Class ReblogBlogTests
         Queue("Notes from the queue", "", "#queue,#notes", "text")
         Queue("A photo from disk", photo, "#photos", "photo")
         Form.txtBlogTotalPosts.Text = "2"
-        Form.btnStartBlogging.PerformClick()
+        ' The photo upload goes through the machine's proxy, not the session's.
+        Dim machineProxy As Net.IWebProxy = Net.WebRequest.DefaultWebProxy
+        Net.WebRequest.DefaultWebProxy = New Net.WebProxy("127.0.0.1", Port)
+        Try
+            Form.btnStartBlogging.PerformClick()
+        Finally
+            Net.WebRequest.DefaultWebProxy = machineProxy
+        End Try
 
         Dim posts = AlicesPosts().Skip(before).ToList()
         Assert.Equal(2, posts.Count)
@@ -276,7 +283,7 @@ Public Class ReblogBlogTests
 
     <Fact>
     Public Sub SelectBlogsOpensTheConfigurationForm()
-        Show(5)
+        SignedIn(5)
         Assert.IsType(Of SettingsForm)(DialogOpenedBy(AddressOf Form.btnSelectBlogs.PerformClick))
     End Sub
 

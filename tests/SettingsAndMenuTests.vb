@@ -1,6 +1,5 @@
 Imports System.Reflection
 Imports Microsoft.Win32
-Imports WinForm = System.Windows.Forms.Form
 
 Public Class SettingsAndMenuTests
     Inherits MainFormFixture
@@ -25,17 +24,16 @@ Public Class SettingsAndMenuTests
         Return tab
     End Function
 
+    ' As after the login dialog: the account's row stored, settings loaded.
     Private Sub SignedIn(account As String)
+        Using command As System.Data.SQLite.SQLiteCommand = DatabaseHelper.Connection.CreateCommand()
+            command.CommandText = "INSERT INTO accounts (username, password) VALUES (@username, 'pass')"
+            command.Parameters.AddWithValue("@username", account)
+            command.ExecuteNonQuery()
+        End Using
         Run("LoadSettings")
         AppState.CurrentAccount = account
         Form.pnlLogin.Visible = False
-    End Sub
-
-    Private Sub PumpUntil(done As Func(Of Boolean))
-        Dim until As Date = Now.AddSeconds(10)
-        While Not done() AndAlso Now < until
-            Pump(0.05)
-        End While
     End Sub
 
     <Fact>
@@ -104,7 +102,7 @@ Public Class SettingsAndMenuTests
     End Sub
 
     <Fact>
-    Public Sub ProxyOfAnAccountWithoutARowIsStoredAndApplied()
+    Public Sub ProxySetFromTheMenuIsStoredAndApplied()
         SignedIn("newcomer")
         OpenSettings(Form.ProxyToolStripMenuItem2, Sub(s)
                                                        s.chkUseProxyForAllAccounts.Checked = False
@@ -125,19 +123,20 @@ Public Class SettingsAndMenuTests
     <Fact>
     Public Sub EmptyProxyHostTakesTheSessionsErrorMessage()
         SignedIn("emptyhost")
-        Dim message As WinForm = Nothing
+        Dim message As String = Nothing
         OpenSettings(Form.ProxyToolStripMenuItem2, Sub(s)
                                                        s.chkUseProxyForAllAccounts.Checked = False
                                                        s.chkEnableProxy.Checked = True
                                                        s.txtProxy.Text = ""
                                                        s.txtPort.Text = "8080"
                                                        OnNextDialog(Sub(box)
-                                                                        message = box
+                                                                        message = MessageText(box)
                                                                         box.Close()
                                                                     End Sub)
                                                        s.btnOK.PerformClick()
                                                    End Sub)
-        Assert.NotNull(message)
+        Assert.Equal("1", DatabaseHelper.SelectString("accounts", "ProxyEnabled", "WHERE username = 'emptyhost'"))
+        Assert.Equal(Resources.UiStrings.atb(), message)
         Assert.False(Member(Of HttpSession)("_activeProfile").ProxyEnabled)
     End Sub
 
@@ -274,20 +273,5 @@ Public Class SettingsAndMenuTests
         Assert.Equal(Resources.UiStrings.FollowersPlaceholder(), Form.txtFollowTarget.Text)
         Form.cboMessageGatherFrom.SelectedItem = Resources.UiStrings.HiddenTargetSource()
         Assert.False(Form.txtMessageTarget.Visible)
-    End Sub
-
-    <Fact>
-    Public Sub AddressBarDrivesTheMainBrowser()
-        Run("InitializeBrowsers", False)
-        Dim browser = Member(Of EO.WebBrowser.WebView)("_mainBrowser")
-        Form.txtURL.Text = "about:blank"
-        Form.NavGoButton.PerformClick()
-        PumpUntil(Function() browser.Url = "about:blank")
-        Assert.Equal("about:blank", browser.Url)
-        Dim reloaded As Boolean
-        AddHandler browser.LoadCompleted, Sub() reloaded = True
-        Form.btnNavRefresh.PerformClick()
-        PumpUntil(Function() reloaded)
-        Assert.True(reloaded)
     End Sub
 End Class

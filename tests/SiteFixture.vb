@@ -39,8 +39,9 @@ Public Class SiteFixture
     ''' </summary>
     Public Sub LogIn(email As String, password As String)
         AddAccount(email, password)
+        Dim shown As MainForm = Form
         Using OnNextDialog(Sub(f) CType(f, LoginForm).btnContinue.PerformClick())
-            GetType(MainForm).GetMethod("ShowLoginDialog", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(Form, New Object() {False})
+            GetType(MainForm).GetMethod("ShowLoginDialog", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(shown, New Object() {False})
         End Using
     End Sub
 
