@@ -38,6 +38,17 @@ Public Class MainFormFixture
         End Get
     End Property
 
+    ' Runs SQL with its values as the parameters @p0, @p1, …
+    Protected Shared Sub Execute(sql As String, ParamArray values() As Object)
+        Using command As SQLiteCommand = DatabaseHelper.Connection.CreateCommand()
+            command.CommandText = sql
+            For i As Integer = 0 To values.Length - 1
+                command.Parameters.AddWithValue("@p" & i, values(i))
+            Next
+            command.ExecuteNonQuery()
+        End Using
+    End Sub
+
     ' Hands the next modal dialogs (forms or message boxes), one after another, to the steps in order.
     Protected Shared Function OnNextDialog(ParamArray steps() As Action(Of System.Windows.Forms.Form)) As Timer
         Dim handled As New HashSet(Of System.Windows.Forms.Form)

@@ -1,4 +1,3 @@
-Imports System.Data.SQLite
 Imports System.Net
 
 Public Class ReblogBlogTests
@@ -30,16 +29,6 @@ Public Class ReblogBlogTests
     Private Sub SignedIn(band As Integer)
         LogIn("alice@example.com", "alice-pass-1")
         Show(band)
-    End Sub
-
-    Private Sub Run(sql As String, ParamArray values() As String)
-        Using command As SQLiteCommand = DatabaseHelper.Connection.CreateCommand()
-            command.CommandText = sql
-            For i As Integer = 0 To values.Length - 1
-                command.Parameters.AddWithValue("@p" & i, values(i))
-            Next
-            command.ExecuteNonQuery()
-        End Using
     End Sub
 
     <Fact>
@@ -115,7 +104,7 @@ Public Class ReblogBlogTests
         Dim before As Integer = AlicesPosts().Count
         Dim post As String = SiteLines("posts").First(Function(l) l.Contains(" blog=bobwalks ") AndAlso l.Contains(" state=published "))
         Dim id As String = post.Split(" "c)(0)
-        Run("INSERT INTO reblog_queue (reblog) VALUES (@p0)", "ReblogKey=" & post.Split({" reblog_key="}, StringSplitOptions.None)(1).Split(" "c)(0) & "|" & id)
+        Execute("INSERT INTO reblog_queue (reblog) VALUES (@p0)", "ReblogKey=" & post.Split({" reblog_key="}, StringSplitOptions.None)(1).Split(" "c)(0) & "|" & id)
         Dim schedule As String = Path.Combine(Folder, "schedule.txt")
         Using OnNextDialog(Sub(f) ChooseFile(f, schedule), Sub(box) box.Close())
             Form.ToolStripMenuItem11.PerformClick()
@@ -135,7 +124,7 @@ Public Class ReblogBlogTests
     <Fact>
     Public Sub ClearScheduledBlogPostsEmptiesTheReblogQueueOnlyAfterYes()
         Show(4)
-        Run("INSERT INTO reblog_queue (reblog) VALUES (@p0), (@p1)", "ReblogKey=1|2", "ReblogKey=3|4")
+        Execute("INSERT INTO reblog_queue (reblog) VALUES (@p0), (@p1)", "ReblogKey=1|2", "ReblogKey=3|4")
         Using OnNextDialog(Sub(box) Answer(box, "No"))
             Form.ToolStripMenuItem12.PerformClick()
         End Using
@@ -154,7 +143,7 @@ Public Class ReblogBlogTests
     End Sub
 
     Private Sub Queue(body As String, source As String, tags As String, type As String)
-        Run("INSERT INTO blog_queue (body, source, tags, state, type) VALUES (@p0, @p1, @p2, '', @p3)", body, source, tags, type)
+        Execute("INSERT INTO blog_queue (body, source, tags, state, type) VALUES (@p0, @p1, @p2, '', @p3)", body, source, tags, type)
     End Sub
 
     <Fact>

@@ -11,16 +11,6 @@ Public Class ScrapeSyncTests
         End Using
     End Function
 
-    Private Sub Execute(sql As String, ParamArray values() As Object)
-        Using command As System.Data.SQLite.SQLiteCommand = DatabaseHelper.Connection.CreateCommand()
-            command.CommandText = sql
-            For i As Integer = 0 To values.Length - 1
-                command.Parameters.AddWithValue("@p" & i, values(i))
-            Next
-            command.ExecuteNonQuery()
-        End Using
-    End Sub
-
     Private Sub ShowBand(band As Nevron.UI.WinForm.Controls.NNavigationPaneBand)
         Form.NNavigationPane1.SelectedIndex = Form.NNavigationPane1.Bands.IndexOf(band)
     End Sub

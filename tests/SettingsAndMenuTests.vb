@@ -26,11 +26,7 @@ Public Class SettingsAndMenuTests
 
     ' As after the login dialog: the account's row stored, settings loaded.
     Private Sub SignedIn(account As String)
-        Using command As System.Data.SQLite.SQLiteCommand = DatabaseHelper.Connection.CreateCommand()
-            command.CommandText = "INSERT INTO accounts (username, password) VALUES (@username, 'pass')"
-            command.Parameters.AddWithValue("@username", account)
-            command.ExecuteNonQuery()
-        End Using
+        Execute("INSERT INTO accounts (username, password) VALUES (@p0, 'pass')", account)
         Run("LoadSettings")
         AppState.CurrentAccount = account
         Form.pnlLogin.Visible = False

@@ -47,13 +47,7 @@ Public Class SiteFixture
 
     ''' <summary>The account's row with the program's proxy setting at the stand-in site, as SettingsForm stores it.</summary>
     Public Sub AddAccount(email As String, password As String)
-        Using command As System.Data.SQLite.SQLiteCommand = DatabaseHelper.Connection.CreateCommand()
-            command.CommandText = "INSERT INTO accounts (username, password, ProxyEnabled, Proxy, ProxyPort) VALUES (@username, @password, '1', '127.0.0.1', @port)"
-            command.Parameters.AddWithValue("@username", email)
-            command.Parameters.AddWithValue("@password", password)
-            command.Parameters.AddWithValue("@port", Port.ToString())
-            command.ExecuteNonQuery()
-        End Using
+        Execute("INSERT INTO accounts (username, password, ProxyEnabled, Proxy, ProxyPort) VALUES (@p0, @p1, '1', '127.0.0.1', @p2)", email, password, Port.ToString())
     End Sub
 
     Public Overrides Sub Dispose()
