@@ -41,7 +41,7 @@ Public Class ActivationForm
     Private Const strTrimText As String = "Licence key after trimming: "
     Private Const strUnableToActivate As String = "Unable to activate the full version: this is a demo licence key. The program will now restart."
     Private Sub frmActivate_Keydown(sender As Object, e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyDown
-        If e.Control = True And e.KeyCode = Keys.B Then
+        If e.Control = True And e.KeyCode = Keys.B And Not bwERROR.IsBusy Then
             Trace.TraceInformation(Application.StartupPath)
             frmActivate_Keydown(True, True)
 

@@ -129,43 +129,46 @@ Optional ByVal p_appendfilename As Boolean = False)
 
 		'Create the input file and read the first item from it
 		Dim reader As StreamReader = New StreamReader(p_filename)
-		Dim line As String = reader.ReadLine()
+		Try
+			Dim line As String = reader.ReadLine()
 
-		While line IsNot Nothing
-			'Trim off any extra spaces from the line just read
-			line = line.Trim
+			While line IsNot Nothing
+				'Trim off any extra spaces from the line just read
+				line = line.Trim
 
-			'Check whether there was anything valid in the line read from the file
-			If line.Length > 0 Then
+				'Check whether there was anything valid in the line read from the file
+				If line.Length > 0 Then
 
-				'If p_split contains a nothing character, then no splitting is required
-				If p_split <> Resources.UiStrings.ata() Then
-					'Split the line just read in, pulling out the nominated portion of the split result.
-					item = line.Split(CType(p_split, System.Char))(p_index)
-				Else
-					item = line
+					'If p_split contains a nothing character, then no splitting is required
+					If p_split <> Resources.UiStrings.ata() Then
+						'Split the line just read in, pulling out the nominated portion of the split result.
+						item = line.Split(CType(p_split, System.Char))(p_index)
+					Else
+						item = line
+					End If
+
+					'Make sure that we don't already have an entry for this item
+					If p_control.Items.IndexOf(item) = -1 Then
+						'Write the item to the listcontrol
+						p_control.Items.Add(item)
+					End If
 				End If
 
-				'Make sure that we don't already have an entry for this item
-				If p_control.Items.IndexOf(item) = -1 Then
-					'Write the item to the listcontrol
-					p_control.Items.Add(item)
-				End If
-			End If
+				'Get the next item from the file
+				line = reader.ReadLine
+			End While
 
-			'Get the next item from the file
-			line = reader.ReadLine
-		End While
+			'Remove any selection from the list
+			CType(p_control, System.Windows.Forms.ListBox).SelectedIndex = -1
 
-		'Remove any selection from the list
-		CType(p_control, System.Windows.Forms.ListBox).SelectedIndex = -1
+		Finally
+			'Close down the input file
+			reader.Close()
+			reader = Nothing
 
-		'Close down the input file
-		reader.Close()
-		reader = Nothing
-
-		'Turn the waitcursor off, so the system knows we're done
-		Application.UseWaitCursor = False
+			'Turn the waitcursor off, so the system knows we're done
+			Application.UseWaitCursor = False
+		End Try
 	End Sub
 	''' <summary>
 	''' Writes a record to a specified table in the database
@@ -313,7 +316,7 @@ ByVal p_criteria As String)
 	''' <returns>the value extracted from the database; or p_default if the database gave no result.</returns>
 	Public Function SelectString(ByVal p_table As String, ByVal p_selectfields As String, ByVal p_criteria As String, Optional ByVal p_default As String = "") As String
 		Dim result As String
-		Dim value As String
+		Dim value As String = p_default
 		Dim statement As String
 		Dim reader As SQLiteDataReader
 		Dim command As SQLiteCommand

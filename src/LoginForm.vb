@@ -100,6 +100,7 @@ Public Class LoginForm
         Dim IsOk As Boolean
         If SavedUsername = UiStrings.GlobalString_Empty() Then
             DatabaseHelper.ExecuteWithBlobs(UiStrings.AccountDatabase(), UiStrings.AccountInsertQuery(), UiStrings.SqlQuote() & DatabaseHelper.EscapeText(txtUsername.Text) & UiStrings.AccountInsertPasswordPart() & DatabaseHelper.EscapeText(txtPassword.Text) & UiStrings.AccountInsertEnd(), Nothing, Nothing, False)
+            IsOk = True
         Else
             If SavedUsername = txtUsername.Text Then
                 IsOk = True
@@ -107,16 +108,16 @@ Public Class LoginForm
                 IsOk = True
             End If
             If IsOk = True Then DatabaseHelper.InsertDelimitedRecords(UiStrings.AccountDatabase(), UiStrings.AccountUpdateQuery(), DatabaseHelper.EscapeText(txtUsername.Text) & UiStrings.AccountUpdatePasswordPart() & DatabaseHelper.EscapeText(txtPassword.Text), UiStrings.AccountWhereOldUsername() & DatabaseHelper.EscapeText(SavedUsername) & UiStrings.SqlQuote(), Nothing, Nothing)
-            SavedUsername = txtUsername.Text
+            If IsOk = True Then SavedUsername = txtUsername.Text
         End If
-        SavedUsername = txtUsername.Text
+        If IsOk = True Then SavedUsername = txtUsername.Text
         lblUsername.Visible = True
         lblPassword.Visible = True
         txtUsername.Visible = True
         txtPassword.Visible = True
         btnCancel.Enabled = True
         btnContinue.Enabled = True
-        Return True
+        Return IsOk
     End Function
 
     Private Sub txtPassword_KeyDown(sender As Object, e As KeyEventArgs) Handles txtPassword.KeyDown

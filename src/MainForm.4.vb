@@ -196,14 +196,15 @@ Partial Public Class MainForm
         Trace.TraceInformation(UiStrings.CheckingIntervalsTrace())
 
 #Region "sanity checks on variables specific to login"
-        ' A non-numeric interval is replaced by the default and saved at once, so the CInt
-        ' comparisons below can run without a conversion error.
+        ' A non-numeric first interval is replaced by the default, and a non-numeric second one by
+        ' the first, each saved at once, so the CInt comparisons below can run without a conversion
+        ' error.
         If Not IsNumeric(AppSettingsModule.Settings.txtInterval) Then
             AppSettingsModule.Settings.txtInterval = UiStrings.DefaultInterval()
             AppSettingsModule.Settings.Save()
         End If
         If Not IsNumeric(AppSettingsModule.Settings.txtInterval2) Then
-            AppSettingsModule.Settings.txtInterval2 = UiStrings.DefaultInterval()
+            AppSettingsModule.Settings.txtInterval2 = AppSettingsModule.Settings.txtInterval
             AppSettingsModule.Settings.Save()
         End If
         'handle case where interval 1 has been defined but interval 2 is not

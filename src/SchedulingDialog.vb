@@ -77,8 +77,8 @@ Public Class SchedulingDialog
     End Sub
 
     ''' <summary>
-    ''' The HH, MM and action checks run only when scheduling is On, but the start-time parse and
-    ''' the interval check always run, even when it is Off.
+    ''' The HH, MM and action checks, the start-time parse and the interval check run only when
+    ''' scheduling is On.
     ''' </summary>
     Private Sub btnOK_Click(sender As Object, e As EventArgs) Handles btnOK.Click
 
@@ -104,22 +104,22 @@ Public Class SchedulingDialog
                 Exit Sub
             End If
 
-        End If
+            Try
+                ' Only whether the conversion succeeds matters; for example "12" and "00" with AM give
+                ' "12:00 AM", which parses, and any text that fails to convert lands in the Catch.
+                Dim myChk As Date = CDate(Me.txtSchedulingStartHH.Text & ":" & Me.txtSchedulingStartMM.Text & " " & Me.cboSchedulingStartAMPM.Text)
+            Catch ex As Exception
+                MsgBox("Please input a valid format in the start time fields.")
+                Exit Sub
+            End Try
 
-        Try
-            ' Only whether the conversion succeeds matters; for example "12" and "00" with AM give
-            ' "12:00 AM", which parses, and any text that fails to convert lands in the Catch.
-            Dim myChk As Date = CDate(Me.txtSchedulingStartHH.Text & ":" & Me.txtSchedulingStartMM.Text & " " & Me.cboSchedulingStartAMPM.Text)
-        Catch ex As Exception
-            MsgBox("Please input a valid format in the start time fields.")
-            Exit Sub
-        End Try
+            ' IsNumeric also accepts values such as "1.5" or "-5", so those pass this check.
+            If Not IsNumeric(Me.txtSchedulingInterval.Text) Then
+                MsgBox("Please input a number in the interval field.")
+                Me.txtSchedulingInterval.Focus()
+                Exit Sub
+            End If
 
-        ' IsNumeric also accepts values such as "1.5" or "-5", so those pass this check.
-        If Not IsNumeric(Me.txtSchedulingInterval.Text) Then
-            MsgBox("Please input a number in the interval field.")
-            Me.txtSchedulingInterval.Focus()
-            Exit Sub
         End If
 
         ' Nothing is written until every check has passed, and Save is called only after all the

@@ -23,16 +23,16 @@ Public Class SettingsForm
 
     Private Sub btnOK_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnOK.Click
 
-        ' Only the first interval is trimmed. Any non-numeric entry becomes the integer 0, which
-        ' VB turns into the text "0".
+        ' Only the first interval is trimmed. Any non-numeric entry, or one past the Integer range,
+        ' becomes the integer 0, which VB turns into the text "0".
         txtInterval.Text = Trim(txtInterval.Text)
-        If Not IsNumeric(txtInterval.Text) Then
+        If Not IsNumeric(txtInterval.Text) OrElse Math.Abs(CDbl(txtInterval.Text)) > Integer.MaxValue Then
             txtInterval.Text = 0
         End If
 
         ' The upper bound falls back to the lower bound. For example, "abc" becomes whatever
         ' txtInterval now holds.
-        If Not IsNumeric(txtInterval2.Text) Then
+        If Not IsNumeric(txtInterval2.Text) OrElse Math.Abs(CDbl(txtInterval2.Text)) > Integer.MaxValue Then
             txtInterval2.Text = txtInterval.Text
         End If
 
@@ -71,7 +71,7 @@ Public Class SettingsForm
         Settings.chkPlaySound = chkPlaySound.Checked
         Settings.chkDisableBrowserImages = chkDisableBrowserImages.Checked
 
-        ' Both branches are wrapped so that a registry failure, such as a missing value on delete,
+        ' Both branches are wrapped so that a registry failure, such as a missing key on delete,
         ' is only traced. The Settings and proxy saves below still run.
         Try
             If chkWindowsStartup.Checked = True Then
@@ -85,9 +85,9 @@ Public Class SettingsForm
             Else
                 Trace.TraceInformation(Global.Resources.UiStrings.dnw())
                 Dim rkApp As Microsoft.Win32.RegistryKey = Microsoft.Win32.Registry.CurrentUser.OpenSubKey(Global.Resources.UiStrings.dnv(), True)
-                ' Removes the value written above. The value name must match the one used in the
-                ' checked branch.
-                rkApp.DeleteValue(Global.Resources.UiStrings.bbw())
+                ' Removes the value written above, if it is there. The value name must match the one
+                ' used in the checked branch.
+                rkApp.DeleteValue(Global.Resources.UiStrings.bbw(), False)
                 rkApp.Close()
             End If
         Catch ex As Exception

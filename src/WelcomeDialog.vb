@@ -68,8 +68,8 @@ Public Class WelcomeDialog
 
 
     Private Sub btnOK_Click(sender As Object, e As EventArgs) Handles btnOK.Click
-        ' In compact mode the hidden checkbox cannot be ticked, so this saves False.
-        AppSettingsModule.Settings.WelcomeDontShowAgain = chkDontShowAgain.Checked
+        ' In compact mode the checkbox is hidden, so the stored choice is kept.
+        If CompactMode = False Then AppSettingsModule.Settings.WelcomeDontShowAgain = chkDontShowAgain.Checked
         AppSettingsModule.Settings.Save()
 
         Me.Close()

@@ -94,6 +94,23 @@ Public Class LoginTests
     End Sub
 
     <Fact>
+    Public Sub DecliningTheAccountChangeKeepsTheStoredAccountAndTheDialog()
+        AddAccount("alice@example.com", "alice-pass-1")
+        Using login As New LoginForm With {.SavedUsername = "alice@example.com", .SavedPassword = "alice-pass-1"}
+            OnNextDialog(Sub(f)
+                             OnNextDialog(Sub(box) Answer(box, "No"))
+                             login.txtUsername.Text = "bob@example.com"
+                             login.btnContinue.PerformClick()
+                             login.btnCancel.PerformClick()
+                         End Sub)
+            login.ShowDialog()
+            Assert.Equal("alice@example.com", login.SavedUsername)
+        End Using
+        Assert.Equal("", AppState.CurrentAccount)
+        Assert.Equal("alice-pass-1", AccountValue("alice@example.com", "password"))
+    End Sub
+
+    <Fact>
     Public Sub EmptyNameIsRefusedWithTheFormsMessage()
         Dim message As String = Nothing
         Using login As New LoginForm
