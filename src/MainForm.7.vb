@@ -524,6 +524,9 @@ Partial Public Class MainForm
                     ' sNewFeedTerminator is shared by all bul layouts. In the cda layout it
                     ' carries the previous address from one node to the next.
                     Dim sNewFeedTerminator As String = Resources.UiStrings.ata
+                    ' The stop rule checks the id saved before this page, while LastBlogPostID
+                    ' records the first key of this page for the next run.
+                    Dim sLastPostID As String = AppSettingsModule.Settings.LastBlogPostID
 
                     ' Only the first layout that has at least one match is processed: ccv, then
                     ' ccw, then ccx, then the cda path, then cdd.
@@ -535,16 +538,15 @@ Partial Public Class MainForm
                             ' the key.
                             sNewFeed = ExtractCount(sNewFeedTerminator)
 
-                            If stopAtLast = True And sNewFeed = AppSettingsModule.Settings.LastBlogPostID Then
+                            If stopAtLast = True And sNewFeed = sLastPostID Then
 
                                 Trace.TraceInformation(Resources.UiStrings.cch)
                                 Exit For
 
                             Else
-                                ' Unlike the bvh/buu/buj branches, this overwrites LastBlogPostID
-                                ' on every node. After the loop it holds the last key processed,
-                                ' not the first.
-                                AppSettingsModule.Settings.LastBlogPostID = sNewFeed
+                                ' While LastBlogPostID still holds the saved id, the key replaces
+                                ' it, so after the loop it holds the first key of this page.
+                                If AppSettingsModule.Settings.LastBlogPostID = sLastPostID Then AppSettingsModule.Settings.LastBlogPostID = sNewFeed
                             End If
 
                             If (items.Contains(sNewFeed) = False) And sNewFeed.Contains(Resources.UiStrings.bbp) = False Then
@@ -565,13 +567,13 @@ Partial Public Class MainForm
 
                             sNewFeed = ExtractCount(sNewFeedTerminator)
 
-                            If stopAtLast = True And sNewFeed = AppSettingsModule.Settings.LastBlogPostID Then
+                            If stopAtLast = True And sNewFeed = sLastPostID Then
 
                                 Trace.TraceInformation(Resources.UiStrings.cch)
                                 Exit For
 
                             Else
-                                AppSettingsModule.Settings.LastBlogPostID = sNewFeed
+                                If AppSettingsModule.Settings.LastBlogPostID = sLastPostID Then AppSettingsModule.Settings.LastBlogPostID = sNewFeed
                             End If
 
                             If (items.Contains(sNewFeed) = False) And sNewFeed.Contains(Resources.UiStrings.bbp) = False Then
@@ -595,13 +597,13 @@ Partial Public Class MainForm
                             ' as the bvc keys.
                             sNewFeed = Replace(sNewFeed, Resources.UiStrings.brn, Resources.UiStrings.bth)
 
-                            If stopAtLast = True And sNewFeed = AppSettingsModule.Settings.LastBlogPostID Then
+                            If stopAtLast = True And sNewFeed = sLastPostID Then
 
                                 Trace.TraceInformation(Resources.UiStrings.cch)
                                 Exit For
 
                             Else
-                                AppSettingsModule.Settings.LastBlogPostID = sNewFeed
+                                If AppSettingsModule.Settings.LastBlogPostID = sLastPostID Then AppSettingsModule.Settings.LastBlogPostID = sNewFeed
                             End If
 
                             If (items.Contains(sNewFeed) = False) And sNewFeed.Contains(Resources.UiStrings.bbp) = False Then
@@ -632,13 +634,13 @@ Partial Public Class MainForm
 
                             sNewFeed = ExtractCount(sNewFeedTerminator)
 
-                            If stopAtLast = True And sNewFeed = AppSettingsModule.Settings.LastBlogPostID Then
+                            If stopAtLast = True And sNewFeed = sLastPostID Then
 
                                 Trace.TraceInformation(Resources.UiStrings.cch)
                                 Exit For
 
                             Else
-                                AppSettingsModule.Settings.LastBlogPostID = sNewFeed
+                                If AppSettingsModule.Settings.LastBlogPostID = sLastPostID Then AppSettingsModule.Settings.LastBlogPostID = sNewFeed
                             End If
 
                             If (items.Contains(sNewFeed) = False) And sNewFeed.Contains(Resources.UiStrings.bbp) = False Then
@@ -657,13 +659,13 @@ Partial Public Class MainForm
                             sNewFeed = Mid(sNewFeed, InStr(sNewFeed, Resources.UiStrings.ccz, CompareMethod.Binary) + 8)
                             sNewFeed = Replace(sNewFeed, Resources.UiStrings.brn, Resources.UiStrings.bth)
 
-                            If stopAtLast = True And sNewFeed = AppSettingsModule.Settings.LastBlogPostID Then
+                            If stopAtLast = True And sNewFeed = sLastPostID Then
 
                                 Trace.TraceInformation(Resources.UiStrings.cch)
                                 Exit For
 
                             Else
-                                AppSettingsModule.Settings.LastBlogPostID = sNewFeed
+                                If AppSettingsModule.Settings.LastBlogPostID = sLastPostID Then AppSettingsModule.Settings.LastBlogPostID = sNewFeed
                             End If
 
                             If (items.Contains(sNewFeed) = False) And sNewFeed.Contains(Resources.UiStrings.bbp) = False Then

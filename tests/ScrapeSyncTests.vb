@@ -55,6 +55,26 @@ Public Class ScrapeSyncTests
     End Sub
 
     <Fact>
+    Public Sub BlogGatherStopsAtTheSavedLastPostAndSavesTheNewestOne()
+        LogIn("alice@example.com", "alice-pass-1")
+        ShowBand(Form.bandScraper)
+        Dim file As String = Path.Combine(Folder, "blog.txt")
+        Form.txtScrapeSaveToFile.Text = file
+        Form.cboScrapeGatherFrom.SelectedItem = "Blog"
+        Form.txtScrapeTarget.Text = "alice"
+        Form.txtScrapeAmount.Text = "5"
+        Form.radScrapePosts.Checked = True
+        Assert.Equal("5 entries scraped", Scrape())
+        Dim page = IO.File.ReadAllLines(file)
+
+        AppSettingsModule.Settings.LastBlogPostID = page(3)
+        Dim items As New ArrayList
+        GetType(MainForm).GetMethod("GatherItems", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(Form, New Object() {"StartReblogGather", True, items, "Blog", "Posts", "alice", 100, ""})
+        Assert.Equal(page.Take(3).ToArray(), items.Cast(Of String)().ToArray())
+        Assert.Equal(page(0), AppSettingsModule.Settings.LastBlogPostID)
+    End Sub
+
+    <Fact>
     Public Sub ScraperWithoutAFileAsksForOneAndGathersNothing()
         ShowBand(Form.bandScraper)
         Form.txtScrapeSaveToFile.Text = ""
