@@ -219,8 +219,8 @@ Partial Public Class MainForm
 
                             For Each node As HtmlAgilityPack.HtmlNode In doc.DocumentNode.SelectNodes(Resources.UiStrings.cbo)
                                 ' The key comes from the href-like bzq attribute of the second bzv
-                                ' child. A node with fewer than two such children throws, and the
-                                ' outer Catch then ends the whole scrape.
+                                ' child. A node with fewer than two such children is skipped.
+                                If node.SelectNodes(Resources.UiStrings.bzv) Is Nothing OrElse node.SelectNodes(Resources.UiStrings.bzv).Count < 2 Then Continue For
                                 sNewFeed = node.SelectNodes(Resources.UiStrings.bzv)(1).GetAttributeValue(Resources.UiStrings.bzq, Resources.UiStrings.ata)
 
                                 ' cbp is removed from the key before the duplicate check, so keys
@@ -240,9 +240,9 @@ Partial Public Class MainForm
                     End If
                 ElseIf source = Resources.UiStrings.bvm Or source = Resources.UiStrings.bvl Then
 
-                    ' Only the first cbq container is searched. If cbq matches nothing, the (0)
-                    ' index throws, and the outer Catch ends the scrape.
-                    If doc.DocumentNode.SelectNodes(Resources.UiStrings.cbq)(0).SelectNodes(Resources.UiStrings.cbr) IsNot Nothing Then
+                    ' Only the first cbq container is searched. If cbq matches nothing, nothing
+                    ' is collected.
+                    If doc.DocumentNode.SelectNodes(Resources.UiStrings.cbq) IsNot Nothing AndAlso doc.DocumentNode.SelectNodes(Resources.UiStrings.cbq)(0).SelectNodes(Resources.UiStrings.cbr) IsNot Nothing Then
                         For Each node As HtmlAgilityPack.HtmlNode In doc.DocumentNode.SelectNodes(Resources.UiStrings.cbq)(0).SelectNodes(Resources.UiStrings.cbr)
                             ' DoEvents lets the form handle pending messages during a long loop,
                             ' so UI events can run between nodes.
@@ -300,16 +300,17 @@ Partial Public Class MainForm
                         End If
                     Next
 
-                    ' This second pass over the parsed doc runs even when the first loop already
-                    ' reached the cap. It adds one more new entry before its own check exits, so
-                    ' items can end one above pageSize.
+                    ' This second pass over the parsed doc runs only when the first loop did not
+                    ' reach the cap.
                     Trace.TraceInformation(Resources.UiStrings.cbw & (doc.DocumentNode.SelectNodes(Resources.UiStrings.cbx) Is Nothing).ToString)
-                    If doc.DocumentNode.SelectNodes(Resources.UiStrings.cbx) IsNot Nothing Then
+                    If Not IsMatching AndAlso doc.DocumentNode.SelectNodes(Resources.UiStrings.cbx) IsNot Nothing Then
 
                         For Each node As HtmlAgilityPack.HtmlNode In doc.DocumentNode.SelectNodes(Resources.UiStrings.cbx)(0).SelectNodes(Resources.UiStrings.cby)
 
                             ' The key is the text of the second bzv child. Unlike the other
-                            ' branches, there is no bbp filter here.
+                            ' branches, there is no bbp filter here. A node with fewer than two
+                            ' bzv children is skipped.
+                            If node.SelectNodes(Resources.UiStrings.bzv) Is Nothing OrElse node.SelectNodes(Resources.UiStrings.bzv).Count < 2 Then Continue For
                             sNewFeed = node.SelectNodes(Resources.UiStrings.bzv)(1).InnerText
                             Trace.TraceInformation(Resources.UiStrings.cbz & sNewFeed)
 
@@ -415,13 +416,12 @@ Partial Public Class MainForm
                         End If
                     Else
                         ' When _isCaptchaShown is True the ccl existence check is skipped. If ccl
-                        ' then matches nothing, iterating Nothing throws, and the outer Catch ends
-                        ' the scrape.
+                        ' then matches nothing, the loop below has no nodes to walk.
                         If _isCaptchaShown Or (Not _isCaptchaShown AndAlso doc.DocumentNode.SelectSingleNode(Resources.UiStrings.ccl) IsNot Nothing) Then
 
                             Trace.TraceInformation(Resources.UiStrings.ccm)
 
-                            For Each node As HtmlAgilityPack.HtmlNode In doc.DocumentNode.SelectNodes(Resources.UiStrings.ccl)
+                            For Each node As HtmlAgilityPack.HtmlNode In If(doc.DocumentNode.SelectNodes(Resources.UiStrings.ccl), Enumerable.Empty(Of HtmlAgilityPack.HtmlNode)())
                                 Try
                                     If postType = Resources.UiStrings.buz Then
                                         ' For buz the key joins the cco and ccp attributes of the
@@ -477,14 +477,14 @@ Partial Public Class MainForm
                             For Each node As HtmlAgilityPack.HtmlNode In doc.DocumentNode.SelectNodes(Resources.UiStrings.cbf)
                                 ' Nodes need at least two bzv links. The first supplies an id and
                                 ' the second supplies the address.
-                                If node.SelectNodes(Resources.UiStrings.bzv).Count >= 2 Then
+                                If node.SelectNodes(Resources.UiStrings.bzv) IsNot Nothing AndAlso node.SelectNodes(Resources.UiStrings.bzv).Count >= 2 Then
                                     sNewFeed = node.SelectNodes(Resources.UiStrings.bzv)(0).GetAttributeValue(Resources.UiStrings.bzq, Resources.UiStrings.ata)
 
                                     sNewFeed = Replace(sNewFeed, Resources.UiStrings.brs, Resources.UiStrings.ata)
                                     sNewFeed = Replace(sNewFeed, Resources.UiStrings.brt, Resources.UiStrings.ata)
-                                    ' The key is cut at the first bha. If bha is absent, IndexOf
-                                    ' gives -1 and Mid throws on the negative length, and the
-                                    ' outer Catch ends the scrape.
+                                    ' The key is cut at the first bha. A link without bha is
+                                    ' skipped.
+                                    If sNewFeed.IndexOf(Resources.UiStrings.bha) < 0 Then Continue For
                                     sNewFeed = Mid(sNewFeed, 1, sNewFeed.IndexOf(Resources.UiStrings.bha))
 
                                     ' The final key is the second link's bzq attribute, then bth,
@@ -532,6 +532,7 @@ Partial Public Class MainForm
                     ' ccw, then ccx, then the cda path, then cdd.
                     If doc.DocumentNode.SelectSingleNode(Resources.UiStrings.ccv) IsNot Nothing Then
                         For Each node As HtmlAgilityPack.HtmlNode In doc.DocumentNode.SelectNodes(Resources.UiStrings.ccv)
+                            If node.SelectSingleNode(Resources.UiStrings.bzv) Is Nothing Then Continue For
                             sNewFeedTerminator = node.SelectSingleNode(Resources.UiStrings.bzv).GetAttributeValue(Resources.UiStrings.bzq, Resources.UiStrings.ata)
 
                             ' ExtractCount turns the bzq attribute of the node's bzv child into
@@ -588,6 +589,7 @@ Partial Public Class MainForm
 
                     ElseIf doc.DocumentNode.SelectSingleNode(Resources.UiStrings.ccx) IsNot Nothing Then
                         For Each node As HtmlAgilityPack.HtmlNode In doc.DocumentNode.SelectNodes(Resources.UiStrings.ccx)
+                            If node.SelectSingleNode(Resources.UiStrings.ccy) Is Nothing Then Continue For
                             sNewFeed = node.SelectSingleNode(Resources.UiStrings.ccy).GetAttributeValue(Resources.UiStrings.bzq, Resources.UiStrings.ata)
                             ' InStr is one-based and returns 0 when ccz is absent. Mid then starts
                             ' 8 characters after the match position: with ccz at 5 the key starts
@@ -653,6 +655,7 @@ Partial Public Class MainForm
                         Next
                     ElseIf doc.DocumentNode.SelectSingleNode(Resources.UiStrings.cdd) IsNot Nothing Then
                         For Each node As HtmlAgilityPack.HtmlNode In doc.DocumentNode.SelectNodes(Resources.UiStrings.cdd)
+                            If node.SelectSingleNode(Resources.UiStrings.ccy) Is Nothing Then Continue For
                             sNewFeed = node.SelectSingleNode(Resources.UiStrings.ccy).GetAttributeValue(Resources.UiStrings.bzq, Resources.UiStrings.ata)
                             ' Same extraction as the ccx layout: cut 8 characters past ccz, then
                             ' replace brn with bth.
@@ -730,8 +733,9 @@ Partial Public Class MainForm
 
         Catch ex As Exception
             ' Any failure is logged and swallowed. Entries added before it stay in items, and the
-            ' function returns whatever _captchaText holds at that moment.
+            ' function returns ata, so the caller gets no next page.
             Trace.TraceInformation(Resources.UiStrings.cdk & ex.Message)
+            _captchaText = Resources.UiStrings.ata
         End Try
         doc = Nothing
         ' The result is the _captchaText field itself, so the returned value and the field always
