@@ -436,9 +436,9 @@ FailedToGetID:
 
 
         Dim postID As String = AppState.GetBetween(url, "/post/", "", False)
-        Dim postgibberish As String = Mid(url, url.IndexOf("/post") + 6)
+        Dim postgibberish As String = Mid(url, url.IndexOf("/post") + 7)
 
-        If Not IsNumeric(postgibberish) Then
+        If Not IsNumeric(postgibberish) And InStr(postgibberish, "/") > 0 Then
             postgibberish = Mid(postgibberish, 1, postgibberish.IndexOf("/"))
         End If
 

@@ -79,6 +79,32 @@ Public Class FollowLikeTests
         Assert.True(Form.txtFollowTarget.Enabled)
     End Sub
 
+    ' An ID target is built from the post address's own id; text with no post address reaches the check, not a crash.
+    <Fact>
+    Public Sub FollowFromAnIdBuildsItFromThePostAddressAndChecksAnyOtherTarget()
+        SignedIn(0)
+        Dim log As New StringWriter()
+        Dim listener As New TextWriterTraceListener(log)
+        Dim messages As New List(Of String)
+        Trace.Listeners.Add(listener)
+        Form.cboFollowGatherFrom.SelectedItem = "ID"
+        For Each target As String In {"https://bobwalks.tumblr.com/post/12/a-walk", "bobwalks"}
+            Form.txtFollowTarget.Text = target
+            Using OnNextDialog(Sub(f)
+                                   messages.Add(MessageText(f))
+                                   f.Close()
+                               End Sub)
+                Form.btnStartFollowing.PerformClick()
+            End Using
+        Next
+        Trace.Listeners.Remove(listener)
+
+        Assert.Contains("Result: ID:12/a-walk/12:ID", log.ToString())
+        Assert.Equal(2, messages.Count)
+        Assert.All(messages, Sub(m) Assert.StartsWith("Check the target ID", m))
+        Assert.Equal("Start following", Form.btnStartFollowing.Text)
+    End Sub
+
     <Fact>
     Public Sub UnfollowUnfollowsUpToTheAmountAndRecordsIt()
         SignedIn(1)
