@@ -457,6 +457,7 @@ FailedToGetID:
         Dim srcImage As Image
         Dim scImage As Bitmap
         Dim g As Graphics
+        Dim oldImage As Image
 
         srcImage = Image.FromFile(path)
 
@@ -471,7 +472,9 @@ FailedToGetID:
         g.Dispose()
         srcImage.Dispose()
 
+        oldImage = target.Image
         target.Image = scImage
+        If oldImage IsNot Nothing Then oldImage.Dispose()
     End Sub
 
     Private Function HasPendingWork() As Boolean
@@ -539,7 +542,7 @@ FailedToGetID:
 
 
                         '  Player countdown wait time.
-                        progressBar.Properties.Text = caption & IIf(hoursLeft = 0, "", CStr(hoursLeft) + " Hours ") & minutesLeftString & " Hours " & secondsLeftString
+                        progressBar.Properties.Text = caption & IIf(hoursLeft = 0, "", CStr(hoursLeft) + " Hours ") & minutesLeftString & " Minutes " & secondsLeftString
 
 
                         Application.DoEvents()
