@@ -228,6 +228,7 @@ Partial Public Class MainForm
             ' A missing key or a read failure falls into the catch, which uses 96. The value is
             ' only traced; none of the layout math below reads it.
             strScaling = tumbleNinjaKey.GetValue(Resources.UiStrings.RegValueScaling())
+            tumbleNinjaKey.Close()
         Catch
             Trace.TraceInformation(Resources.UiStrings.TraceReadScalingFailed())
             strScaling = 96
