@@ -96,6 +96,8 @@ Partial Public Class UpdateForm
             DownloadXX(_DownloadURL, _ZipPathName)
         Catch ex As Exception
             System.Diagnostics.Trace.TraceInformation(UiStrings.TraceMessage162_ErrorDownloadingFile & ex.Message)
+            If _Stream IsNot Nothing Then _Stream.Close()
+            _WebClient.Dispose()
             _ZipPathName = Replace(_ZipPathName, UiStrings.ApplicationName_QuickLaunch, UiStrings.ApplicationName_qlmLicenceServer, 1, -1, CompareMethod.Text)
             DownloadXX(_DownloadURL, _ZipPathName)
         End Try
@@ -251,7 +253,14 @@ Partial Public Class UpdateForm
             _Stream.BeginRead(_Buffer, 0, 8192, AddressOf StreamCallback, Nothing)
 
         Catch ex As Exception
-
+            'release the download and its file, then tell the user
+            _Stream.Close()
+            _WebClient.Dispose()
+            Try
+                _FileStream.Close()
+            Catch
+            End Try
+            MsgBox(ex.Message)
         End Try
 
     End Sub
@@ -276,15 +285,16 @@ Partial Public Class UpdateForm
 
     Private Sub DecryptFile(ByVal sKey As String, ByVal sInputFilename As String, ByVal sOutputFilename As String)
 
+        Dim xfile As FileStream = Nothing, sw As FileStream = Nothing
         Try
             'Put the key data into a byte array
             Dim keyBytes() As Byte = New System.Text.UnicodeEncoding().GetBytes(sKey.PadRight(8, "*"c))
 
             ' Create the file stream
-            Dim xfile As FileStream = New FileStream(sInputFilename, FileMode.Open)
+            xfile = New FileStream(sInputFilename, FileMode.Open)
 
             ' Create the stream
-            Dim sw As FileStream = New FileStream(sOutputFilename, FileMode.Create)
+            sw = New FileStream(sOutputFilename, FileMode.Create)
 
             Dim rijndael As New System.Security.Cryptography.RijndaelManaged
 
@@ -310,6 +320,8 @@ Partial Public Class UpdateForm
             xfile.Close()
 
         Catch ex As Exception
+            If sw IsNot Nothing Then sw.Close()
+            If xfile IsNot Nothing Then xfile.Close()
             MsgBox(ex.Message)
         End Try
 
@@ -349,9 +361,9 @@ Partial Public Class UpdateForm
             'increment the progress bar
             If ProgressBar1.InvokeRequired Then
                 Dim d As New ValueCallback(AddressOf OnSetValue)
-                Me.Invoke(d, New Object() {1})
+                Me.Invoke(d, New Object() {i + 1})
             Else
-                ProgressBar1.Value = 1
+                ProgressBar1.Value = i + 1
             End If
 
         Next i
@@ -381,7 +393,7 @@ Partial Public Class UpdateForm
                 Directory.Delete(DestPath + sTemp, True)
             End If
 
-            Directory.Move(sDirs(i), DestPath + sTemp)
+            My.Computer.FileSystem.CopyDirectory(sDirs(i), DestPath + sTemp)
 
             'increment the progress bar
             If ProgressBar1.InvokeRequired Then
@@ -492,18 +504,15 @@ Partial Public Class UpdateForm
         'check for updates
         ver = AppState.GetVersionInfo(LatestVersion, UiStrings.Update_VersionKey, UiStrings.Update_VersionField, False).LatestVersion
 
-        xx = Replace(xx, UiStrings.BuildTokenDot, UiStrings.General_Empty)
-        ver = Replace(ver, UiStrings.BuildTokenDot, UiStrings.General_Empty)
-
         _QlmFileName = FileName
         _DownloadURL = DownloadUrl
 
-        If ver.Contains(UiStrings.General_Zero) Or ver.Contains(UiStrings.General_LicenseStatusInvalid) Then
+        If Replace(ver, UiStrings.BuildTokenDot, UiStrings.General_Empty) = UiStrings.General_Zero Or ver.Contains(UiStrings.General_LicenseStatusInvalid) Then
             End
         End If
 
         Try
-            If CInt(xx) < CInt(ver) Then
+            If v < New Version(ver) Then
                 isThereANewerVersion = True
             Else
                 isThereANewerVersion = False
