@@ -9,8 +9,7 @@ Partial Public Class MainForm
 
 #Region " General Variables "
     ''' <summary>
-    ''' Holds the running build as a dotted version string; CheckForUpdates later overwrites it with
-    ''' the same version stripped of its separators so that it can be compared as a number.
+    ''' Holds the running build as a dotted version string.
     ''' </summary>
     Dim _currentTarget As String
     ''' <summary>
@@ -660,6 +659,7 @@ Partial Public Class MainForm
             Else
                 AppState.StartupStage = 34
                 Trace.TraceInformation(UiStrings.RegistryUserKeyFound())
+                currentUserKey.Close()
 
             End If
 
@@ -677,6 +677,7 @@ Partial Public Class MainForm
             Else
                 AppState.StartupStage = 38
                 Trace.TraceInformation(UiStrings.RegistryMachineKeyFound())
+                localMachineKey.Close()
 
             End If
 
@@ -718,8 +719,8 @@ Partial Public Class MainForm
 
     ''' <summary>
     ''' Runs on every click of the home navigation button. It asks the licence service for the
-    ''' latest release and compares its build with the running version, both as integers with the
-    ''' separators removed. The result is stored in AppState.TotalNewVersionAvailable; when it is
+    ''' latest release and compares its build with the running version part by part. The result
+    ''' is stored in AppState.TotalNewVersionAvailable; when it is
     ''' True, CheckForUpdate runs and the header text changes.
     ''' </summary>
     Private Sub CheckForUpdates() Handles btnNavHome.Click
@@ -746,12 +747,9 @@ Partial Public Class MainForm
 
             NewVersion = AppState.GetBetween(Revision, "<Build>", "</Build>", False).ToString
 
-            _currentTarget = Replace(_currentTarget, UiStrings.VersionSeparator(), UiStrings.EmptyValue(), 1, -1, CompareMethod.Binary)
-            NewVersion = Replace(NewVersion, UiStrings.VersionSeparator(), UiStrings.EmptyValue(), 1, -1, CompareMethod.Binary)
-
             Try
 
-                If CInt(_currentTarget) < CInt(NewVersion) Then
+                If LocalVersion < New Version(NewVersion) Then
 
                     AppState.TotalNewVersionAvailable = True
 
