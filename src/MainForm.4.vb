@@ -3,7 +3,7 @@ Partial Public Class MainForm
 
     ''' <summary>
     ''' Builds the running version string, downloads the latest version text for it, and compares
-    ''' the two. On a match the user gets an OK/Cancel prompt: Cancel ends the process and OK opens
+    ''' the two. On a newer one the user gets an OK/Cancel prompt: Cancel ends the process and OK opens
     ''' the update dialog. blnReturn is never set to True here, so callers get False on every path
     ''' that returns.
     ''' </summary>
@@ -11,6 +11,7 @@ Partial Public Class MainForm
         Trace.TraceInformation(UiStrings.UpdateCheckStartedText())
         Dim blnReturn As Boolean
         Dim versionLocal As New Version(Application.ProductVersion)
+        Dim versionLatest As Version = Nothing
         _currentVersion = versionLocal.Major & UiStrings.VersionSeparator() & versionLocal.Minor & UiStrings.VersionSeparator() & versionLocal.Build & UiStrings.VersionSeparator() & versionLocal.Revision
         Trace.TraceInformation(UiStrings.CurrentVersionLabel() & _currentVersion)
         ' The current version is appended to the base address, so the request tells the server
@@ -18,9 +19,9 @@ Partial Public Class MainForm
         Dim stUrlString As String = UiStrings.UpdateCheckUrl() & _currentVersion
         _csrfToken = AppState.DownloadText(stUrlString, False)
         Trace.TraceInformation(UiStrings.LatestVersionLabel() & _csrfToken)
-        ' Plain string equality, so any difference in format or whitespace in the downloaded text
-        ' counts as a mismatch and skips the prompt.
-        If _csrfToken = _currentVersion Then
+        ' Text that is not a version, such as the empty text of a failed download, skips the
+        ' prompt.
+        If Version.TryParse(_csrfToken, versionLatest) AndAlso versionLatest > versionLocal Then
             ' The End statement stops the process at once, so no later code in this method or its
             ' caller runs and form closing events are not raised.
             If MsgBox(UiStrings.UpdatePromptText(), MsgBoxStyle.OkCancel, UiStrings.UpdatePromptTitle()) = MsgBoxResult.Cancel Then
