@@ -119,7 +119,7 @@ Public Class LicenceFormsTests
         Dim payload(40000) As Byte
         Call New Random(8).NextBytes(payload)
         Using update As New Server(), ui As New Modals()
-            update.Files("/latestversion.xml") = Text.Encoding.UTF8.GetBytes("<Build>1.0.0.1</Build><DownloadUrl>" & update.Url & "UpdateSetup.exe</DownloadUrl><FileName>UpdateSetup.exe</FileName>")
+            update.Files("/latestversion.xml") = Text.Encoding.UTF8.GetBytes("<Build>10.0.0.0</Build><DownloadUrl>" & update.Url & "UpdateSetup.exe</DownloadUrl><FileName>UpdateSetup.exe</FileName>")
             update.Files("/UpdateSetup.exe") = payload
             AppState.License.QlmLicenseObject.DefaultWebServiceUrl = update.Url
             Dim offer As String = Nothing, maximum As Integer, progress As Integer
@@ -135,7 +135,7 @@ Public Class LicenceFormsTests
                                                                   End Function)
             Form.CheckForUpdatesToolStripMenuItem.PerformClick()
 
-            Assert.Equal("Version 1.0.0.1 is available. Click here to download and install it.", offer)
+            Assert.Equal("Version 10.0.0.0 is available. Click here to download and install it.", offer)
             Assert.Equal(payload.Length \ 1024, maximum)
             Assert.True(progress > 0)
             Assert.Equal(payload, File.ReadAllBytes(target))
@@ -145,17 +145,66 @@ Public Class LicenceFormsTests
     End Sub
 
     <Fact>
-    Public Sub CheckForUpdatesSaysSoWhenTheServedVersionIsTheRunningOne()
+    Public Sub CheckForUpdatesSaysSoWhenTheServedVersionIsTheRunningOneOrOlder()
         Using update As New Server(), ui As New Modals()
-            update.Files("/latestversion.xml") = Text.Encoding.UTF8.GetBytes("<Build>1.0.0.0</Build>")
             AppState.License.QlmLicenseObject.DefaultWebServiceUrl = update.Url
-            Dim answer As String = Nothing
-            ui.When(Of UpdateForm)(Sub(f)
-                                       answer = f.lblProgress.Text
-                                       f.btnOK.PerformClick()
-                                   End Sub, Function(f) Not f.lblProgress.Text.StartsWith("Checking"))
+            For Each served As String In {"1.0.0.0", "0.9.12.0"}
+                update.Files("/latestversion.xml") = Text.Encoding.UTF8.GetBytes("<Build>" & served & "</Build>")
+                Dim answer As String = Nothing
+                ui.When(Of UpdateForm)(Sub(f)
+                                           answer = f.lblProgress.Text
+                                           f.btnOK.PerformClick()
+                                       End Sub, Function(f) Not f.lblProgress.Text.StartsWith("Checking"))
+                Form.CheckForUpdatesToolStripMenuItem.PerformClick()
+                Assert.Equal(Resources.UiStrings.Update_NoNewVersionAvailable(), answer)
+            Next
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub CheckForUpdatesReportsAFailedDownloadAndReleasesTheFile()
+        Using update As New Server(), ui As New Modals()
+            update.Files("/latestversion.xml") = Text.Encoding.UTF8.GetBytes("<Build>1.0.0.1</Build><DownloadUrl>" & update.Url & "UpdateSetup.exe</DownloadUrl><FileName>UpdateSetup.exe</FileName>")
+            update.Files("/UpdateSetup.exe") = New Byte(40000) {}
+            ' The download's file is the full device, so writing it fails as on a full disk.
+            Process.Start("ln", "-s /dev/full """ & Path.Combine(Folder, "UpdateSetup.exe") & """").WaitForExit()
+            AppState.License.QlmLicenseObject.DefaultWebServiceUrl = update.Url
+            ui.When(Of UpdateForm)(Sub(f) GetType(Control).GetMethod("OnClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(f.lblProgress, {EventArgs.Empty}),
+                                   Function(f) f.lblProgress.Text.Contains(" is available"))
+            ui.When(Of UpdateForm)(Sub(f) f.btnOK.PerformClick(), Function(f) ui.Messages.Count > 0)
             Form.CheckForUpdatesToolStripMenuItem.PerformClick()
-            Assert.Equal(Resources.UiStrings.Update_NoNewVersionAvailable(), answer)
+
+            Assert.StartsWith("Disk full", Assert.Single(ui.Messages))
+            File.Open(Path.Combine(Folder, "UpdateSetup.exe"), FileMode.Open, FileAccess.ReadWrite, FileShare.None).Close()
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub HomeOffersTheUpdateOnlyWhenTheServedVersionIsNewer()
+        Using update As New Server(), versionFile As New Server(8080)
+            AppState.License.QlmLicenseObject.DefaultWebServiceUrl = update.Url
+            update.Files("/latestversion.xml") = Text.Encoding.UTF8.GetBytes("<Build>0.9.12.0</Build>")
+            Form.btnNavHome.PerformClick()
+            Assert.False(AppState.TotalNewVersionAvailable)
+
+            update.Files("/latestversion.xml") = Text.Encoding.UTF8.GetBytes("<Build>1.0.0.1</Build>")
+            versionFile.Files("/version.txt") = Text.Encoding.UTF8.GetBytes("1.0.0.1")
+            Dim asked As String = Nothing, offer As String = Nothing
+            Using OnNextDialog(Sub(box)
+                                   asked = MessageText(box)
+                                   Answer(box, "OK")
+                               End Sub, Sub(f)
+                                            Dim until As Date = Now.AddSeconds(20)
+                                            Do Until DirectCast(f, UpdateForm).lblProgress.Text.Contains(" is available") Or Now > until
+                                                Pump(0.1)
+                                            Loop
+                                            offer = DirectCast(f, UpdateForm).lblProgress.Text
+                                            DirectCast(f, UpdateForm).btnOK.PerformClick()
+                                        End Sub)
+                Form.btnNavHome.PerformClick()
+            End Using
+            Assert.Equal(Resources.UiStrings.UpdatePromptText(), asked)
+            Assert.Equal("Version 1.0.0.1 is available. Click here to download and install it.", offer)
         End Using
     End Sub
 
@@ -243,8 +292,9 @@ Public Class LicenceFormsTests
         Public ReadOnly Url As String
         Private ReadOnly _listener As New HttpListener()
 
-        Public Sub New()
-            Dim probe As New Sockets.TcpListener(IPAddress.Loopback, 0)
+        ''' <param name="port">A fixed port (the program's own version-file address); 0 takes a free one.</param>
+        Public Sub New(Optional port As Integer = 0)
+            Dim probe As New Sockets.TcpListener(IPAddress.Loopback, port)
             probe.Start()
             Url = "http://127.0.0.1:" & CType(probe.LocalEndpoint, IPEndPoint).Port & "/"
             probe.Stop()
