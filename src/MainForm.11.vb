@@ -469,12 +469,20 @@ Partial Public Class MainForm
 
             blackHoleitem = followers(i)
 
-            If DatabaseHelper.SelectInteger(UiStrings.FollowersDatabase(), UiStrings.FollowerCountQuery(), UiStrings.NameFilterStart() & LCase(blackHoleitem) & UiStrings.BlogFilterJoin() & AppState.CurrentBlog & UiStrings.QuoteText()) = 0 Then
-                DatabaseHelper.ExecuteWithBlobs(UiStrings.FollowersDatabase(), UiStrings.FollowersInsertStatement(), UiStrings.QuoteText() & blackHoleitem & UiStrings.ValueSeparator() & AppState.CurrentBlog & UiStrings.QuoteText(), Nothing, Nothing, False)
-            Else
-                DatabaseHelper.InsertDelimitedRecords(UiStrings.FollowersDatabase(), UiStrings.FollowersUpdateStatement(), UiStrings.DefaultValue(), UiStrings.ExistingNameFilterStart() & blackHoleitem & UiStrings.BlogFilterJoin() & AppState.CurrentBlog & UiStrings.QuoteText(), Nothing, Nothing)
+            ' The gathered name and the blog go to SQL as parameters.
+            Using command As System.Data.SQLite.SQLiteCommand = DatabaseHelper.Connection.CreateCommand()
+                command.Parameters.AddWithValue("@name", LCase(blackHoleitem))
+                command.Parameters.AddWithValue("@username", blackHoleitem)
+                command.Parameters.AddWithValue("@blog", AppState.CurrentBlog)
+                command.CommandText = "SELECT COUNT(" & UiStrings.FollowerCountQuery() & ") FROM " & UiStrings.FollowersDatabase() & " WHERE LOWER(username) = @name AND blog = @blog"
+                If CInt(command.ExecuteScalar()) = 0 Then
+                    command.CommandText = "INSERT INTO " & UiStrings.FollowersDatabase() & " (" & UiStrings.FollowersInsertStatement() & ") VALUES (@username, @blog)"
+                Else
+                    command.CommandText = "UPDATE " & UiStrings.FollowersDatabase() & " SET " & UiStrings.FollowersUpdateStatement() & "='" & UiStrings.DefaultValue() & "' WHERE username = @username AND blog = @blog"
 
-            End If
+                End If
+                command.ExecuteNonQuery()
+            End Using
             i += 1
         End While
 

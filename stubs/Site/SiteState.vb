@@ -94,6 +94,9 @@ Public Module SiteState
         Messages.Add(New Note With {.From = "bobwalks", .Target = "alice", .Text = "Hi Alice, are you coming to the sketch walk on Sunday?", .Time = start.AddDays(1)})
         Messages.Add(New Note With {.From = "carolcooks", .Target = "alice", .Text = "May I use your drawing on my recipe page?", .Time = start.AddDays(2)})
         AddPost("erinreads", "text", "Next week's reading list", {"books"}, "queued", Now, "", "", 0).PublishOn = Today.AddDays(2).AddHours(9)
+        ' An account whose blog name has an apostrophe. It follows no one at start and its blog is not among Blogs, so no
+        ' page lists or suggests it; it shows up as a follower once it follows a blog through the follow frame.
+        Accounts("fiona@example.com") = New Account With {.Email = "fiona@example.com", .Password = "fiona-pass-6", .Blogs = New List(Of String) From {"o'hara"}}
     End Sub
 
     Public Function AddPost(blog As String, type As String, body As String, tags As IEnumerable(Of String), state As String, created As Date, photoUrl As String, sourceUrl As String, rebloggedFrom As Long) As Post
