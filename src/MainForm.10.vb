@@ -499,11 +499,11 @@ Partial Public Class MainForm
 
                         Trace.TraceInformation("Reblog schedule: " & ReblogScheduleNextDate)
 
-                        ' From here on the variable holds only the date. For the next post, CDate
-                        ' reads it as midnight of that day, and the interval is added to that.
-                        ReblogScheduleNextDate = CDate(ReblogScheduleNextDate).ToString("yyyy-MM-dd")
+                        ' The day field takes only the date; the variable keeps the time, so the
+                        ' next post's interval is added to this post's date and time.
+                        Dim ReblogScheduleDay As String = CDate(ReblogScheduleNextDate).ToString("yyyy-MM-dd")
 
-                        Trace.TraceInformation("Reblog schedule date only: " & ReblogScheduleNextDate)
+                        Trace.TraceInformation("Reblog schedule date only: " & ReblogScheduleDay)
 
                         ' Opens the schedule controls, writes the date into the day field, sends a
                         ' Backspace key down and up to the focused page, and clicks the time
@@ -518,7 +518,7 @@ Partial Public Class MainForm
                         ' Then set focus onto the date bit
                         _mainBrowser.SetFocus(True)
 
-                        LoadMessage = CStr(_mainBrowser.EvalScript("document.getElementById('schedule_day_control').value=""" & ReblogScheduleNextDate & """", False))
+                        LoadMessage = CStr(_mainBrowser.EvalScript("document.getElementById('schedule_day_control').value=""" & ReblogScheduleDay & """", False))
                         Trace.TraceInformation("Message jstmpr=" & LoadMessage)
                         AppState.Delay(1)
 

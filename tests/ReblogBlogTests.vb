@@ -56,6 +56,19 @@ Public Class ReblogBlogTests
         Assert.Contains("publish_on=" & Today.AddDays(2).ToString("yyyy-MM-dd"), reblogs(1))
         Assert.Equal(2, DatabaseHelper.SelectInteger("reblog_history", "*", ""))
         Assert.Equal("Start Reblogging", Form.btnStartReblogging.Text)
+
+        ' Below a day the time carries on from post to post: three times 12 hours spans two days.
+        before = AlicesPosts().Count
+        AppSettingsModule.Settings.cboBlogIntervalTimescale = "Hours"
+        AppSettingsModule.Settings.txtBlogInterval = "12"
+        Form.txtReblogSendAmount.Text = "3"
+        Dim started As Date = Now
+        Form.btnStartReblogging.PerformClick()
+        reblogs = AlicesPosts().Skip(before).ToList()
+        Assert.Equal(3, reblogs.Count)
+        For i As Integer = 0 To 2
+            Assert.Contains("publish_on=" & started.AddHours(12 * (i + 1)).ToString("yyyy-MM-dd"), reblogs(i))
+        Next
     End Sub
 
     <Fact>
