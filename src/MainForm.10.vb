@@ -325,7 +325,7 @@ Partial Public Class MainForm
                     Trace.TraceInformation(NProgressBar1.Properties.Text)
 
                     ' Cleared for each entry; it becomes True only when the page load times out
-                    ' below.
+                    ' or gives no marked value below.
                     _commentPosted = False
 
                     ' Takes the text after the first "|" as the permalink, so an entry without "|"
@@ -407,7 +407,7 @@ Partial Public Class MainForm
                             ' Skip this post and get another one
                             Trace.TraceInformation("Waited to reblog for a long time but nothing happened, skip this post and get another one")
                             ' Marking the entry as handled makes the code at NextPost skip
-                            ' counting it and clear any cancel flag raised with it.
+                            ' counting it, and end the pass on a cancel raised with it.
                             _commentPosted = True
                             GoTo NextPost
                         End If
@@ -415,6 +415,13 @@ Partial Public Class MainForm
                         Application.DoEvents()
                         Thread.Sleep(10)
                     Loop While (LoadMessage = "" Or LoadMessage.StartsWith("Post")) And Not AppState.AlarmCancelled
+
+                    ' A value without "/till" (the loop left at an iframe or a cancel) is skipped
+                    ' like a timed-out entry.
+                    If LoadMessage.IndexOf("/till") < 0 Then
+                        _commentPosted = True
+                        GoTo NextPost
+                    End If
 
                     Trace.TraceInformation("Reblog page is ready.")
 
@@ -550,11 +557,11 @@ Partial Public Class MainForm
 
 ' The timeout above jumps here, so every entry, skipped or not, passes through the counting logic.
 NextPost:
-                    ' A cancel raised together with a timed-out entry is cleared, so the run moves
-                    ' on to the next entry instead of stopping.
+                    ' A cancel raised together with a timed-out entry ends the pass, as at the top
+                    ' of the loop.
                     If AppState.AlarmCancelled And _commentPosted Then
                         Trace.TraceInformation("No more reblogs")
-                        AppState.AlarmCancelled = False
+                        Exit For
                     End If
 
                     ' This sorts-out the progress bar-related display and wording
@@ -586,10 +593,9 @@ NextPost:
                         DatabaseHelper.ExecuteWithBlobs(UiStrings.ReblogHistoryTable, UiStrings.ReblogHistoryColumn, UiStrings.RecordDelimiter & TextReblogsString & UiStrings.RecordDelimiter, Nothing, Nothing, False)
                         Settings.Save()
 
-                        ' No wait follows the last two reblogs of the limit. With a limit of 10, a
-                        ' wait follows reblog 8 because 8 is less than 9, but none follows reblog
-                        ' 9 or 10.
-                        If reblogcount < ReblogNextPostLimit - 1 Then
+                        ' No wait follows the last reblog of the limit. With a limit of 10, a wait
+                        ' follows reblog 9 because 9 is less than 10, but none follows reblog 10.
+                        If reblogcount < ReblogNextPostLimit Then
                             ' When breaks are on, every txtBreakActions-th reblog (for example
                             ' every 5th) triggers a break of txtBreakMinutes times 60 seconds, so
                             ' 5 minutes gives 300. All other reblogs use the regular interval
