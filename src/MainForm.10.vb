@@ -374,7 +374,7 @@ Partial Public Class MainForm
                     Dim MyTime As Date = Now
 
                     Dim LoadMessage As String
-                    ' Polls the page. An empty post_three value, or one starting with "Post",
+                    ' Polls the page. An empty or missing post_three value, or one starting with "Post",
                     ' means the page is not ready. With no iframes present the loop waits 1 second
                     ' and tries again; if an iframe is present the loop exits early with whatever
                     ' value it has. After more than 7 seconds the entry is skipped through
@@ -385,7 +385,7 @@ Partial Public Class MainForm
                             Thread.Sleep(10)
                         End While
 
-                        LoadMessage = CStr(_secondaryBrowser.EvalScript("document.getElementById('post_three').value", False))
+                        LoadMessage = CStr(_secondaryBrowser.EvalScript("(document.getElementById('post_three') || {}).value", False))
                         Trace.TraceInformation("Message jstmpr=" & LoadMessage)
 
                         'Ensure variable isn't null

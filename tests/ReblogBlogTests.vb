@@ -95,6 +95,28 @@ Public Class ReblogBlogTests
     End Sub
 
     <Fact>
+    Public Sub StopWhileAReblogPageIsNotReadyCancelsTheRun()
+        SignedIn(4)
+        ' A schedule entry whose post is gone: its page has no reblog field, and the run waits for one.
+        Dim schedule As String = Path.Combine(Folder, "schedule.txt")
+        File.WriteAllLines(schedule, {"ReblogKey=1|2"})
+        Form.cboReblogGatherFrom.SelectedItem = Resources.UiStrings.GatherFromFile
+        Form.txtReblogTarget.Text = schedule
+        Form.chkReblogSchedule.Checked = False
+        Dim stopper As New Timer With {.Interval = 2000}
+        AddHandler stopper.Tick, Sub()
+                                     stopper.Stop()
+                                     Form.btnStartReblogging.PerformClick()
+                                 End Sub
+        stopper.Start()
+        Form.btnStartReblogging.PerformClick()
+        stopper.Dispose()
+
+        Assert.Equal("Reblogging cancelled", Form.NProgressBar1.Properties.Text)
+        Assert.Equal("Start Reblogging", Form.btnStartReblogging.Text)
+    End Sub
+
+    <Fact>
     Public Sub ReblogWithoutATargetAsksForOne()
         Show(4)
         Form.cboReblogGatherFrom.SelectedItem = "Tags"
