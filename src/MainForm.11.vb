@@ -310,7 +310,7 @@ Partial Public Class MainForm
     End Sub
 
     Private Sub OnMessageSourceChanged(ByVal sender As Object, ByVal e As EventArgs) Handles _
-        cboFollowGatherFrom.SelectedIndexChanged, cboMessageGatherFrom.SelectedIndexChanged
+        cboMessageGatherFrom.SelectedIndexChanged
 
         Try
 
