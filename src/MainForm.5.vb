@@ -133,6 +133,7 @@ Partial Public Class MainForm
 
         ' ShowDialog is modal, so this method returns only after the user closes the dialog.
         frm.ShowDialog()
+        frm.Dispose()
     End Sub
 
     Private Sub SendErrorReportToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles SendErrorReportToolStripMenuItem.Click
@@ -180,8 +181,8 @@ Partial Public Class MainForm
 
 
     ''' <summary>
-    ''' Loops with no exit condition: it sleeps 10 ms, then processes queued window messages, so the
-    ''' window keeps repainting and responding while this runs.
+    ''' Loops while the bwERROR watchdog runs: it sleeps 10 ms, then processes queued window
+    ''' messages, so the window keeps repainting and responding while this runs.
     ''' </summary>
     Private Sub PumpMessages()
         Do
@@ -189,7 +190,7 @@ Partial Public Class MainForm
             Thread.Sleep(10)
             System.Windows.Forms.Application.DoEvents()
 
-        Loop
+        Loop While bwERROR.IsBusy
     End Sub
 
     Private Sub OnExitClicked(ByVal sender As Object, ByVal e As EventArgs) Handles ExitToolStripMenuItem.Click

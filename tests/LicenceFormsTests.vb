@@ -229,6 +229,19 @@ Public Class LicenceFormsTests
         End Using
     End Sub
 
+    <Fact>
+    Public Sub ErrorReportWithThePumpWorkerStartedStillOpensTheDialog()
+        Using ui As New Modals()
+            Dim shown As Boolean
+            ui.When(Of ErrorFilesDialog)(Sub(d)
+                                             shown = True
+                                             d.btnOK.PerformClick()
+                                         End Sub)
+            GetType(MainForm).GetMethod("CaptureStateAndOpenOptions", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(Form, {False, True})
+            Assert.True(shown)
+        End Using
+    End Sub
+
     Public Overrides Sub Dispose()
         Settings.Reload()
         AppState.LicenseOver = String.Empty
