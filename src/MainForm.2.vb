@@ -390,6 +390,9 @@ Partial Public Class MainForm
         AddHandler _mainBrowser.Closed, AddressOf HandlePrimaryViewClosed
 
         AddHandler _mainBrowser.CertificateError, AddressOf HandleCertificateError
+        ' The runtime-wide event outlives the engine, so the handler of an earlier call is removed
+        ' before it is attached again.
+        RemoveHandler EO.Base.Runtime.Exception, AddressOf HandleRuntimeException
         AddHandler EO.Base.Runtime.Exception, AddressOf HandleRuntimeException
 
         ' Header capture hooks into every response the main view receives. This is how _cookies,
@@ -562,11 +565,13 @@ Partial Public Class MainForm
 
     ''' <summary>
     ''' Reads the whole stream as text. On a read error it traces the message, calls AppState.Delay(1)
-    ''' and retries from the ReRead label. The reader is closed only after a successful read.
+    ''' and retries from the ReRead label, up to three reads in all; when the third fails too, the
+    ''' request counts as failed and CLOUDFLARE_ERROR is returned, as when GetResponse throws.
     ''' </summary>
     Private Function ReadStreamToEnd(ByVal abc As IO.Stream) As String
         Dim readStream As New StreamReader(abc)
         Dim sourceData As String
+        Dim readAttempts As Integer = 0
 
 ReRead:
         Try
@@ -577,8 +582,12 @@ ReRead:
             End If
 
             Trace.TraceInformation(UiStrings.bfs() & ex.Message)
-            AppState.Delay(1)
-            GoTo ReRead
+            readAttempts += 1
+            If readAttempts < 3 Then
+                AppState.Delay(1)
+                GoTo ReRead
+            End If
+            sourceData = CLOUDFLARE_ERROR
         End Try
 
 
@@ -767,8 +776,6 @@ ReRead:
         ' URL that merely contains the marker is still copied to the address box.
         If _mainBrowser.Url = UiStrings.bgj() Or _mainBrowser.Url = UiStrings.ata() Then
         Else
-            Me.txtURL.Text = _mainBrowser.Url.ToString
-
             If txtURL.InvokeRequired Then
                 ToolStripStatusLabel1.GetCurrentParent.Invoke(New MethodInvoker(Sub()
                                                                                     Me.txtURL.Text = _mainBrowser.Url.ToString
