@@ -332,7 +332,7 @@ Partial Public Class MainForm
                 Trace.TraceInformation(UiStrings.byx())
                 ' The loop below spins while the bzb script returns true and has three exits. The
                 ' byy text ends the whole collection. After the time check passes 10, the loop
-                ' leaves once the script stops returning true. The bzd page is waited out before
+                ' leaves while the script still returns true. The bzd page is waited out before
                 ' the pass continues.
                 Dim timeLastParseStarted1 As DateTime = Now()
 
@@ -349,10 +349,10 @@ Partial Public Class MainForm
 
                     'If we get stuck on page just break loop and return to try again
                     If (AppState.GetTimeTaken(timeLastParseStarted1) > 10) Then
-                        ' Once past the time limit, every iteration logs the full page HTML until
-                        ' the script reports false.
+                        ' Once past the time limit, the full page HTML is logged and the loop is
+                        ' left if the script still reports true.
                         Trace.TraceInformation(UiStrings.bza() & .EvalScript(UiStrings.bnx(), False))
-                        If Not .EvalScript(UiStrings.bzb()) Then
+                        If .EvalScript(UiStrings.bzb()) Then
                             Trace.TraceInformation(UiStrings.bzc())
                             Exit While
                         End If
@@ -511,10 +511,10 @@ Partial Public Class MainForm
                             followerID = Mid(followerID, InStr(followerID, UiStrings.bzr(), CompareMethod.Text) + 10)
                             ' InStr counts from 1, so a bzr match at position 5 starts the text at
                             ' 15, skipping ten characters from the match. The text is then cut
-                            ' before bzs and before bzt, and finally URL-decoded.
-                            followerID = Mid(followerID, 1, InStr(followerID, UiStrings.bzs(), CompareMethod.Binary) - 1)
+                            ' before bzs and before bzt where they occur, and finally URL-decoded.
+                            If InStr(followerID, UiStrings.bzs(), CompareMethod.Binary) > 0 Then followerID = Mid(followerID, 1, InStr(followerID, UiStrings.bzs(), CompareMethod.Binary) - 1)
                             'Only occurs with text and not links
-                            followerID = Mid(followerID, 1, InStr(followerID, UiStrings.bzt(), CompareMethod.Binary) - 1)
+                            If InStr(followerID, UiStrings.bzt(), CompareMethod.Binary) > 0 Then followerID = Mid(followerID, 1, InStr(followerID, UiStrings.bzt(), CompareMethod.Binary) - 1)
                             followerID = HttpUtility.UrlDecode(followerID)
 
                             ' Skips entries already taken on earlier scrolls. If the last pass

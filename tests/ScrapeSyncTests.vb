@@ -110,6 +110,36 @@ Public Class ScrapeSyncTests
     End Sub
 
     <Fact>
+    Public Sub CollectingFollowersGoesOnPastAStuckPageAndTakesALinkEntry()
+        LogIn("alice@example.com", "alice-pass-1")
+        Dim browser = CType(GetType(MainForm).GetField("_mainBrowser", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(Form), EO.WebBrowser.WebView)
+        ' Once the tag page is in, it keeps reporting itself as loading and lists two follower entries: one with text
+        ' after the address, one with the address alone.
+        Dim page As New Timer With {.Interval = 100}
+        AddHandler page.Tick, Sub()
+                                  If browser.IsLoading OrElse Not browser.Url.Contains("/tagged/") Then Return
+                                  page.Stop()
+                                  browser.EvalScript("Object.defineProperty(document, 'readyState', {get: function () { return 'loading'; }});" &
+                                                     "document.body.insertAdjacentHTML('beforeend', '" &
+                                                     "<a class=""follower"" href=""https://www.tumblr.com/follow?redirect=https%3A%2F%2Fbobwalks.tumblr.com%2F%3Fsource%3Dtag&amp;t=1""><span>bobwalks</span></a>" &
+                                                     "<a class=""follower"" href=""https://www.tumblr.com/follow?redirect=https%3A%2F%2Fcarolcooks.tumblr.com%2F""><span>carolcooks</span></a>');")
+                              End Sub
+        Dim giveUp As New Timer With {.Interval = 40000}
+        AddHandler giveUp.Tick, Sub() AppState.StopThread = True
+        Dim collected As New ArrayList
+        page.Start()
+        giveUp.Start()
+        Try
+            Form.CollectUsers("https://www.tumblr.com/blog/alice/followers", collected, "0", "Followers", False, True, False, "2", "Follow", "art")
+        Finally
+            page.Dispose()
+            giveUp.Dispose()
+            AppState.StopThread = False
+        End Try
+        Assert.Equal({"https://bobwalks.tumblr.com/", "https://carolcooks.tumblr.com/"}, collected.Cast(Of ListViewItem)().Select(Function(i) i.Text).ToArray())
+    End Sub
+
+    <Fact>
     Public Sub WebWorkerDownloadsAndUploadsAFileOnTheSite()
         LogIn("alice@example.com", "alice-pass-1")
         Dim systemProxy As Net.IWebProxy = Net.WebRequest.DefaultWebProxy
