@@ -125,6 +125,8 @@ Public Class HttpSession
             Trace.TraceInformation(UiStrings.atp() & url)
             Trace.TraceInformation(UiStrings.atq() & data)
             Trace.TraceInformation(UiStrings.atr() & followRedirects)
+            ' An error status's response is closed, so its connection is free for the next request.
+            If TypeOf ex Is WebException AndAlso CType(ex, WebException).Response IsNot Nothing Then CType(ex, WebException).Response.Close()
             Return ex.Message
         End Try
 
@@ -162,6 +164,8 @@ Public Class HttpSession
             Return ReadStream(Me.httpResponse.GetResponseStream)
         Catch ex As Exception
             Trace.TraceInformation(UiStrings.atu() & ex.Message)
+            ' An error status's response is closed, so its connection is free for the next request.
+            If TypeOf ex Is WebException AndAlso CType(ex, WebException).Response IsNot Nothing Then CType(ex, WebException).Response.Close()
             Return ex.Message
         End Try
 
