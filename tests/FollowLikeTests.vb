@@ -126,20 +126,7 @@ Public Class FollowLikeTests
     <Fact>
     Public Sub UnfollowOnlyNonFollowersKeepsFollowersAndAnEmptyAmountTakesTheRest()
         SignedIn(1)
-        Dim jar As New CookieContainer()
-        For Each address As String In {"http://www.tumblr.com/login", "http://www.tumblr.com/dashboard/iframe?post_id=davesnaps&action=follow"}
-            Dim request As HttpWebRequest = CType(WebRequest.Create(address), HttpWebRequest)
-            request.Proxy = New WebProxy("127.0.0.1", Port)
-            request.CookieContainer = jar
-            If address.EndsWith("login") Then
-                request.Method = "POST"
-                request.ContentType = "application/x-www-form-urlencoded"
-                Using body As New StreamWriter(request.GetRequestStream())
-                    body.Write("email=alice%40example.com&password=alice-pass-1")
-                End Using
-            End If
-            request.GetResponse().Close()
-        Next
+        FollowOnSite("alice@example.com", "alice-pass-1", "davesnaps")
         Followed("bobwalks", "davesnaps", "carolcooks")
         Form.txtUnfollowSendAmount.Text = ""
         Form.chkUnfollowExclude.Checked = False

@@ -31,6 +31,19 @@ Public Class ReblogBlogTests
         Show(band)
     End Sub
 
+    ' Starts the reblog run and presses its button again (Stop) at the first check, every interval ms, that finds it ready.
+    Private Sub RunAndStopWhen(interval As Integer, ready As Func(Of Boolean))
+        Dim stopper As New Timer With {.Interval = interval}
+        AddHandler stopper.Tick, Sub()
+                                     If Not ready() Then Return
+                                     stopper.Stop()
+                                     Form.btnStartReblogging.PerformClick()
+                                 End Sub
+        stopper.Start()
+        Form.btnStartReblogging.PerformClick()
+        stopper.Dispose()
+    End Sub
+
     <Fact>
     Public Sub ReblogRunReblogsGatheredPostsOntoTheBlogOnTheSchedule()
         SignedIn(4)
@@ -79,15 +92,7 @@ Public Class ReblogBlogTests
         Form.txtReblogTarget.Text = "food"
         Form.txtReblogSendAmount.Text = "3"
         Form.chkReblogSchedule.Checked = False
-        Dim stopper As New Timer With {.Interval = 50}
-        AddHandler stopper.Tick, Sub()
-                                     If DatabaseHelper.SelectInteger("reblog_history", "*", "") = 0 Then Return
-                                     stopper.Stop()
-                                     Form.btnStartReblogging.PerformClick()
-                                 End Sub
-        stopper.Start()
-        Form.btnStartReblogging.PerformClick()
-        stopper.Dispose()
+        RunAndStopWhen(50, Function() DatabaseHelper.SelectInteger("reblog_history", "*", "") > 0)
 
         Assert.Equal(1, AlicesPosts().Count - before)
         Assert.Equal("Reblogging cancelled", Form.NProgressBar1.Properties.Text)
@@ -103,14 +108,7 @@ Public Class ReblogBlogTests
         Form.cboReblogGatherFrom.SelectedItem = Resources.UiStrings.GatherFromFile
         Form.txtReblogTarget.Text = schedule
         Form.chkReblogSchedule.Checked = False
-        Dim stopper As New Timer With {.Interval = 2000}
-        AddHandler stopper.Tick, Sub()
-                                     stopper.Stop()
-                                     Form.btnStartReblogging.PerformClick()
-                                 End Sub
-        stopper.Start()
-        Form.btnStartReblogging.PerformClick()
-        stopper.Dispose()
+        RunAndStopWhen(2000, Function() True)
 
         Assert.Equal("Reblogging cancelled", Form.NProgressBar1.Properties.Text)
         Assert.Equal("Start Reblogging", Form.btnStartReblogging.Text)

@@ -86,21 +86,8 @@ Public Class ScrapeSyncTests
     Public Sub SyncFollowersStoresTheSitesFollowersOfTheBlog()
         LogIn("alice@example.com", "alice-pass-1")
         Execute("INSERT INTO followers (username, blog, unfollowed) VALUES (@p0, @p1, 0), (@p2, @p1, 1), (@p2, @p3, 0)", "zoe", "alice", "bobwalks", "other")
-        ' A follower whose blog name has an apostrophe: fiona (blog o'hara) follows alice through the site's follow frame.
-        Dim jar As New Net.CookieContainer()
-        For Each address As String In {"http://www.tumblr.com/login", "http://www.tumblr.com/dashboard/iframe?post_id=alice&action=follow"}
-            Dim request As Net.HttpWebRequest = CType(Net.WebRequest.Create(address), Net.HttpWebRequest)
-            request.Proxy = New Net.WebProxy("127.0.0.1", Port)
-            request.CookieContainer = jar
-            If address.EndsWith("login") Then
-                request.Method = "POST"
-                request.ContentType = "application/x-www-form-urlencoded"
-                Using body As New StreamWriter(request.GetRequestStream())
-                    body.Write("email=fiona%40example.com&password=fiona-pass-6")
-                End Using
-            End If
-            request.GetResponse().Close()
-        Next
+        ' A follower whose blog name has an apostrophe: fiona (blog o'hara) follows alice.
+        FollowOnSite("fiona@example.com", "fiona-pass-6", "alice")
         Form.SyncFollowersToolStripMenuItem.PerformClick()
         Dim rows = DatabaseHelper.SelectList("followers", "username || ':' || blog, unfollowed", "ORDER BY username, blog").Cast(Of String)()
         Assert.Equal({"bobwalks:alice:0", "bobwalks:other:0", "carolcooks:alice:0", "erinreads:alice:0", "o'hara:alice:0", "zoe:alice:1"}, rows.ToArray())

@@ -50,6 +50,24 @@ Public Class SiteFixture
         Execute("INSERT INTO accounts (username, password, ProxyEnabled, Proxy, ProxyPort) VALUES (@p0, @p1, '1', '127.0.0.1', @p2)", email, password, Port.ToString())
     End Sub
 
+    ''' <summary>The account signs in on the stand-in site and follows the blog through the site's follow frame.</summary>
+    Public Sub FollowOnSite(email As String, password As String, blog As String)
+        Dim jar As New Net.CookieContainer()
+        For Each address As String In {"http://www.tumblr.com/login", "http://www.tumblr.com/dashboard/iframe?post_id=" & blog & "&action=follow"}
+            Dim request As Net.HttpWebRequest = CType(Net.WebRequest.Create(address), Net.HttpWebRequest)
+            request.Proxy = New Net.WebProxy("127.0.0.1", Port)
+            request.CookieContainer = jar
+            If address.EndsWith("login") Then
+                request.Method = "POST"
+                request.ContentType = "application/x-www-form-urlencoded"
+                Using body As New StreamWriter(request.GetRequestStream())
+                    body.Write("email=" & Uri.EscapeDataString(email) & "&password=" & Uri.EscapeDataString(password))
+                End Using
+            End If
+            request.GetResponse().Close()
+        Next
+    End Sub
+
     Public Overrides Sub Dispose()
         Try
             _site.Kill()
