@@ -65,7 +65,7 @@ Module AppState
 
     Public ReadOnly Property settingLogDirectory As String
         Get
-            Return AppDirectory & Resources.UiStrings.bcn() & Path.DirectorySeparatorChar
+            Return AppDirectory & Resources.UiStrings.LogsSubPath() & Path.DirectorySeparatorChar
         End Get
     End Property
 

@@ -29,7 +29,7 @@ ByVal p_criteria As String) As Integer
 		Dim reader As SQLiteDataReader
 		Dim command As SQLiteCommand
 
-		statement = Resources.UiStrings.drf() & p_selectfields & Resources.UiStrings.drg() & p_table & Resources.UiStrings.bbp() & p_criteria
+		statement = Resources.UiStrings.CountQueryStart() & p_selectfields & Resources.UiStrings.CountQueryFrom() & p_table & Resources.UiStrings.SingleSpace() & p_criteria
 
 		command = Connection.CreateCommand
 		command.CommandText = statement
@@ -67,8 +67,8 @@ Optional ByVal p_includetag As Boolean = False)
 		Dim reader As SQLiteDataReader
 		Dim command As SQLiteCommand
 
-		statement = Resources.UiStrings.drh() & p_selectfields & Resources.UiStrings.dri() & p_table
-		statement = statement & Resources.UiStrings.bbp() & p_criteria
+		statement = Resources.UiStrings.SelectQueryStart() & p_selectfields & Resources.UiStrings.SelectQueryFrom() & p_table
+		statement = statement & Resources.UiStrings.SingleSpace() & p_criteria
 
 		'Set up the command, connection and reader circuit
 		command = Connection.CreateCommand
@@ -192,13 +192,13 @@ Optional ByVal p_novalueswrapper As Boolean = False)
 		Dim command As SQLiteCommand
 
 		'Concatenate the insert statement together
-		statement = Resources.UiStrings.drj() & p_table & Resources.UiStrings.blz() & p_columns & Resources.UiStrings.bds()
+		statement = Resources.UiStrings.InsertQueryStart() & p_table & Resources.UiStrings.InsertColumnsStart() & p_columns & Resources.UiStrings.CloseParenthesisSpace()
 		If p_novalueswrapper = False Then
-			statement = statement & Resources.UiStrings.drk()
+			statement = statement & Resources.UiStrings.InsertValuesStart()
 		End If
 		statement = statement & p_values
 		If p_novalueswrapper = False Then
-			statement = statement & Resources.UiStrings.bma()
+			statement = statement & Resources.UiStrings.InsertValuesEnd()
 		End If
 
 		'Trace St;
@@ -207,8 +207,8 @@ Optional ByVal p_novalueswrapper As Boolean = False)
 		'Set up the command, connection and reader circuit
 		command = Connection.CreateCommand
 		command.CommandText = statement
-		If p_binary1 IsNot Nothing Then command.Parameters.AddWithValue(Resources.UiStrings.drl(), CType(p_binary1, Object))
-		If p_binary2 IsNot Nothing Then command.Parameters.AddWithValue(Resources.UiStrings.drm(), CType(p_binary2, Object))
+		If p_binary1 IsNot Nothing Then command.Parameters.AddWithValue(Resources.UiStrings.Blob1Parameter(), CType(p_binary1, Object))
+		If p_binary2 IsNot Nothing Then command.Parameters.AddWithValue(Resources.UiStrings.Blob2Parameter(), CType(p_binary2, Object))
 		command.ExecuteNonQuery()
 		command.Dispose()
 		command = Nothing
@@ -228,15 +228,15 @@ Optional ByVal p_binary2() As Byte = Nothing)
 
 		Dim command As SQLiteCommand
 
-		columns = Split(p_columns, Resources.UiStrings.awb())
-		values = Split(p_values, Resources.UiStrings.awb())
+		columns = Split(p_columns, Resources.UiStrings.CommaText())
+		values = Split(p_values, Resources.UiStrings.CommaText())
 
-		statement = Resources.UiStrings.drn() & p_table & Resources.UiStrings.dro() & Trim(columns(0)) & Resources.UiStrings.drp() & EscapeText(Trim(values(0))) & Resources.UiStrings.axu()
+		statement = Resources.UiStrings.UpdateQueryStart() & p_table & Resources.UiStrings.UpdateSetClause() & Trim(columns(0)) & Resources.UiStrings.UpdateValueStart() & EscapeText(Trim(values(0))) & Resources.UiStrings.SingleQuote()
 		For index As Integer = 1 To UBound(columns)
-			statement = statement & Resources.UiStrings.bmw() & Trim(columns(index)) & Resources.UiStrings.drp() & EscapeText(Trim(values(index))) & Resources.UiStrings.axu()
+			statement = statement & Resources.UiStrings.CommaSpace() & Trim(columns(index)) & Resources.UiStrings.UpdateValueStart() & EscapeText(Trim(values(index))) & Resources.UiStrings.SingleQuote()
 		Next
 
-		statement = statement & Resources.UiStrings.bbp() & p_criteria
+		statement = statement & Resources.UiStrings.SingleSpace() & p_criteria
 
 		'Trace St;
 		Trace.TraceInformation(statement)
@@ -244,12 +244,12 @@ Optional ByVal p_binary2() As Byte = Nothing)
 		command = Connection.CreateCommand
 		command.CommandText = statement
 		If p_binary1 IsNot Nothing Then
-			statement = Replace(statement, Resources.UiStrings.drq(), Resources.UiStrings.drl())
-			command.Parameters.AddWithValue(Resources.UiStrings.drl(), CType(p_binary1, Object))
+			statement = Replace(statement, Resources.UiStrings.QuotedBlob1Parameter(), Resources.UiStrings.Blob1Parameter())
+			command.Parameters.AddWithValue(Resources.UiStrings.Blob1Parameter(), CType(p_binary1, Object))
 		End If
 		If p_binary2 IsNot Nothing Then
-			statement = Replace(statement, Resources.UiStrings.drr(), Resources.UiStrings.drm())
-			command.Parameters.AddWithValue(Resources.UiStrings.drm(), CType(p_binary2, Object))
+			statement = Replace(statement, Resources.UiStrings.QuotedBlob2Parameter(), Resources.UiStrings.Blob2Parameter())
+			command.Parameters.AddWithValue(Resources.UiStrings.Blob2Parameter(), CType(p_binary2, Object))
 		End If
 		command.CommandText = statement
 		command.ExecuteNonQuery()
@@ -268,8 +268,8 @@ ByVal p_criteria As String)
 		Dim statement As String
 		Dim command As SQLiteCommand
 
-		statement = Resources.UiStrings.drs() & p_table
-		statement = statement & Resources.UiStrings.bbp() & p_criteria
+		statement = Resources.UiStrings.DeleteQueryStart() & p_table
+		statement = statement & Resources.UiStrings.SingleSpace() & p_criteria
 
 		'Trace St;
 		Trace.TraceInformation(statement)
@@ -286,9 +286,9 @@ ByVal p_criteria As String)
 	''' <param name="p_string">the string want to encode</param>
 	''' <returns>the encoded string</returns>
 	Public Function EscapeText(ByVal p_string As String) As String
-		p_string = Replace(p_string, Resources.UiStrings.cbv(), Resources.UiStrings.drt())
-		p_string = Replace(p_string, Resources.UiStrings.axu(), Resources.UiStrings.dru())
-		p_string = Replace(p_string, Resources.UiStrings.awb(), Resources.UiStrings.drv())
+		p_string = Replace(p_string, Resources.UiStrings.DoubleQuote(), Resources.UiStrings.EscapedDoubleQuote())
+		p_string = Replace(p_string, Resources.UiStrings.SingleQuote(), Resources.UiStrings.EscapedSingleQuote())
+		p_string = Replace(p_string, Resources.UiStrings.CommaText(), Resources.UiStrings.EscapedComma())
 
 		'Send the encoded string back whence it was hitherto called.
 		Return p_string
@@ -299,9 +299,9 @@ ByVal p_criteria As String)
 	''' <param name="p_string">the string want to decode</param>
 	''' <returns>the decoded string</returns>
 	Public Function UnescapeText(ByVal p_string As String) As String
-		p_string = Replace(p_string, Resources.UiStrings.drt(), Resources.UiStrings.cbv())
-		p_string = Replace(p_string, Resources.UiStrings.dru(), Resources.UiStrings.axu())
-		p_string = Replace(p_string, Resources.UiStrings.drv(), Resources.UiStrings.awb())
+		p_string = Replace(p_string, Resources.UiStrings.EscapedDoubleQuote(), Resources.UiStrings.DoubleQuote())
+		p_string = Replace(p_string, Resources.UiStrings.EscapedSingleQuote(), Resources.UiStrings.SingleQuote())
+		p_string = Replace(p_string, Resources.UiStrings.EscapedComma(), Resources.UiStrings.CommaText())
 
 		'Send the decoded string back whence it was hitherto called.
 		Return p_string
@@ -321,8 +321,8 @@ ByVal p_criteria As String)
 		Dim reader As SQLiteDataReader
 		Dim command As SQLiteCommand
 
-		statement = Resources.UiStrings.drh() & p_selectfields & Resources.UiStrings.dri() & p_table
-		statement = statement & Resources.UiStrings.bbp() & p_criteria
+		statement = Resources.UiStrings.SelectQueryStart() & p_selectfields & Resources.UiStrings.SelectQueryFrom() & p_table
+		statement = statement & Resources.UiStrings.SingleSpace() & p_criteria
 
 		'Set up the command, connection and reader circuit
 		command = Connection.CreateCommand
@@ -369,8 +369,8 @@ ByVal p_includetag As Boolean)
 		Dim reader As SQLiteDataReader
 		Dim command As SQLiteCommand
 
-		statement = Resources.UiStrings.drh() & p_selectfields & Resources.UiStrings.dri() & p_table
-		statement = statement & Resources.UiStrings.bbp() & p_criteria
+		statement = Resources.UiStrings.SelectQueryStart() & p_selectfields & Resources.UiStrings.SelectQueryFrom() & p_table
+		statement = statement & Resources.UiStrings.SingleSpace() & p_criteria
 
 		'Set up the command, connection and reader circuit
 		command = Connection.CreateCommand
@@ -406,15 +406,15 @@ ByVal p_includetag As Boolean)
 		Dim statement As String
 
 		'First up, delete all entries in the workshops table.
-		RunNonQuery(Resources.UiStrings.drw(), Resources.UiStrings.ata())
+		RunNonQuery(Resources.UiStrings.ComboItemsTable(), Resources.UiStrings.ata())
 
 		Dim transaction As SQLiteTransaction = Connection.BeginTransaction()
 
 		command = Connection.CreateCommand
-		statement = Resources.UiStrings.drx()
+		statement = Resources.UiStrings.ComboItemInsertQuery()
 
 		'Add in the parameters wrapper field to use in the statement
-		Dim parameter As New SQLiteParameter(Resources.UiStrings.dry())
+		Dim parameter As New SQLiteParameter(Resources.UiStrings.ItemParameter())
 		command.Parameters.Add(parameter)
 
 		command.CommandText = statement
@@ -443,9 +443,9 @@ Optional ByVal p_orderby As String = "")
 		Dim reader As SQLiteDataReader
 		Dim command As SQLiteCommand
 
-		statement = Resources.UiStrings.drh() & p_selectfields & Resources.UiStrings.dri() & p_table
-		statement = statement & Resources.UiStrings.bbp() & p_criteria
-		statement = statement & Resources.UiStrings.bbp() & p_orderby
+		statement = Resources.UiStrings.SelectQueryStart() & p_selectfields & Resources.UiStrings.SelectQueryFrom() & p_table
+		statement = statement & Resources.UiStrings.SingleSpace() & p_criteria
+		statement = statement & Resources.UiStrings.SingleSpace() & p_orderby
 
 		'Set up the command, connection and reader circuit
 		command = Connection.CreateCommand
@@ -482,14 +482,14 @@ Optional ByVal p_orderby As String = "")
 		Dim statement As String
 
 		'First up, delete all entries in the workshops table.
-		RunNonQuery(Resources.UiStrings.drz(), Resources.UiStrings.ata())
+		RunNonQuery(Resources.UiStrings.ListRowsTable(), Resources.UiStrings.ata())
 
 		Dim transaction As SQLiteTransaction = Connection.BeginTransaction()
 
 		command = Connection.CreateCommand
 
 		Dim parameter As New SQLiteParameter
-		statement = Resources.UiStrings.dsa()
+		statement = Resources.UiStrings.ListRowInsertQuery()
 		command.CommandText = statement
 		command.Parameters.Add(parameter)
 
@@ -522,8 +522,8 @@ ByVal p_criteria As String) As ArrayList
 		Dim statement As String
 		Dim results As New ArrayList
 
-		statement = Resources.UiStrings.drh() & p_selectfields & Resources.UiStrings.dri() & p_table
-		statement = statement & Resources.UiStrings.bbp() & p_criteria
+		statement = Resources.UiStrings.SelectQueryStart() & p_selectfields & Resources.UiStrings.SelectQueryFrom() & p_table
+		statement = statement & Resources.UiStrings.SingleSpace() & p_criteria
 
 		'Set up the command, connection and reader circuit
 		command = Connection.CreateCommand
@@ -540,7 +540,7 @@ ByVal p_criteria As String) As ArrayList
 
 			'Try appended the subsequent fields to the returned string
 			If reader.FieldCount > 1 Then
-				row = row & Resources.UiStrings.bfe & reader.Item(1)
+				row = row & Resources.UiStrings.Colon & reader.Item(1)
 			End If
 
 			results.Add(row)
@@ -570,25 +570,25 @@ ByVal p_criteria As String) As ArrayList
 		End If
 
 		If GetSchemaVersion() = 1 Then
-			ExecuteSql(Resources.UiStrings.dsb())
+			ExecuteSql(Resources.UiStrings.CreateBlacklistTableQuery())
 			SetSchemaVersion(2)
 		End If
 
 		If GetSchemaVersion() = 2 Then
-			Trace.TraceInformation(Resources.UiStrings.dsc())
-			ExecuteSql(Resources.UiStrings.dsd())
+			Trace.TraceInformation(Resources.UiStrings.DatabaseUpgradeTrace())
+			ExecuteSql(Resources.UiStrings.CreateComboItemsTableQuery())
 			SetSchemaVersion(3)
 		End If
 
 		If GetSchemaVersion() = 3 Then
-			Trace.TraceInformation(Resources.UiStrings.dsc())
-			ExecuteSql(Resources.UiStrings.dse())
+			Trace.TraceInformation(Resources.UiStrings.DatabaseUpgradeTrace())
+			ExecuteSql(Resources.UiStrings.CreateListRowsTableQuery())
 			SetSchemaVersion(4)
 		End If
 
 		If GetSchemaVersion() = 4 Then
-			Trace.TraceInformation(Resources.UiStrings.dsc())
-			ExecuteSql(Resources.UiStrings.dsf())
+			Trace.TraceInformation(Resources.UiStrings.DatabaseUpgradeTrace())
+			ExecuteSql(Resources.UiStrings.CreateBlacklistIndexQuery())
 			SetSchemaVersion(5)
 		End If
 	End Sub
@@ -614,7 +614,7 @@ ByVal p_criteria As String) As ArrayList
 		Dim command As SQLiteCommand
 
 		command = Connection.CreateCommand
-		command.CommandText = Resources.UiStrings.dsg()
+		command.CommandText = Resources.UiStrings.SchemaVersionQuery()
 		reader = command.ExecuteReader()
 
 		While reader.Read()
@@ -637,7 +637,7 @@ ByVal p_criteria As String) As ArrayList
 		Dim command As SQLiteCommand
 
 		command = Connection.CreateCommand
-		command.CommandText = Resources.UiStrings.dsh() & CStr(p_newversion)
+		command.CommandText = Resources.UiStrings.SetSchemaVersionQuery() & CStr(p_newversion)
 		command.ExecuteNonQuery()
 		command.Dispose()
 	End Sub
@@ -646,15 +646,15 @@ ByVal p_criteria As String) As ArrayList
 		Dim statement As String
 
 		'First up, delete all entries in the workshops table.
-		RunNonQuery(Resources.UiStrings.dfu(), Resources.UiStrings.ata())
+		RunNonQuery(Resources.UiStrings.BlacklistTable(), Resources.UiStrings.ata())
 
 		Dim transaction As SQLiteTransaction = Connection.BeginTransaction()
 
 		command = Connection.CreateCommand
-		statement = Resources.UiStrings.dsi() & AppState.CurrentAccount & Resources.UiStrings.dsj()
+		statement = Resources.UiStrings.BlacklistInsertStart() & AppState.CurrentAccount & Resources.UiStrings.BlacklistInsertEnd()
 
 		'Add in the parameters wrapper field to use in the statement
-		Dim parameter As New SQLiteParameter(Resources.UiStrings.dsk())
+		Dim parameter As New SQLiteParameter(Resources.UiStrings.UsernameParameter())
 		command.Parameters.Add(parameter)
 
 		command.CommandText = statement
@@ -682,9 +682,9 @@ ByVal p_criteria As String) As ArrayList
 		Dim present As Boolean
 		Dim criteria As String
 
-		criteria = Resources.UiStrings.byh() & Replace(LCase(p_username), Resources.UiStrings.axu(), Resources.UiStrings.axu() & Resources.UiStrings.axu()) & Resources.UiStrings.axu()
+		criteria = Resources.UiStrings.LowerUsernameFilter() & Replace(LCase(p_username), Resources.UiStrings.SingleQuote(), Resources.UiStrings.SingleQuote() & Resources.UiStrings.SingleQuote()) & Resources.UiStrings.SingleQuote()
 
-		present = CBool(SelectInteger(Resources.UiStrings.dfu(), Resources.UiStrings.bxy(), criteria) > 0)
+		present = CBool(SelectInteger(Resources.UiStrings.BlacklistTable(), Resources.UiStrings.UsernameColumn(), criteria) > 0)
 
 		Return present
 
@@ -708,9 +708,9 @@ Optional ByVal p_orderby As String = "")
 		Dim reader As SQLiteDataReader
 		Dim command As SQLiteCommand
 
-		statement = Resources.UiStrings.drh() & p_selectfields & Resources.UiStrings.dri() & p_table
-		statement = statement & Resources.UiStrings.bbp() & p_criteria
-		statement = statement & Resources.UiStrings.bbp() & p_orderby
+		statement = Resources.UiStrings.SelectQueryStart() & p_selectfields & Resources.UiStrings.SelectQueryFrom() & p_table
+		statement = statement & Resources.UiStrings.SingleSpace() & p_criteria
+		statement = statement & Resources.UiStrings.SingleSpace() & p_orderby
 
 		'Set up the command, connection and reader circuit
 		command = Connection.CreateCommand

@@ -17,7 +17,7 @@ Public Class HttpSession
     ''' </summary>
     Public ProxyEnabled As Boolean = False
     Public ProxyConfig As New WebProxy()
-    Private userAgent As String = UiStrings.asz()
+    Private userAgent As String = UiStrings.SessionUserAgent()
     ''' <summary>
     ''' Sent as the Referer header and replaced with the URL of each SendRequest or GetPage that
     ''' gets a response, so the next request names the previous page.
@@ -61,7 +61,7 @@ Public Class HttpSession
             ' A bad host or port fails while the WebProxy is built, before ProxyConfig and
             ' ProxyEnabled are assigned, so the previous proxy settings stay in force and the
             ' error is only shown, not thrown.
-            MsgBox(UiStrings.atb(), MsgBoxStyle.Critical)
+            MsgBox(UiStrings.InvalidProxyMessage(), MsgBoxStyle.Critical)
         End Try
     End Sub
 
@@ -80,15 +80,15 @@ Public Class HttpSession
             'Instantiate an object for the HtpwebRequest class
             Me.httpRequest = CType(WebRequest.Create(url), HttpWebRequest)
             Me.httpRequest.UserAgent = Me.userAgent
-            Me.httpRequest.ContentType = UiStrings.atc()
-            Me.httpRequest.Method = UiStrings.atd()
-            Me.httpRequest.Accept = UiStrings.ate()
-            Me.httpRequest.Headers.Add(UiStrings.atf(), UiStrings.atg())
-            Me.httpRequest.Headers.Add(UiStrings.ath(), UiStrings.ati())
+            Me.httpRequest.ContentType = UiStrings.FormUrlEncodedContentType()
+            Me.httpRequest.Method = UiStrings.PostMethod()
+            Me.httpRequest.Accept = UiStrings.HtmlAcceptTypes()
+            Me.httpRequest.Headers.Add(UiStrings.AcceptLanguageHeader(), UiStrings.AcceptLanguageValue())
+            Me.httpRequest.Headers.Add(UiStrings.UpgradeInsecureRequestsHeader(), UiStrings.UpgradeInsecureRequestsValue())
             Me.httpRequest.KeepAlive = True
-            Me.httpRequest.Headers.Add(UiStrings.atj(), UiStrings.atk())
-            Me.httpRequest.Headers.Add(UiStrings.atl(), AppState.aiz)
-            Me.httpRequest.Headers.Add(UiStrings.atm(), UiStrings.atn())
+            Me.httpRequest.Headers.Add(UiStrings.CacheControlHeader(), UiStrings.CacheControlValue())
+            Me.httpRequest.Headers.Add(UiStrings.OriginHeader(), AppState.aiz)
+            Me.httpRequest.Headers.Add(UiStrings.RequestedWithHeader(), UiStrings.RequestedWithValue())
             ' Sharing the container lets cookies from earlier calls go out with this request.
             Me.httpRequest.CookieContainer = Me.Cookies
             If Me.ProxyEnabled = True Then
@@ -121,10 +121,10 @@ Public Class HttpSession
             ' On any failure, including error status codes that GetResponse raises as exceptions,
             ' the details are traced and the exception message is returned in place of a body, so
             ' callers always get a string.
-            Trace.TraceInformation(UiStrings.ato() & ex.Message)
-            Trace.TraceInformation(UiStrings.atp() & url)
-            Trace.TraceInformation(UiStrings.atq() & data)
-            Trace.TraceInformation(UiStrings.atr() & followRedirects)
+            Trace.TraceInformation(UiStrings.SendRequestErrorTrace() & ex.Message)
+            Trace.TraceInformation(UiStrings.SendRequestUrlTrace() & url)
+            Trace.TraceInformation(UiStrings.SendRequestDataTrace() & data)
+            Trace.TraceInformation(UiStrings.SendRequestRedirectsTrace() & followRedirects)
             ' An error status's response is closed, so its connection is free for the next request.
             If TypeOf ex Is WebException AndAlso CType(ex, WebException).Response IsNot Nothing Then CType(ex, WebException).Response.Close()
             Return ex.Message
@@ -138,17 +138,17 @@ Public Class HttpSession
             Me.httpRequest = CType(WebRequest.Create(url), HttpWebRequest)
             ' No body or content type is set here, unlike SendRequest; the other headers and the
             ' proxy and cookie handling match it.
-            Me.httpRequest.Method = UiStrings.ats()
-            Me.httpRequest.Accept = UiStrings.ate()
-            Me.httpRequest.Headers.Add(UiStrings.atj(), UiStrings.atk())
-            Me.httpRequest.Headers.Add(UiStrings.atf(), UiStrings.atg())
-            Me.httpRequest.Headers.Add(UiStrings.ath(), UiStrings.ati())
+            Me.httpRequest.Method = UiStrings.GetMethod()
+            Me.httpRequest.Accept = UiStrings.HtmlAcceptTypes()
+            Me.httpRequest.Headers.Add(UiStrings.CacheControlHeader(), UiStrings.CacheControlValue())
+            Me.httpRequest.Headers.Add(UiStrings.AcceptLanguageHeader(), UiStrings.AcceptLanguageValue())
+            Me.httpRequest.Headers.Add(UiStrings.UpgradeInsecureRequestsHeader(), UiStrings.UpgradeInsecureRequestsValue())
             Me.httpRequest.KeepAlive = True
             Me.httpRequest.CookieContainer = Me.Cookies
             Me.httpRequest.UserAgent = Me.userAgent
             Me.httpRequest.Referer = Me.Referer
             If Me.ProxyEnabled = True Then
-                Trace.TraceInformation(UiStrings.att())
+                Trace.TraceInformation(UiStrings.GetPageProxyTrace())
                 Me.httpRequest.Proxy = Me.ProxyConfig
             Else
                 Me.httpRequest.Proxy = Nothing
@@ -163,7 +163,7 @@ Public Class HttpSession
             Me.Referer = url
             Return ReadStream(Me.httpResponse.GetResponseStream)
         Catch ex As Exception
-            Trace.TraceInformation(UiStrings.atu() & ex.Message)
+            Trace.TraceInformation(UiStrings.GetPageErrorTrace() & ex.Message)
             ' An error status's response is closed, so its connection is free for the next request.
             If TypeOf ex Is WebException AndAlso CType(ex, WebException).Response IsNot Nothing Then CType(ex, WebException).Response.Close()
             Return ex.Message
@@ -191,27 +191,27 @@ Public Class HttpSession
     Public Function UploadMultipart(ByVal url As String, ByVal filePath As String, ByVal fieldName As String, ByVal contentType As String, ByVal values As Specialized.NameValueCollection) As String
         Dim result As String = UiStrings.ata()
         ' The current ticks make the boundary change from one upload to the next.
-        Dim boundary As String = UiStrings.atv() & DateTime.Now.Ticks.ToString(UiStrings.atw())
+        Dim boundary As String = UiStrings.BoundaryPrefix() & DateTime.Now.Ticks.ToString(UiStrings.BoundaryTicksFormat())
 
         Dim newLine As String = Environment.NewLine
-        ' Each part opens with a line break, atx(), the boundary and another line break; the
-        ' closing delimiter built later differs only by a second atx() after the boundary.
-        Dim boundaryBytes() As Byte = Encoding.ASCII.GetBytes(newLine & UiStrings.atx() & boundary & newLine)
+        ' Each part opens with a line break, BoundaryDashes(), the boundary and another line break; the
+        ' closing delimiter built later differs only by a second BoundaryDashes() after the boundary.
+        Dim boundaryBytes() As Byte = Encoding.ASCII.GetBytes(newLine & UiStrings.BoundaryDashes() & boundary & newLine)
 
         Dim request As HttpWebRequest = CType(WebRequest.Create(url), HttpWebRequest)
-        request.ContentType = UiStrings.aty() & boundary
-        request.Method = UiStrings.atd()
+        request.ContentType = UiStrings.MultipartContentTypePrefix() & boundary
+        request.Method = UiStrings.PostMethod()
         request.KeepAlive = True
         ' The upload shares the session cookies but not its Referer, user agent or proxy settings.
         request.CookieContainer = Me.Cookies
-        request.UserAgent = UiStrings.atz()
+        request.UserAgent = UiStrings.UploadUserAgent()
 
         Dim response As WebResponse = Nothing
         ' Everything is written inside this Using, so the request stream is closed before
         ' GetResponse below; a failure here, such as a missing file, is not caught and reaches the
         ' caller.
         Using abstream As System.IO.Stream = request.GetRequestStream
-            Dim formTemplate As String = UiStrings.aua()
+            Dim formTemplate As String = UiStrings.FormFieldPartTemplate()
             Dim key As String
             Dim headerBytes As Byte()
             Dim trailerBytes As Byte()
@@ -229,7 +229,7 @@ Public Class HttpSession
             abstream.Write(boundaryBytes, 0, boundaryBytes.Length)
             ' The file part follows the fields; its header carries the field name, the file path
             ' as given, and the content type.
-            Dim outString As String = String.Format(UiStrings.aub(), fieldName, filePath, newLine, contentType)
+            Dim outString As String = String.Format(UiStrings.FilePartHeaderTemplate(), fieldName, filePath, newLine, contentType)
             headerBytes = Encoding.UTF8.GetBytes(outString)
             abstream.Write(headerBytes, 0, headerBytes.Length)
 
@@ -243,7 +243,7 @@ Public Class HttpSession
                     bytesRead = fstream.Read(buff, 0, buff.Length)
                 Loop
             End Using
-            trailerBytes = Encoding.ASCII.GetBytes(newLine & UiStrings.atx() & boundary & UiStrings.atx() & newLine)
+            trailerBytes = Encoding.ASCII.GetBytes(newLine & UiStrings.BoundaryDashes() & boundary & UiStrings.BoundaryDashes() & newLine)
             abstream.Write(trailerBytes, 0, trailerBytes.Length)
         End Using
         Try

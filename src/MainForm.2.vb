@@ -21,11 +21,11 @@ Partial Public Class MainForm
     ''' once with Process.Kill instead of going through the normal application exit.
     ''' </summary>
     Private Sub OnFormClosed(ByVal sender As Object, ByVal e As FormClosedEventArgs) Handles Me.FormClosed
-        AppState.WriteLog(AppState.AppDirectory & UiStrings.bbx(), True, UiStrings.bby())
+        AppState.WriteLog(AppState.AppDirectory & UiStrings.StartupLogFile(), True, UiStrings.FormClosedLog())
         If AppState.aje = False Then
-            AppState.WriteLog(AppState.AppDirectory & UiStrings.bbx(), True, UiStrings.bbz())
+            AppState.WriteLog(AppState.AppDirectory & UiStrings.StartupLogFile(), True, UiStrings.EndingProcessLog())
             System.Diagnostics.Process.GetCurrentProcess.Kill()
-            AppState.WriteLog(AppState.AppDirectory & UiStrings.bbx(), True, UiStrings.bca())
+            AppState.WriteLog(AppState.AppDirectory & UiStrings.StartupLogFile(), True, UiStrings.ProcessEndRequestedLog())
         End If
 
     End Sub
@@ -37,17 +37,17 @@ Partial Public Class MainForm
     ''' </summary>
     Private Sub OnFormClosing(ByVal sender As Object, ByVal e As FormClosingEventArgs) Handles Me.FormClosing
         _isClosing = True
-        AppState.WriteLog(AppState.AppDirectory & UiStrings.bbx(), True, UiStrings.bcb())
+        AppState.WriteLog(AppState.AppDirectory & UiStrings.StartupLogFile(), True, UiStrings.SavingSettingsLog())
         SaveSettings()
 
-        AppState.WriteLog(AppState.AppDirectory & UiStrings.bbx(), True, UiStrings.bcc())
+        AppState.WriteLog(AppState.AppDirectory & UiStrings.StartupLogFile(), True, UiStrings.SettingsSavedLog())
 
         If AppState.aje = False Then
-            AppState.WriteLog(AppState.AppDirectory & UiStrings.bbx(), True, UiStrings.bcd())
-            AppState.WriteLog(AppState.AppDirectory & UiStrings.bbx(), True, UiStrings.bce())
+            AppState.WriteLog(AppState.AppDirectory & UiStrings.StartupLogFile(), True, UiStrings.UncleanExitLog())
+            AppState.WriteLog(AppState.AppDirectory & UiStrings.StartupLogFile(), True, UiStrings.ProcessEndPendingLog())
         End If
 
-        AppState.WriteLog(AppState.AppDirectory & UiStrings.bbx(), True, UiStrings.bcf())
+        AppState.WriteLog(AppState.AppDirectory & UiStrings.StartupLogFile(), True, UiStrings.FormClosingDoneLog())
     End Sub
 
     ''' <summary>
@@ -62,28 +62,28 @@ Partial Public Class MainForm
             ' raised while the session starts.
             AddHandler Log.MessageAlert, AddressOf OnLogMessageAlert
             AddHandler Log.Initializing, AddressOf OnLogInitializing
-            Log.StartSession(UiStrings.bcg())
-            Trace.TraceInformation(UiStrings.bch())
+            Log.StartSession(UiStrings.LogSessionReason())
+            Trace.TraceInformation(UiStrings.FormLoadStartedTrace())
             AppState.StartupStage = 1
 
-            Trace.TraceInformation(UiStrings.bci() & 35)
+            Trace.TraceInformation(UiStrings.StartupCheckpointTrace() & 35)
             ' This single check drives later behaviour: the upload button's visibility and whether
             ' some errors pop up a message box.
-            _isAvailable = Directory.Exists(UiStrings.bcj())
+            _isAvailable = Directory.Exists(UiStrings.DebugFolderPath())
 
             ' The data folder sits under the machine-wide application data folder, not the user
             ' profile. Every later path (log, database, cache, cleanup folders) is built from
             ' AppState.AppDirectory.
-            AppState.AppDirectory = Environment.GetFolderPath(Environment.SpecialFolder.CommonApplicationData) & UiStrings.bck()
+            AppState.AppDirectory = Environment.GetFolderPath(Environment.SpecialFolder.CommonApplicationData) & UiStrings.AppDataSubPath()
             If Not Directory.Exists(AppState.AppDirectory) Then Directory.CreateDirectory(AppState.AppDirectory)
 
             Try
                 ' Removes this subfolder and its contents on each start. A failure, for example a
                 ' locked file, is traced and does not stop the load. A message box appears only
                 ' when _isAvailable is True.
-                If Directory.Exists(AppState.AppDirectory & UiStrings.bcl()) Then Directory.Delete(AppState.AppDirectory & UiStrings.bcl(), True)
+                If Directory.Exists(AppState.AppDirectory & UiStrings.TempSubPath()) Then Directory.Delete(AppState.AppDirectory & UiStrings.TempSubPath(), True)
             Catch ex As Exception
-                Trace.TraceInformation(UiStrings.bcm() & ex.Message)
+                Trace.TraceInformation(UiStrings.TempDeleteFailedTrace() & ex.Message)
                 If _isAvailable Then MsgBox(UiStrings.ata())
             End Try
 
@@ -91,20 +91,20 @@ Partial Public Class MainForm
             ' responsive.
             Application.DoEvents()
 
-            If Not Directory.Exists(AppState.AppDirectory & UiStrings.bcn()) Then Directory.CreateDirectory(AppState.AppDirectory & UiStrings.bcn())
-            AppState.WriteLog(AppState.AppDirectory & UiStrings.bbx(), False, UiStrings.bco())
+            If Not Directory.Exists(AppState.AppDirectory & UiStrings.LogsSubPath()) Then Directory.CreateDirectory(AppState.AppDirectory & UiStrings.LogsSubPath())
+            AppState.WriteLog(AppState.AppDirectory & UiStrings.StartupLogFile(), False, UiStrings.StartupLogHeader())
 
             Try
-                Trace.TraceInformation(UiStrings.bcp() & My.Computer.Info.OSFullName)
+                Trace.TraceInformation(UiStrings.OperatingSystemTrace() & My.Computer.Info.OSFullName)
                 ' If the OS name contains the marker string, the user is shown a message and
                 ' AppState.ExitApplication() is called before anything else loads.
-                If My.Computer.Info.OSFullName.Contains(UiStrings.bcq()) Then
-                    MsgBox(UiStrings.bcr())
+                If My.Computer.Info.OSFullName.Contains(UiStrings.UnsupportedOsMarker()) Then
+                    MsgBox(UiStrings.UnsupportedOsMessage())
                     AppState.ExitApplication()
                 End If
 
             Catch ex As Exception
-                Trace.TraceInformation(UiStrings.bcs() & ex.Message)
+                Trace.TraceInformation(UiStrings.OsCheckFailedTrace() & ex.Message)
             End Try
 
             btnStartUploading.Visible = _isAvailable
@@ -113,97 +113,97 @@ Partial Public Class MainForm
             Dim frmLoading As New SplashForm
             frmLoading.Show()
 
-            AppState.WriteLog(AppState.AppDirectory & UiStrings.bbx(), True, UiStrings.bct())
+            AppState.WriteLog(AppState.AppDirectory & UiStrings.StartupLogFile(), True, UiStrings.OpeningDatabaseLog())
 
             DatabaseHelper.Connection = New SQLite.SQLiteConnection
             ' The database file must already exist. If it is missing, a message is shown and
             ' AppState.ExitApplication() runs before the connection string is set.
-            If File.Exists(AppState.AppDirectory & UiStrings.bcu()) = False Then
-                MsgBox(UiStrings.bcv())
+            If File.Exists(AppState.AppDirectory & UiStrings.DatabaseFile()) = False Then
+                MsgBox(UiStrings.DatabaseMissingMessage())
                 AppState.ExitApplication()
             End If
             ' The connection string is the data folder path wrapped between two fixed parts. The
             ' database therefore always lives inside AppState.AppDirectory.
-            DatabaseHelper.Connection.ConnectionString = UiStrings.bcw() & AppState.AppDirectory & UiStrings.bcx()
+            DatabaseHelper.Connection.ConnectionString = UiStrings.ConnectionStringPrefix() & AppState.AppDirectory & UiStrings.ConnectionDatabaseFile()
             DatabaseHelper.Connection.Open()
 
-            AppState.WriteLog(AppState.AppDirectory & UiStrings.bbx(), True, UiStrings.bcy())
+            AppState.WriteLog(AppState.AppDirectory & UiStrings.StartupLogFile(), True, UiStrings.DatabaseOpenedLog())
 
             AppState.StartupStage = 4
-            Trace.TraceInformation(UiStrings.bcz())
+            Trace.TraceInformation(UiStrings.StartupRoutinesTrace())
             AppState.ajg()
-            AppState.WriteLog(AppState.AppDirectory & UiStrings.bbx(), True, UiStrings.bda())
-            AppState.WriteLog(AppState.AppDirectory & UiStrings.bbx(), True, UiStrings.bdb())
+            AppState.WriteLog(AppState.AppDirectory & UiStrings.StartupLogFile(), True, UiStrings.StartupRoutinesDoneLog())
+            AppState.WriteLog(AppState.AppDirectory & UiStrings.StartupLogFile(), True, UiStrings.UpgradingDatabaseLog())
 
             AppState.StartupStage = 5
             ' Runs after the connection is open and after the parameterless AppState.ajg() call,
             ' so any upgrade works on the open connection.
             DatabaseHelper.UpgradeDatabase()
 
-            AppState.WriteLog(AppState.AppDirectory & UiStrings.bbx(), True, UiStrings.bdc())
+            AppState.WriteLog(AppState.AppDirectory & UiStrings.StartupLogFile(), True, UiStrings.DatabaseUpgradedLog())
 
             AppState.StartupStage = 6
             ' The licence check comes after the upgrade, so whatever it reads from the database is
             ' already in the current layout.
             Me.CheckLicense()
 
-            AppState.WriteLog(AppState.AppDirectory & UiStrings.bbx(), True, UiStrings.bdd())
+            AppState.WriteLog(AppState.AppDirectory & UiStrings.StartupLogFile(), True, UiStrings.LicenceCheckedLog())
 
             Me.ApplyLayoutAndFilters()
 
             Application.DoEvents()
 
             ' Number of running instances of the program
-            Trace.TraceInformation(UiStrings.bde() & Process.GetProcessesByName(Process.GetCurrentProcess.ProcessName).Length)
+            Trace.TraceInformation(UiStrings.RunningInstancesTrace() & Process.GetProcessesByName(Process.GetCurrentProcess.ProcessName).Length)
 
-            AppState.WriteLog(AppState.AppDirectory & UiStrings.bbx(), True, UiStrings.bdf())
+            AppState.WriteLog(AppState.AppDirectory & UiStrings.StartupLogFile(), True, UiStrings.LayoutAppliedLog())
             AppState.StartupStage = 7
 
-            AppState.WriteLog(AppState.AppDirectory & UiStrings.bbx(), True, UiStrings.bdg())
+            AppState.WriteLog(AppState.AppDirectory & UiStrings.StartupLogFile(), True, UiStrings.CheckingForUpdatesLog())
 
-            Trace.TraceInformation(UiStrings.bdh())
+            Trace.TraceInformation(UiStrings.UpdateCheck1Trace())
             ' Two update routines run back to back, each bracketed by trace lines. A failure in
             ' either falls through to the catch below with AppState.StartupStage still at 7.
             Me.CheckForUpdates()
 
-            AppState.WriteLog(AppState.AppDirectory & UiStrings.bbx(), True, UiStrings.bdi())
+            AppState.WriteLog(AppState.AppDirectory & UiStrings.StartupLogFile(), True, UiStrings.UpdateCheck1DoneLog())
 
-            Trace.TraceInformation(UiStrings.bdj())
+            Trace.TraceInformation(UiStrings.UpdateCheck2Trace())
             Me.CheckForUpdate()
-            AppState.WriteLog(AppState.AppDirectory & UiStrings.bbx(), True, UiStrings.bdk())
+            AppState.WriteLog(AppState.AppDirectory & UiStrings.StartupLogFile(), True, UiStrings.UpdateCheck2DoneLog())
 
             AppState.StartupStage = 8
             AppState.ajg(False)
             AppState.StartupStage = 9
-            Trace.TraceInformation(UiStrings.bdl())
+            Trace.TraceInformation(UiStrings.StartupChecksCompleteTrace())
 
-            AppState.WriteLog(AppState.AppDirectory & UiStrings.bbx(), True, UiStrings.bdm())
+            AppState.WriteLog(AppState.AppDirectory & UiStrings.StartupLogFile(), True, UiStrings.ShowingLoginDialogLog())
 
             frmLoading.Close()
             ' The login dialog is shown only after the splash has closed and all checks have
             ' passed.
             ShowLoginDialog(False)
             AppState.StartupStage = 10
-            Trace.TraceInformation(UiStrings.bdn() & AppState.aiu)
+            Trace.TraceInformation(UiStrings.LoggedInTrace() & AppState.aiu)
 
-            AppState.WriteLog(AppState.AppDirectory & UiStrings.bbx(), True, UiStrings.bdo())
+            AppState.WriteLog(AppState.AppDirectory & UiStrings.StartupLogFile(), True, UiStrings.LoginDialogClosedLog())
 
             AppState.StartupStage = 11
-            Trace.TraceInformation(UiStrings.bdp() & AppState.aiu)
+            Trace.TraceInformation(UiStrings.FormLoadFinishedTrace() & AppState.aiu)
 
             ' The timer is enabled last, so its ticks never run against a half-loaded form.
             tmrCheckReg.Enabled = True
 
         Catch ex As Exception
-            AppState.WriteLog(AppState.AppDirectory & UiStrings.bbx(), True, UiStrings.bdq() & ex.Message)
-            Trace.TraceInformation(UiStrings.bdr() & AppState.StartupStage & UiStrings.bds() & ex.Message)
+            AppState.WriteLog(AppState.AppDirectory & UiStrings.StartupLogFile(), True, UiStrings.FormLoadFailedLog() & ex.Message)
+            Trace.TraceInformation(UiStrings.FormLoadErrorTrace() & AppState.StartupStage & UiStrings.CloseParenthesisSpace() & ex.Message)
             ' Exceptions whose message contains the marker text get a message naming the data
             ' folder path. All others first go through CaptureStateAndOpenOptions(False, False).
             ' Both paths end with AppState.ExitApplication().
-            If InStr(ex.Message, UiStrings.bdt(), CompareMethod.Text) > 0 Then
-                MsgBox(UiStrings.bdu() & AppState.AppDirectory)
+            If InStr(ex.Message, UiStrings.AccessDeniedMarker(), CompareMethod.Text) > 0 Then
+                MsgBox(UiStrings.DataFolderAccessMessage() & AppState.AppDirectory)
             Else
-                Trace.TraceInformation(UiStrings.bdv() & AppState.StartupStage)
+                Trace.TraceInformation(UiStrings.CriticalStartupErrorTrace() & AppState.StartupStage)
                 Me.CaptureStateAndOpenOptions(False, False) 'critical problem, kill program
                 AppState.ExitApplication()
             End If
@@ -212,11 +212,11 @@ Partial Public Class MainForm
 
         End Try
 
-        If Me.Text = UiStrings.awj() Then
-            Trace.TraceInformation(UiStrings.bdw())
-            Dim iZero As Integer = CInt(UiStrings.bdx())
+        If Me.Text = UiStrings.OneValue() Then
+            Trace.TraceInformation(UiStrings.TitleCheckMatchedTrace())
+            Dim iZero As Integer = CInt(UiStrings.ZeroValue())
         End If
-        Trace.TraceInformation(UiStrings.bdy())
+        Trace.TraceInformation(UiStrings.FormLoadDoneTrace())
     End Sub
 
     ' Traces an alert raised by the Gibraltar log.
@@ -239,7 +239,7 @@ Partial Public Class MainForm
         Dim proxyValue As EO.Base.ProxyInfo
         Dim iProxyEnabled As Boolean
         Dim turnout, turnoutPort, turnoutUsername, turnoutPassword As String
-        turnout = UiStrings.ata() : turnoutPort = UiStrings.ata() : turnoutUsername = UiStrings.axu() : turnoutPassword = UiStrings.ata()
+        turnout = UiStrings.ata() : turnoutPort = UiStrings.ata() : turnoutUsername = UiStrings.SingleQuote() : turnoutPassword = UiStrings.ata()
 
         AppState.StartupStage = 8311
         ' Only the first call fills the count. After that it is non-zero and keeps that value.
@@ -247,7 +247,7 @@ Partial Public Class MainForm
             ' Number of processes with this name
             _dailyActionCount = Process.GetProcessesByName(Process.GetCurrentProcess.ProcessName).Length()
         End If
-        Trace.TraceInformation(UiStrings.bdz() & _dailyActionCount)
+        Trace.TraceInformation(UiStrings.ProcessCountTrace() & _dailyActionCount)
 
         ' During teardown _isNavigating is True, so the Closed events raised by Destroy do not
         ' trigger the handlers that recreate the views. It is cleared again only after the engine
@@ -256,18 +256,18 @@ Partial Public Class MainForm
             ' Restart the browser engine
             ' IMPORTANT: MULTI-THREAD
             _isNavigating = True
-            Trace.TraceInformation(UiStrings.bea())
+            Trace.TraceInformation(UiStrings.RestartingBrowserEngineTrace())
             If _mainBrowser IsNot Nothing Then
-                Trace.TraceInformation(UiStrings.beb())
+                Trace.TraceInformation(UiStrings.DestroyingBrowserViewTrace())
                 _mainBrowser.Destroy()
                 _mainBrowser.Dispose()
             End If
             If _secondaryBrowser IsNot Nothing Then
-                Trace.TraceInformation(UiStrings.beb())
+                Trace.TraceInformation(UiStrings.DestroyingBrowserViewTrace())
                 _secondaryBrowser.Destroy()
                 _secondaryBrowser.Dispose()
             End If
-            Trace.TraceInformation(UiStrings.bec())
+            Trace.TraceInformation(UiStrings.StoppingBrowserEngineTrace())
             ' AllowRestart is set before Stop. Afterwards the field is cleared, so the block below
             ' always creates a fresh engine.
             _browserEngine.AllowRestart = True
@@ -280,13 +280,13 @@ Partial Public Class MainForm
         Try
             ' The same AppState.CurrentAccount value keys every settings lookup in this routine. A failed
             ' read, or a value CBool cannot convert, is treated as proxy off.
-            iProxyEnabled = CBool(DatabaseHelper.SelectString(UiStrings.bed(), UiStrings.bee(), UiStrings.bef() & AppState.CurrentAccount & UiStrings.axu(), UiStrings.ata()))
+            iProxyEnabled = CBool(DatabaseHelper.SelectString(UiStrings.AccountsTable(), UiStrings.AccountProxyEnabledColumn(), UiStrings.AccountUsernameFilter() & AppState.CurrentAccount & UiStrings.SingleQuote(), UiStrings.ata()))
         Catch ex As Exception
-            Trace.TraceInformation(UiStrings.beg())
+            Trace.TraceInformation(UiStrings.ProxySettingReadFailedTrace())
             iProxyEnabled = False
         End Try
 
-        Trace.TraceInformation(UiStrings.beh() & iProxyEnabled)
+        Trace.TraceInformation(UiStrings.ProxyEnabledValueTrace() & iProxyEnabled)
 
 
         ' Because the restart block above always clears the field, this branch runs on every call.
@@ -298,38 +298,38 @@ Partial Public Class MainForm
             EO.Base.Runtime.EnableEOWP = True
             ' The browser runtime's log file is placed in the data folder next to the other
             ' program files.
-            EO.Base.Runtime.LogFileName = AppState.AppDirectory & UiStrings.bei()
+            EO.Base.Runtime.LogFileName = AppState.AppDirectory & UiStrings.BrowserLogFile()
 
-            _browserEngine = EO.WebEngine.Engine.Create(UiStrings.bej())
+            _browserEngine = EO.WebEngine.Engine.Create(UiStrings.BrowserEngineName())
             AppState.StartupStage = 935
 
             ' PROXY RELATED WORK
             If iProxyEnabled = True Then
                 Try
-                    turnout = DatabaseHelper.SelectString(UiStrings.bed(), UiStrings.bek(), UiStrings.bef() & AppState.CurrentAccount & UiStrings.axu(), UiStrings.ata())
-                    Trace.TraceInformation(UiStrings.bel() & turnout)
-                    turnoutPort = DatabaseHelper.SelectString(UiStrings.bed(), UiStrings.bem(), UiStrings.bef() & AppState.CurrentAccount & UiStrings.axu(), UiStrings.ata())
-                    Trace.TraceInformation(UiStrings.ben() & turnoutPort)
-                    turnoutUsername = DatabaseHelper.SelectString(UiStrings.bed(), UiStrings.beo(), UiStrings.bef() & AppState.CurrentAccount & UiStrings.axu(), UiStrings.ata())
-                    Trace.TraceInformation(UiStrings.ben() & turnoutUsername)
-                    turnoutPassword = DatabaseHelper.SelectString(UiStrings.bed(), UiStrings.bep(), UiStrings.bef() & AppState.CurrentAccount & UiStrings.axu(), UiStrings.ata())
-                    Trace.TraceInformation(UiStrings.ben() & "********")
+                    turnout = DatabaseHelper.SelectString(UiStrings.AccountsTable(), UiStrings.ProxyKeyword(), UiStrings.AccountUsernameFilter() & AppState.CurrentAccount & UiStrings.SingleQuote(), UiStrings.ata())
+                    Trace.TraceInformation(UiStrings.ProxyHostTrace() & turnout)
+                    turnoutPort = DatabaseHelper.SelectString(UiStrings.AccountsTable(), UiStrings.AccountProxyPortColumn(), UiStrings.AccountUsernameFilter() & AppState.CurrentAccount & UiStrings.SingleQuote(), UiStrings.ata())
+                    Trace.TraceInformation(UiStrings.ProxySettingTrace() & turnoutPort)
+                    turnoutUsername = DatabaseHelper.SelectString(UiStrings.AccountsTable(), UiStrings.AccountProxyUsernameColumn(), UiStrings.AccountUsernameFilter() & AppState.CurrentAccount & UiStrings.SingleQuote(), UiStrings.ata())
+                    Trace.TraceInformation(UiStrings.ProxySettingTrace() & turnoutUsername)
+                    turnoutPassword = DatabaseHelper.SelectString(UiStrings.AccountsTable(), UiStrings.AccountProxyPasswordColumn(), UiStrings.AccountUsernameFilter() & AppState.CurrentAccount & UiStrings.SingleQuote(), UiStrings.ata())
+                    Trace.TraceInformation(UiStrings.ProxySettingTrace() & "********")
                     ' The port is converted with CInt, so a non-numeric port raises here. Any
                     ' failure in this block is traced and shown in a message box.
                     proxyValue = New EO.Base.ProxyInfo(EO.Base.ProxyType.HTTP, turnout, CInt(turnoutPort), turnoutUsername, turnoutPassword)
                     _activeProfile.SetProxy(turnout, CInt(turnoutPort), turnoutUsername <> UiStrings.ata(), turnoutUsername, turnoutPassword)
                 Catch ex As Exception
-                    Trace.TraceInformation(UiStrings.beq() & ex.Message)
-                    MsgBox(UiStrings.ber())
+                    Trace.TraceInformation(UiStrings.ProxySetupFailedTrace() & ex.Message)
+                    MsgBox(UiStrings.ProxyApplyFailedMessage())
                 End Try
             Else
-                Trace.TraceInformation(UiStrings.bes())
+                Trace.TraceInformation(UiStrings.NoProxyTrace())
 
             End If
         End If
 
         ' Write the following always.
-        Dim sCachePath As String = AppState.AppDirectory & UiStrings.bet() & AppState.CurrentAccount
+        Dim sCachePath As String = AppState.AppDirectory & UiStrings.CacheSubPath() & AppState.CurrentAccount
 
         _browserEngine.Options.CachePath = sCachePath
 
@@ -339,11 +339,11 @@ Partial Public Class MainForm
         bo.AllowJavaScript = True
         ' Images load unless the disable-images setting is checked. JavaScript is always on.
         bo.LoadImages = Not AppSettingsModule.Settings.chkDisableBrowserImages
-        Trace.TraceInformation(UiStrings.beu() & bo.LoadImages)
+        Trace.TraceInformation(UiStrings.LoadImagesTrace() & bo.LoadImages)
         ' Default options are set on the engine before the views are created, so both views start
         ' with them.
         _browserEngine.Options.SetDefaultBrowserOptions(bo)
-        _browserEngine.Options.UILanguage = UiStrings.bev()
+        _browserEngine.Options.UILanguage = UiStrings.BrowserUiLanguage()
 
         AppState.StartupStage = 8323
         _mainBrowser = New EO.WebBrowser.WebView()
@@ -356,7 +356,7 @@ Partial Public Class MainForm
         _secondaryBrowser.Engine = _browserEngine
 
         AppState.StartupStage = 8325
-        Trace.TraceInformation(UiStrings.beh() & iProxyEnabled)
+        Trace.TraceInformation(UiStrings.ProxyEnabledValueTrace() & iProxyEnabled)
         If iProxyEnabled = True Then
             ' The proxy is set both runtime-wide and on the engine options. Since both views share
             ' one engine, the two per-view lines set the same engine option.
@@ -365,10 +365,10 @@ Partial Public Class MainForm
             _secondaryBrowser.Engine.Options.Proxy = proxyValue
         End If
 
-        _mainBrowser.AcceptLanguage = UiStrings.bew()
-        _mainBrowser.Engine.Options.UILanguage = UiStrings.bev()
-        _secondaryBrowser.AcceptLanguage = UiStrings.bew()
-        _secondaryBrowser.Engine.Options.UILanguage = UiStrings.bev()
+        _mainBrowser.AcceptLanguage = UiStrings.BrowserAcceptLanguage()
+        _mainBrowser.Engine.Options.UILanguage = UiStrings.BrowserUiLanguage()
+        _secondaryBrowser.AcceptLanguage = UiStrings.BrowserAcceptLanguage()
+        _secondaryBrowser.Engine.Options.UILanguage = UiStrings.BrowserUiLanguage()
 
         ' Each view is hosted in the window handle of its own picture box. The boxes' stacking
         ' order below decides which one is visible.
@@ -414,7 +414,7 @@ Partial Public Class MainForm
         picBrowser1.BringToFront()
         picBrowser2.SendToBack()
 
-        Trace.TraceInformation(UiStrings.bex())
+        Trace.TraceInformation(UiStrings.BrowsersInitializedTrace())
     End Sub
 
 
@@ -427,14 +427,14 @@ Partial Public Class MainForm
         e.Menu.Items.Clear()
 
         ' Add our menu items.
-        e.Menu.Items.Add(New EO.WebBrowser.MenuItem(UiStrings.bey(), 102))
+        e.Menu.Items.Add(New EO.WebBrowser.MenuItem(UiStrings.ReloadMenuText(), 102))
 
         ' Add a separator.
         e.Menu.Items.Add(EO.WebBrowser.MenuItem.CreateSeparator())
 
-        e.Menu.Items.Add(New EO.WebBrowser.MenuItem(UiStrings.bez(), 100))
-        e.Menu.Items.Add(New EO.WebBrowser.MenuItem(UiStrings.bfa(), 101))
-        e.Menu.Items.Add(New EO.WebBrowser.MenuItem(UiStrings.bfb(), _flashCount))
+        e.Menu.Items.Add(New EO.WebBrowser.MenuItem(UiStrings.BackMenuText(), 100))
+        e.Menu.Items.Add(New EO.WebBrowser.MenuItem(UiStrings.ForwardMenuText(), 101))
+        e.Menu.Items.Add(New EO.WebBrowser.MenuItem(UiStrings.CopyLinkMenuText(), _flashCount))
     End Sub
 
     ''' <summary>
@@ -460,7 +460,7 @@ Partial Public Class MainForm
         ' The user agent is read from the main browser by running script in it, so the web request
         ' presents the same agent string as the page session. This needs _mainBrowser to exist and
         ' be able to run script.
-        hpUserAgent = CStr(_mainBrowser.EvalScript(UiStrings.bfc()))
+        hpUserAgent = CStr(_mainBrowser.EvalScript(UiStrings.UserAgentScript()))
 
         Dim sessionCntnr As New CookieContainer
 
@@ -480,25 +480,25 @@ Partial Public Class MainForm
         For iReqCount = 0 To _headers.Count - 1
             ' Each header entry is read through late-bound CallByName calls. The result at index 0
             ' becomes the key and the result at index 1 the value.
-            sKey = CStr(CallByName(CallByName(_headers(iReqCount), UiStrings.bfd(), CallType.Get, UiStrings.bfe())(0), UiStrings.bbo(), CallType.Get))
-            sValue = CStr(CallByName(CallByName(_headers(iReqCount), UiStrings.bfd(), CallType.Get, UiStrings.bfe())(1), UiStrings.bbo(), CallType.Get))
+            sKey = CStr(CallByName(CallByName(_headers(iReqCount), UiStrings.SplitMethodName(), CallType.Get, UiStrings.Colon())(0), UiStrings.TrimMethodName(), CallType.Get))
+            sValue = CStr(CallByName(CallByName(_headers(iReqCount), UiStrings.SplitMethodName(), CallType.Get, UiStrings.Colon())(1), UiStrings.TrimMethodName(), CallType.Get))
             'Items and their corresponding Attributes of the webrequest are set in different ways
-            If sKey = UiStrings.bff() OrElse sKey = UiStrings.bfg() Then
+            If sKey = UiStrings.HostHeader() OrElse sKey = UiStrings.CapturedCookieHeader() Then
                 'Do nothing
-            ElseIf sKey = UiStrings.bfh() Then
+            ElseIf sKey = UiStrings.ConnectionHeader() Then
                 preRequest.KeepAlive = True
-            ElseIf sKey = UiStrings.bfi() Then
+            ElseIf sKey = UiStrings.ContentLengthHeader() Then
                 ' A captured content length is applied as is. If one is applied, it must equal the
                 ' number of bytes written from postData below, or the write fails.
                 preRequest.ContentLength = CLng(sValue)
-            ElseIf sKey = UiStrings.bfj() Then
+            ElseIf sKey = UiStrings.AcceptEncodingHeader() Then
                 'DO NOT DO ANYTHING
             Else
                 ' A header is added only if the name is not already present. If _headers holds the
                 ' same name twice, the first value wins.
                 If preRequest.Headers.GetValues(sKey) Is Nothing Then
                     preRequest.Headers.Add(sKey, sValue)
-                    Trace.TraceInformation(sKey & UiStrings.bfk() & sValue)
+                    Trace.TraceInformation(sKey & UiStrings.ColonSpace() & sValue)
                 End If
             End If
 
@@ -514,29 +514,29 @@ Partial Public Class MainForm
         Dim cookieSession As Cookie
         'Access the shared cookie container updated in conjunction with the main browser
         For Each cookieName As String In _cookies
-            Trace.TraceInformation(UiStrings.bfl() & cookieName)
+            Trace.TraceInformation(UiStrings.CookieNameTrace() & cookieName)
 
             cookieSession = New Cookie(_cookies.Item(cookieName).Name, _cookies.Item(cookieName).Value)
-            sessionCntnr.Add(New System.Uri(UiStrings.bfm()), cookieSession)
+            sessionCntnr.Add(New System.Uri(UiStrings.SiteBaseUrl()), cookieSession)
         Next
 
         Dim manCookieHeader As String = UiStrings.ata()
         'MULTI-THREAD
-        For iReqCount = 0 To sessionCntnr.GetCookies(New System.Uri(UiStrings.bfm())).Count - 1
-            manCookieHeader = manCookieHeader & sessionCntnr.GetCookies(New System.Uri(UiStrings.bfm()))(iReqCount).Name & UiStrings.bfn() & sessionCntnr.GetCookies(New System.Uri(UiStrings.bfm()))(iReqCount).Value & UiStrings.bfo()
+        For iReqCount = 0 To sessionCntnr.GetCookies(New System.Uri(UiStrings.SiteBaseUrl())).Count - 1
+            manCookieHeader = manCookieHeader & sessionCntnr.GetCookies(New System.Uri(UiStrings.SiteBaseUrl()))(iReqCount).Name & UiStrings.CookieValueSeparator() & sessionCntnr.GetCookies(New System.Uri(UiStrings.SiteBaseUrl()))(iReqCount).Value & UiStrings.CookieSeparator()
         Next
 
         manCookieHeader = manCookieHeader.Trim
         manCookieHeader = manCookieHeader.TrimEnd(";"c)
 
-        preRequest.Headers.Add(UiStrings.bfp(), manCookieHeader)
+        preRequest.Headers.Add(UiStrings.CookieHeader(), manCookieHeader)
         ' The container is attached as well as the hand-built header, so the request carries the
         ' cookies both ways.
         preRequest.CookieContainer = sessionCntnr
 
-        ' A body is written only when the method equals UiStrings.atd(). GetRequestStream is
+        ' A body is written only when the method equals UiStrings.PostMethod(). GetRequestStream is
         ' called after all headers are set, because headers cannot change once the stream is open.
-        If method = UiStrings.atd() Then
+        If method = UiStrings.PostMethod() Then
             Dim writeStream As New StreamWriter(preRequest.GetRequestStream())
             writeStream.Write(postData)
             writeStream.Close()
@@ -546,7 +546,7 @@ Partial Public Class MainForm
         ' The array has three slots; only the first two are filled here: a fixed string and the
         ' prepared request.
         Dim params(2) As Object
-        params(0) = UiStrings.bfq()
+        params(0) = UiStrings.HttpRequestWorkerArgument()
         params(1) = preRequest
         ' _lastStatus is reset before the worker starts, so a value left over from an earlier call
         ' is never returned.
@@ -578,10 +578,10 @@ ReRead:
             sourceData = readStream.ReadToEnd()
         Catch ex As Exception
             If _isAvailable = True Then
-                MsgBox(UiStrings.bfr())
+                MsgBox(UiStrings.ResponseReadRetryMessage())
             End If
 
-            Trace.TraceInformation(UiStrings.bfs() & ex.Message)
+            Trace.TraceInformation(UiStrings.ResponseReadErrorTrace() & ex.Message)
             readAttempts += 1
             If readAttempts < 3 Then
                 AppState.Delay(1)
@@ -612,7 +612,7 @@ ReRead:
             If e.Request.Url IsNot Nothing Then
                 ' The And operators evaluate every operand, so _mainBrowser.Url and _headers must
                 ' both be non-null whenever this line runs.
-                If _mainBrowser.Url.Contains(UiStrings.bft()) And e.Request.Url.Contains(UiStrings.bft()) And _headers.Count = 0 Then
+                If _mainBrowser.Url.Contains(UiStrings.DashboardUrlPath()) And e.Request.Url.Contains(UiStrings.DashboardUrlPath()) And _headers.Count = 0 Then
                     _cookies = e.Request.Cookies
                     _lastUrl = e.Request.Url
                     _headers.Clear()
@@ -624,13 +624,13 @@ ReRead:
                     For x As Integer = 0 To e.Request.Headers.Count - 1 'first store the order in a separate place
                         sName = (e.Request.Headers.AllKeys(x).ToString)
                         sValue = e.Request.Headers.Item(x).ToString
-                        _headers.Add(sName & UiStrings.bfk() & sValue)
+                        _headers.Add(sName & UiStrings.ColonSpace() & sValue)
                     Next
                     Exit Sub
                 End If
                 ' Requests without post data never reach this case, so plain page loads on these
                 ' URLs leave the earlier capture alone.
-                If (_mainBrowser.Url.EndsWith(UiStrings.bfu()) Or _mainBrowser.Url.EndsWith(UiStrings.bfv())) And e.Request.PostData.Count > 0 Then
+                If (_mainBrowser.Url.EndsWith(UiStrings.LoginUrlPath()) Or _mainBrowser.Url.EndsWith(UiStrings.RegisterUrlPath())) And e.Request.PostData.Count > 0 Then
                     Try
                         ' Only the first post-data element is decoded, using the system default
                         ' encoding. If decoding fails, the handler exits before anything is
@@ -652,7 +652,7 @@ ReRead:
                     For x As Integer = 0 To e.Request.Headers.Count - 1 'first store the order in a separate place
                         sName = (e.Request.Headers.AllKeys(x).ToString)
                         sValue = e.Request.Headers.Item(x).ToString
-                        _headers.Add(sName & UiStrings.bfk() & sValue)
+                        _headers.Add(sName & UiStrings.ColonSpace() & sValue)
                     Next
                     Exit Sub
 
@@ -660,7 +660,7 @@ ReRead:
 
                 ' Same capture as the first case, but with a different marker. It runs only if the
                 ' first two cases did not exit the handler.
-                If _mainBrowser.Url.Contains(UiStrings.bfw()) And e.Request.Url.Contains(UiStrings.bfw()) And _headers.Count = 0 Then
+                If _mainBrowser.Url.Contains(UiStrings.SettingsUrlMarker()) And e.Request.Url.Contains(UiStrings.SettingsUrlMarker()) And _headers.Count = 0 Then
                     _cookies = e.Request.Cookies
                     _lastUrl = e.Request.Url
                     _headers.Clear()
@@ -669,7 +669,7 @@ ReRead:
                     For x As Integer = 0 To e.Request.Headers.Count - 1 'first store the order in a separate place
                         sName = (e.Request.Headers.AllKeys(x).ToString)
                         sValue = e.Request.Headers.Item(x).ToString
-                        _headers.Add(sName & UiStrings.bfk() & sValue)
+                        _headers.Add(sName & UiStrings.ColonSpace() & sValue)
                     Next
 
                 End If
@@ -683,11 +683,11 @@ ReRead:
     ''' cancelled, so no alert, confirm or prompt waits for a user.
     ''' </summary>
     Private Sub HandleJsDialog(ByVal sender As Object, ByVal e As EO.WebBrowser.JSDialogEventArgs)
-        Trace.TraceInformation(UiStrings.bfx())
-        Trace.TraceInformation(UiStrings.bfy() & e.DefaultPromptText)
-        Trace.TraceInformation(UiStrings.bfz() & e.DialogType)
-        Trace.TraceInformation(UiStrings.bga() & e.MessageText)
-        Trace.TraceInformation(UiStrings.bgb() & e.OriginUrl)
+        Trace.TraceInformation(UiStrings.JsDialogCancelledTrace())
+        Trace.TraceInformation(UiStrings.JsDialogPromptTrace() & e.DefaultPromptText)
+        Trace.TraceInformation(UiStrings.JsDialogTypeTrace() & e.DialogType)
+        Trace.TraceInformation(UiStrings.JsDialogMessageTrace() & e.MessageText)
+        Trace.TraceInformation(UiStrings.JsDialogOriginTrace() & e.OriginUrl)
         e.Cancel()
     End Sub
 
@@ -695,16 +695,16 @@ ReRead:
     Private Sub HandleCertificateError(ByVal sender As Object, ByVal e As EO.WebBrowser.CertificateErrorEventArgs)
         ' Only the error code and URL are traced. This handler does not tell the browser to
         ' proceed.
-        Trace.TraceInformation(UiStrings.bgc() & CInt(e.ErrorCode))
-        Trace.TraceInformation(UiStrings.bgc() & e.Url)
+        Trace.TraceInformation(UiStrings.CertificateErrorTrace() & CInt(e.ErrorCode))
+        Trace.TraceInformation(UiStrings.CertificateErrorTrace() & e.Url)
     End Sub
 
     ''' <summary>
     ''' Exceptions raised by the browser runtime are traced and otherwise ignored.
     ''' </summary>
     Private Sub HandleRuntimeException(ByVal sender As Object, ByVal e As EO.Base.ExceptionEventArgs)
-        Trace.TraceInformation(UiStrings.bgd())
-        Trace.TraceInformation(UiStrings.bge() & e.ErrorException.Message.ToString())
+        Trace.TraceInformation(UiStrings.BrowserExceptionTrace())
+        Trace.TraceInformation(UiStrings.BrowserExceptionMessageTrace() & e.ErrorException.Message.ToString())
     End Sub
 
     ' The web control got closed: restart the browser object
@@ -714,10 +714,10 @@ ReRead:
         ' therefore ignored.
         If Not _isNavigating And Not _isClosing Then
             _browserEngine.AllowRestart = True
-            Trace.TraceInformation(UiStrings.bgf() & CInt(e.Reason))
+            Trace.TraceInformation(UiStrings.MainBrowserClosedTrace() & CInt(e.Reason))
 
             _mainBrowser.Create(picBrowser1.Handle)
-            Trace.TraceInformation(UiStrings.bgg())
+            Trace.TraceInformation(UiStrings.MainBrowserRecreatedTrace())
         End If
 
     End Sub
@@ -727,9 +727,9 @@ ReRead:
     ''' </summary>
     Private Sub HandleSecondaryViewClosed(ByVal sender As Object, ByVal e As EO.WebBrowser.WebViewClosedEventArgs)
         If Not _isNavigating And Not _isClosing Then
-            Trace.TraceInformation(UiStrings.bgh() & CInt(e.Reason))
+            Trace.TraceInformation(UiStrings.SecondaryBrowserClosedTrace() & CInt(e.Reason))
             _secondaryBrowser.Create(picBrowser2.Handle)
-            Trace.TraceInformation(UiStrings.bgi())
+            Trace.TraceInformation(UiStrings.SecondaryBrowserRecreatedTrace())
         End If
 
     End Sub
@@ -754,15 +754,15 @@ ReRead:
 
     Private Sub UpdateStatusOnNavigate(ByVal sender As Object, ByVal e As EventArgs)
 
-        ' No status is shown for URLs containing the UiStrings.bgj() marker, or equal to
+        ' No status is shown for URLs containing the UiStrings.BlankPageUrl() marker, or equal to
         ' UiStrings.ata(). Every other navigation shows a fixed prefix and the current URL.
-        If Not (_mainBrowser.Url.Contains(UiStrings.bgj()) Or _mainBrowser.Url = UiStrings.ata()) Then
+        If Not (_mainBrowser.Url.Contains(UiStrings.BlankPageUrl()) Or _mainBrowser.Url = UiStrings.ata()) Then
             If ToolStripStatusLabel1.GetCurrentParent.InvokeRequired Then
                 ToolStripStatusLabel1.GetCurrentParent.Invoke(New MethodInvoker(Sub()
-                                                                                    ToolStripStatusLabel1.Text = UiStrings.bgk() & _mainBrowser.Url.ToString
+                                                                                    ToolStripStatusLabel1.Text = UiStrings.LoadingStatusText() & _mainBrowser.Url.ToString
                                                                                 End Sub))
             Else
-                ToolStripStatusLabel1.Text = UiStrings.bgk() & _mainBrowser.Url.ToString
+                ToolStripStatusLabel1.Text = UiStrings.LoadingStatusText() & _mainBrowser.Url.ToString
             End If
         End If
 
@@ -774,7 +774,7 @@ ReRead:
 
         ' Here the marker is compared for equality, while UpdateStatusOnNavigate uses Contains. A
         ' URL that merely contains the marker is still copied to the address box.
-        If _mainBrowser.Url = UiStrings.bgj() Or _mainBrowser.Url = UiStrings.ata() Then
+        If _mainBrowser.Url = UiStrings.BlankPageUrl() Or _mainBrowser.Url = UiStrings.ata() Then
         Else
             If txtURL.InvokeRequired Then
                 ToolStripStatusLabel1.GetCurrentParent.Invoke(New MethodInvoker(Sub()

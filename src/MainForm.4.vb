@@ -357,8 +357,8 @@ Partial Public Class MainForm
             password = DatabaseHelper.UnescapeText(Convert.ToString(command.ExecuteScalar()))
         End Using
 
-        _mainBrowser.LoadUrl(UiStrings.bfm & UiStrings.bfu()).WaitOne()
-        If Not _mainBrowser.Url.Contains(UiStrings.bft()) Then
+        _mainBrowser.LoadUrl(UiStrings.SiteBaseUrl & UiStrings.LoginUrlPath()).WaitOne()
+        If Not _mainBrowser.Url.Contains(UiStrings.DashboardUrlPath()) Then
             Try
                 _mainBrowser.EvalScript("document.getElementById('signup_email').value = " & System.Web.HttpUtility.JavaScriptStringEncode(AppState.CurrentAccount, True), False)
                 _mainBrowser.EvalScript("document.getElementById('signup_password').value = " & System.Web.HttpUtility.JavaScriptStringEncode(password, True), False)
@@ -368,12 +368,12 @@ Partial Public Class MainForm
             End Try
             WaitWhileLoading()
         End If
-        If Not _mainBrowser.Url.Contains(UiStrings.bft()) Then
+        If Not _mainBrowser.Url.Contains(UiStrings.DashboardUrlPath()) Then
             MsgBox(UiStrings.NotLoggedInStatus())
             Return False
         End If
 
-        _lastStatus = If(CStr(_mainBrowser.EvalScript(UiStrings.bnx, False)), UiStrings.EmptyText())
+        _lastStatus = If(CStr(_mainBrowser.EvalScript(UiStrings.PageHtmlScript, False)), UiStrings.EmptyText())
         Dim doc As New HtmlAgilityPack.HtmlDocument
         doc.LoadHtml(_lastStatus)
         Dim node As HtmlAgilityPack.HtmlNode = doc.DocumentNode.SelectSingleNode("//meta[@id='tumblr_form_key']")

@@ -71,29 +71,29 @@ Partial Public Class MainForm
         ' only under the same condition that created it.
         alreadyMessagedIDS = Nothing
 
-        If strType = UiStrings.bur() And bUnfollowExclude = True Then
+        If strType = UiStrings.UnfollowType() And bUnfollowExclude = True Then
 
             'Get a list of any IDS we're currently following
             alreadyFollowedIDS = New ArrayList()
             ' Val turns the day-count text into a number inside the query text, so "7 days" gives
             ' 7 and non-numeric text such as "abc" gives 0.
-            alreadyFollowedIDS = DatabaseHelper.SelectList(UiStrings.bmb(), UiStrings.bxt(), UiStrings.bxu() & Val(txtUnfollowExcludeDays.Text) & UiStrings.bxv() & AppState.YES & UiStrings.axu())
+            alreadyFollowedIDS = DatabaseHelper.SelectList(UiStrings.FollowsTable(), UiStrings.FollowsUsernameColumn(), UiStrings.RecentFollowsFilterStart() & Val(txtUnfollowExcludeDays.Text) & UiStrings.RecentFollowsFilterJoin() & AppState.YES & UiStrings.SingleQuote())
 
-            Trace.TraceInformation(UiStrings.bxw() & alreadyFollowedIDS.Count)
+            Trace.TraceInformation(UiStrings.ExcludedUsersTrace() & alreadyFollowedIDS.Count)
 
-        ElseIf strType = UiStrings.bve() Then
+        ElseIf strType = UiStrings.MessageType() Then
 
             'Get a list of any IDs we already messaged
             alreadyMessagedIDS = New ArrayList()
-            alreadyMessagedIDS = DatabaseHelper.SelectList(UiStrings.bxx(), UiStrings.bxy(), UiStrings.ata())
+            alreadyMessagedIDS = DatabaseHelper.SelectList(UiStrings.MessagesTable(), UiStrings.UsernameColumn(), UiStrings.ata())
 
-            Trace.TraceInformation(UiStrings.bxw() & alreadyMessagedIDS.Count)
+            Trace.TraceInformation(UiStrings.ExcludedUsersTrace() & alreadyMessagedIDS.Count)
 
         End If
 
         'Get the last IDs we've already parsed 
-        Trace.TraceInformation(UiStrings.bxz() & strType)
-        Trace.TraceInformation(UiStrings.bya() & iK.Count)
+        Trace.TraceInformation(UiStrings.FilterListTypeTrace() & strType)
+        Trace.TraceInformation(UiStrings.FilterListCountTrace() & iK.Count)
 
         ' VB fixes the For upper bound when the loop starts, so removals do not shorten it. If
         ' strStartFromLastID is in the list, the first pass jumps i to just past it and clears it
@@ -126,7 +126,7 @@ Partial Public Class MainForm
             'First test if its the last username to parse against
             If usernameToAdd = AppState.LastUsernameToParse Then
 
-                Trace.TraceInformation(UiStrings.byb())
+                Trace.TraceInformation(UiStrings.LastParsedUsernameTrace())
 
                 ' Stepping i back after Remove makes the Next increment land on the element that
                 ' slid into slot i; removing b at i = 1 from [a, b, c] leaves [a, c], i becomes 0,
@@ -138,16 +138,16 @@ Partial Public Class MainForm
 
             ElseIf DatabaseHelper.IsRecordPresent(usernameToAdd) Then
 
-                Trace.TraceInformation(UiStrings.byc())
+                Trace.TraceInformation(UiStrings.BlacklistedUserTrace())
 
                 iK.Remove(usernameToAdd)
                 i -= 1
                 If _gatheredItems.Contains(usernameToAdd) = False Then _gatheredItems.Add(usernameToAdd)
 
-            ElseIf strType = UiStrings.byd() And skipIfFollowedBefore Then
+            ElseIf strType = UiStrings.FollowType() And skipIfFollowedBefore Then
                 'Check if we've already previously followed this user
 
-                If DatabaseHelper.SelectInteger(UiStrings.bmb(), UiStrings.bxt(), UiStrings.bye() & Replace(LCase(usernameToAdd), "'", "''") & UiStrings.axu()) > 0 Then
+                If DatabaseHelper.SelectInteger(UiStrings.FollowsTable(), UiStrings.FollowsUsernameColumn(), UiStrings.FollowedUserFilterStart() & Replace(LCase(usernameToAdd), "'", "''") & UiStrings.SingleQuote()) > 0 Then
 
                     'already followed before
                     iK.Remove(usernameToAdd)
@@ -159,14 +159,14 @@ Partial Public Class MainForm
                     If _gatheredItems.Contains(usernameToAdd) = False Then _gatheredItems.Add(usernameToAdd)
 
                 End If
-            ElseIf strType = UiStrings.bur() Then
+            ElseIf strType = UiStrings.UnfollowType() Then
 
                 ' When the exclude box is unchecked, the unfollow type removes nothing here.
                 If bUnfollowExclude = True Then
 
                     'If the user is on our list of people to exclude then remove it
                     If alreadyFollowedIDS.Contains(usernameToAdd) Then
-                        Trace.TraceInformation(UiStrings.byf())
+                        Trace.TraceInformation(UiStrings.RecentlyFollowedTrace())
 
                         'Only decrement the search index if the recent addition 
                         'is before where the index is. Otherwise the removal
@@ -184,17 +184,17 @@ Partial Public Class MainForm
 
                 End If
 
-            ElseIf strType = UiStrings.buy() And skipIfLikedBefore Then
+            ElseIf strType = UiStrings.LikeType() And skipIfLikedBefore Then
                 'Check if we've already previously liked this users last post
 
-                If DatabaseHelper.SelectInteger(UiStrings.byg(), UiStrings.bxy(), UiStrings.byh() & Replace(LCase(usernameToAdd), "'", "''") & UiStrings.axu()) > 0 Then
-                    Trace.TraceInformation(UiStrings.byi() & usernameToAdd)
+                If DatabaseHelper.SelectInteger(UiStrings.LikesTable(), UiStrings.UsernameColumn(), UiStrings.LowerUsernameFilter() & Replace(LCase(usernameToAdd), "'", "''") & UiStrings.SingleQuote()) > 0 Then
+                    Trace.TraceInformation(UiStrings.AlreadyLikedTrace() & usernameToAdd)
                     iK.Remove(usernameToAdd)
                     i -= 1
                     If _gatheredItems.Contains(usernameToAdd) = False Then _gatheredItems.Add(usernameToAdd)
                 End If
 
-            ElseIf strType = UiStrings.bve() Then
+            ElseIf strType = UiStrings.MessageType() Then
 
                 ' The in-memory list from before the loop is checked first. The database query
                 ' runs only when the skip-messaged setting is on, because AndAlso short-circuits.
@@ -204,25 +204,25 @@ Partial Public Class MainForm
                     End If
                     iK.Remove(usernameToAdd)
                     If _gatheredItems.Contains(usernameToAdd) = False Then _gatheredItems.Add(usernameToAdd)
-                ElseIf skipIfMessagedBefore AndAlso DatabaseHelper.SelectInteger(UiStrings.bxx(), UiStrings.bxy(), UiStrings.byh() & Replace(LCase(usernameToAdd), "'", "''") & UiStrings.axu()) > 0 Then
+                ElseIf skipIfMessagedBefore AndAlso DatabaseHelper.SelectInteger(UiStrings.MessagesTable(), UiStrings.UsernameColumn(), UiStrings.LowerUsernameFilter() & Replace(LCase(usernameToAdd), "'", "''") & UiStrings.SingleQuote()) > 0 Then
                     iK.Remove(usernameToAdd)
                     i -= 1
                     If _gatheredItems.Contains(usernameToAdd) = False Then _gatheredItems.Add(usernameToAdd)
                 End If
 
-            ElseIf strType = UiStrings.buz() Then
+            ElseIf strType = UiStrings.ReblogType() Then
 
                 ' This type and the next always run their database check; neither depends on a
                 ' settings flag.
-                If DatabaseHelper.SelectInteger(UiStrings.byj(), UiStrings.bxy(), UiStrings.byh() & Replace(LCase(usernameToAdd), "'", "''") & UiStrings.axu()) > 0 Then
+                If DatabaseHelper.SelectInteger(UiStrings.ReblogsTable(), UiStrings.UsernameColumn(), UiStrings.LowerUsernameFilter() & Replace(LCase(usernameToAdd), "'", "''") & UiStrings.SingleQuote()) > 0 Then
                     iK.Remove(usernameToAdd)
                     i -= 1
                     If _gatheredItems.Contains(usernameToAdd) = False Then _gatheredItems.Add(usernameToAdd)
                 End If
 
-            ElseIf strType = UiStrings.bva() Then
+            ElseIf strType = UiStrings.CommentType() Then
 
-                If DatabaseHelper.SelectInteger(UiStrings.byk(), UiStrings.bxy(), UiStrings.byl() & Replace(LCase(usernameToAdd), "'", "''") & UiStrings.axu()) > 0 Then
+                If DatabaseHelper.SelectInteger(UiStrings.CommentsTable(), UiStrings.UsernameColumn(), UiStrings.PostUrlFilterStart() & Replace(LCase(usernameToAdd), "'", "''") & UiStrings.SingleQuote()) > 0 Then
                     iK.Remove(usernameToAdd)
                     i -= 1
                     If _gatheredItems.Contains(usernameToAdd) = False Then _gatheredItems.Add(usernameToAdd)
@@ -271,28 +271,28 @@ Partial Public Class MainForm
         Dim followerIDHolder As String
         Dim strEqualityType As String
 
-        Trace.TraceInformation(UiStrings.bym())
-        Trace.TraceInformation(UiStrings.byn() & strUserProfileURL)
-        Trace.TraceInformation(UiStrings.byo() & strLimitType)
+        Trace.TraceInformation(UiStrings.CollectingUsersTrace())
+        Trace.TraceInformation(UiStrings.CollectPageTrace() & strUserProfileURL)
+        Trace.TraceInformation(UiStrings.LimitTypeTrace() & strLimitType)
 
         With _mainBrowser
 
             ' WaitOne blocks until each navigation completes, so the tag page loads only after the
-            ' first page has finished. The tag has UiStrings.bvo() removed and is URL-encoded
+            ' first page has finished. The tag has UiStrings.HashSign() removed and is URL-encoded
             ' first.
-            .LoadUrl(UiStrings.bgj()).WaitOne()
-            .LoadUrl(UiStrings.byp() & HttpUtility.UrlEncode(Replace(strTagClickingOn, UiStrings.bvo(), UiStrings.ata(), 1, -1, CompareMethod.Binary)) & UiStrings.byq()).WaitOne()
+            .LoadUrl(UiStrings.BlankPageUrl()).WaitOne()
+            .LoadUrl(UiStrings.TagPageUrlStart() & HttpUtility.UrlEncode(Replace(strTagClickingOn, UiStrings.HashSign(), UiStrings.ata(), 1, -1, CompareMethod.Binary)) & UiStrings.TagPageUrlEnd()).WaitOne()
 
             AppState.Delay(1)
 
-            Trace.TraceInformation(UiStrings.byr())
+            Trace.TraceInformation(UiStrings.TagPageLoadedTrace())
             Dim iSoFar As Integer
             'Going to trust here it may be incorrectly set
 
             If IsNumeric(strLimitTypeNum) = False Then
                 ' IsNumeric also accepts decimals, and CInt rounds them, so "12.5" gives a limit
                 ' of 12 by banker's rounding.
-                iSoFar = CInt(UiStrings.bys())
+                iSoFar = CInt(UiStrings.DefaultCollectLimit())
             Else
                 iSoFar = CInt(strLimitTypeNum)
             End If
@@ -306,44 +306,44 @@ Partial Public Class MainForm
                 ' Allows at most one Reload per outer pass while waiting for the marker text.
                 Dim loadNewTags As Boolean = False
 
-                While Not PageContainsText(UiStrings.byv(), True) And Not AppState.StopThread
+                While Not PageContainsText(UiStrings.TaggedPathMarker(), True) And Not AppState.StopThread
 
                     Application.DoEvents()
                     Thread.Sleep(10)
 
-                    If PageContainsText(UiStrings.byt(), False) And Not loadNewTags Then
+                    If PageContainsText(UiStrings.PageErrorMarker(), False) And Not loadNewTags Then
                         'Try one reload here
 
                         .Reload()
-                        ' This wait ends only when the byv marker appears or StopThread is set. If
-                        ' byt shows up first, the page is reloaded once per pass.
+                        ' This wait ends only when the TaggedPathMarker marker appears or StopThread is set. If
+                        ' PageErrorMarker shows up first, the page is reloaded once per pass.
                         loadNewTags = True
-                        Trace.TraceInformation(UiStrings.byu())
+                        Trace.TraceInformation(UiStrings.TagPageReloadTrace())
 
                     End If
 
                 End While
 
-                Trace.TraceInformation(UiStrings.byw())
+                Trace.TraceInformation(UiStrings.TagPageReadyTrace())
                 If AppState.StopThread Then Exit While
 
                 WaitWhileLoading()
 
-                Trace.TraceInformation(UiStrings.byx())
-                ' The loop below spins while the bzb script returns true and has three exits. The
-                ' byy text ends the whole collection. After the time check passes 10, the loop
-                ' leaves while the script still returns true. The bzd page is waited out before
+                Trace.TraceInformation(UiStrings.PageLoadedTrace())
+                ' The loop below spins while the PageNotReadyScript script returns true and has three exits. The
+                ' NoPostsMarker text ends the whole collection. After the time check passes 10, the loop
+                ' leaves while the script still returns true. The PageNotFoundMarker page is waited out before
                 ' the pass continues.
                 Dim timeLastParseStarted1 As DateTime = Now()
 
                 'Count is different depending on follower or profile user grab from webpage
-                While (.EvalScript(UiStrings.bzb(), False) And Not AppState.StopThread)
+                While (.EvalScript(UiStrings.PageNotReadyScript(), False) And Not AppState.StopThread)
                     Application.DoEvents()
                     Thread.Sleep(10)
 
                     'Shortcircuit when element found
-                    If PageContainsText(UiStrings.byy(), False) Then
-                        Trace.TraceInformation(UiStrings.byz())
+                    If PageContainsText(UiStrings.NoPostsMarker(), False) Then
+                        Trace.TraceInformation(UiStrings.NoPostsTrace())
                         Exit Sub
                     End If
 
@@ -351,19 +351,19 @@ Partial Public Class MainForm
                     If (AppState.GetTimeTaken(timeLastParseStarted1) > 10) Then
                         ' Once past the time limit, the full page HTML is logged and the loop is
                         ' left if the script still reports true.
-                        Trace.TraceInformation(UiStrings.bza() & .EvalScript(UiStrings.bnx(), False))
-                        If .EvalScript(UiStrings.bzb()) Then
-                            Trace.TraceInformation(UiStrings.bzc())
+                        Trace.TraceInformation(UiStrings.PageBusyTrace() & .EvalScript(UiStrings.PageHtmlScript(), False))
+                        If .EvalScript(UiStrings.PageNotReadyScript()) Then
+                            Trace.TraceInformation(UiStrings.PageTimeoutTrace())
                             Exit While
                         End If
                     End If
 
                     'Keeps looping back to the default page with a not found page
-                    If PageContainsText(UiStrings.bzd(), False) Then
+                    If PageContainsText(UiStrings.PageNotFoundMarker(), False) Then
 
-                        ' Waits for the bzd page to go away before continuing the pass instead of
+                        ' Waits for the PageNotFoundMarker page to go away before continuing the pass instead of
                         ' restarting it.
-                        While PageContainsText(UiStrings.bzd(), False) And Not AppState.StopThread
+                        While PageContainsText(UiStrings.PageNotFoundMarker(), False) And Not AppState.StopThread
                             Application.DoEvents()
                             Thread.Sleep(100)
                         End While
@@ -376,7 +376,7 @@ Partial Public Class MainForm
 
                 End While
 
-                Trace.TraceInformation(UiStrings.bze())
+                Trace.TraceInformation(UiStrings.PageContentReadyTrace())
                 If AppState.StopThread Then Exit While
 
                 If bForFollowers Then
@@ -384,11 +384,11 @@ Partial Public Class MainForm
 
                     ' Both scroll waits cap at 4 by AppState.GetTimeTaken, so a script that keeps
                     ' returning true only delays the pass.
-                    While (.EvalScript(UiStrings.bzf(), False) And Not AppState.StopThread)
+                    While (.EvalScript(UiStrings.FollowersLoadingScript(), False) And Not AppState.StopThread)
                         Application.DoEvents()
                         Thread.Sleep(10)
                         If AppState.GetTimeTaken(timeLastParseStarted6) > 4 Then
-                            Trace.TraceInformation(UiStrings.bzc())
+                            Trace.TraceInformation(UiStrings.PageTimeoutTrace())
                             Exit While
                         End If
                     End While
@@ -396,53 +396,53 @@ Partial Public Class MainForm
                     'For profile just needed a simple scroll 
                     Dim timeLastParseStarted6 As DateTime = Now()
 
-                    While (.EvalScript(UiStrings.bzh(), False) And Not AppState.StopThread)
+                    While (.EvalScript(UiStrings.ProfileLoadingScript(), False) And Not AppState.StopThread)
                         Application.DoEvents()
                         Thread.Sleep(10)
                         If AppState.GetTimeTaken(timeLastParseStarted6) > 4 Then
-                            Trace.TraceInformation(.EvalScript(UiStrings.bzg()))
-                            Trace.TraceInformation(UiStrings.bzc())
+                            Trace.TraceInformation(.EvalScript(UiStrings.LoadingCountScript()))
+                            Trace.TraceInformation(UiStrings.PageTimeoutTrace())
                             Exit While
                         End If
                     End While
                 End If
 
-                Trace.TraceInformation(UiStrings.bzi())
+                Trace.TraceInformation(UiStrings.ScrollingDoneTrace())
                 If AppState.StopThread Then Exit While
 
                 ' Any exception while loading or waiting for content restarts the outer pass from
-                ' the marker wait and keeps totals. A missing bzj node makes the InnerText read
+                ' the marker wait and keeps totals. A missing BodyXPath node makes the InnerText read
                 ' throw, and that lands in this Catch.
                 Try
 
-                    strHtml.LoadHtml(.EvalScript(UiStrings.bnx(), False))
+                    strHtml.LoadHtml(.EvalScript(UiStrings.PageHtmlScript(), False))
 
-                    ' Both waits re-read the page HTML until the follower (bzo) or profile (bzp)
+                    ' Both waits re-read the page HTML until the follower (FollowerEntryXPath) or profile (ProfilePostWaitXPath)
                     ' nodes appear.
                     If bForFollowers Then
 
                         'Wait for all follower content to load
-                        While strHtml.DocumentNode.SelectNodes(UiStrings.bzo()) Is Nothing And Not AppState.StopThread
+                        While strHtml.DocumentNode.SelectNodes(UiStrings.FollowerEntryXPath()) Is Nothing And Not AppState.StopThread
 
                             Application.DoEvents()
                             Thread.Sleep(10)
                             AppState.Delay(1)
-                            strHtml.LoadHtml(.EvalScript(UiStrings.bnx(), False))
+                            strHtml.LoadHtml(.EvalScript(UiStrings.PageHtmlScript(), False))
 
                             Application.DoEvents()
 
                             'Test if there is something on the page telling user no followers yet
-                            If strHtml.DocumentNode.SelectSingleNode(UiStrings.bzj()).InnerText.Contains(UiStrings.bzk()) Then
+                            If strHtml.DocumentNode.SelectSingleNode(UiStrings.BodyXPath()).InnerText.Contains(UiStrings.NoFollowersMarker()) Then
 
                                 ' Either message ends the whole collection and returns with
                                 ' whatever iD already holds.
-                                Trace.TraceInformation(UiStrings.bzl())
+                                Trace.TraceInformation(UiStrings.NoFollowersTrace())
                                 bLimitReached = True
                                 Exit Sub
 
-                            ElseIf strHtml.DocumentNode.SelectSingleNode(UiStrings.bzj()).InnerText.Contains(UiStrings.bzm()) Then
+                            ElseIf strHtml.DocumentNode.SelectSingleNode(UiStrings.BodyXPath()).InnerText.Contains(UiStrings.PrivateFollowersMarker()) Then
 
-                                Trace.TraceInformation(UiStrings.bzn())
+                                Trace.TraceInformation(UiStrings.PrivateFollowersTrace())
                                 bLimitReached = True
                                 Exit Sub
                             End If
@@ -451,18 +451,18 @@ Partial Public Class MainForm
 
                     Else
 
-                        Do While strHtml.DocumentNode.SelectNodes(UiStrings.bzp()) Is Nothing And Not AppState.StopThread
+                        Do While strHtml.DocumentNode.SelectNodes(UiStrings.ProfilePostWaitXPath()) Is Nothing And Not AppState.StopThread
 
                             Application.DoEvents()
                             Thread.Sleep(10)
                             AppState.Delay(1)
-                            strHtml.LoadHtml(.EvalScript(UiStrings.bnx(), False))
+                            strHtml.LoadHtml(.EvalScript(UiStrings.PageHtmlScript(), False))
                             Application.DoEvents()
 
-                            If strHtml.DocumentNode.SelectSingleNode(UiStrings.bzj()).InnerText.Contains(UiStrings.bzk()) Then
+                            If strHtml.DocumentNode.SelectSingleNode(UiStrings.BodyXPath()).InnerText.Contains(UiStrings.NoFollowersMarker()) Then
                                 bLimitReached = True
                                 ' Exit While leaves the enclosing outer While, not this Do loop,
-                                ' so the bzk marker also ends collection for profile grabs.
+                                ' so the NoFollowersMarker marker also ends collection for profile grabs.
                                 Exit While
                             End If
 
@@ -472,7 +472,7 @@ Partial Public Class MainForm
 
                 Catch e As Exception
 
-                    Trace.TraceInformation(UiStrings.bkr() & e.Message)
+                    Trace.TraceInformation(UiStrings.PageReadErrorTrace() & e.Message)
 
                     AppState.Delay(2)
 
@@ -488,7 +488,7 @@ Partial Public Class MainForm
                 If AppState.StopThread Then Exit While
 
                 'Now add the Follower ID to the array
-                strHtml.LoadHtml(.EvalScript(UiStrings.bnx(), False))
+                strHtml.LoadHtml(.EvalScript(UiStrings.PageHtmlScript(), False))
 
                 ' bFoundMainHeading resets every pass, but followerIDHolder keeps its value across
                 ' passes.
@@ -497,24 +497,24 @@ Partial Public Class MainForm
                     'Lets check for heading at top first
                     Dim bFoundMainHeading As Boolean = False
 
-                    For Each textAreaObject As HtmlNode In strHtml.DocumentNode.SelectNodes(UiStrings.bzo())
+                    For Each textAreaObject As HtmlNode In strHtml.DocumentNode.SelectNodes(UiStrings.FollowerEntryXPath())
 
                         If AppState.StopThread Then Exit For
 
-                        ' The ID comes from the parent node's bzq attribute, HTML-decoded.
-                        followerID = HttpUtility.HtmlDecode(textAreaObject.ParentNode.GetAttributeValue(UiStrings.bzq(), UiStrings.ata()))
+                        ' The ID comes from the parent node's HrefAttribute attribute, HTML-decoded.
+                        followerID = HttpUtility.HtmlDecode(textAreaObject.ParentNode.GetAttributeValue(UiStrings.HrefAttribute(), UiStrings.ata()))
 
                         'Removes extra text such as website links
-                        If followerID.Contains(UiStrings.bab()) Then
+                        If followerID.Contains(UiStrings.HttpLinkPrefix()) Then
 
                             'Get starting caption
-                            followerID = Mid(followerID, InStr(followerID, UiStrings.bzr(), CompareMethod.Text) + 10)
-                            ' InStr counts from 1, so a bzr match at position 5 starts the text at
+                            followerID = Mid(followerID, InStr(followerID, UiStrings.RedirectQueryMarker(), CompareMethod.Text) + 10)
+                            ' InStr counts from 1, so a RedirectQueryMarker match at position 5 starts the text at
                             ' 15, skipping ten characters from the match. The text is then cut
-                            ' before bzs and before bzt where they occur, and finally URL-decoded.
-                            If InStr(followerID, UiStrings.bzs(), CompareMethod.Binary) > 0 Then followerID = Mid(followerID, 1, InStr(followerID, UiStrings.bzs(), CompareMethod.Binary) - 1)
+                            ' before Ampersand and before EncodedQuestionMark where they occur, and finally URL-decoded.
+                            If InStr(followerID, UiStrings.Ampersand(), CompareMethod.Binary) > 0 Then followerID = Mid(followerID, 1, InStr(followerID, UiStrings.Ampersand(), CompareMethod.Binary) - 1)
                             'Only occurs with text and not links
-                            If InStr(followerID, UiStrings.bzt(), CompareMethod.Binary) > 0 Then followerID = Mid(followerID, 1, InStr(followerID, UiStrings.bzt(), CompareMethod.Binary) - 1)
+                            If InStr(followerID, UiStrings.EncodedQuestionMark(), CompareMethod.Binary) > 0 Then followerID = Mid(followerID, 1, InStr(followerID, UiStrings.EncodedQuestionMark(), CompareMethod.Binary) - 1)
                             followerID = HttpUtility.UrlDecode(followerID)
 
                             ' Skips entries already taken on earlier scrolls. If the last pass
@@ -541,9 +541,9 @@ Partial Public Class MainForm
                             followerIDHolder = followerID
                             Trace.TraceInformation(followerID)
 
-                            ' Only IDs starting with bab after lowercasing count toward the total
+                            ' Only IDs starting with HttpLinkPrefix after lowercasing count toward the total
                             ' and get added.
-                            If LCase(followerID).StartsWith(UiStrings.bab()) Then
+                            If LCase(followerID).StartsWith(UiStrings.HttpLinkPrefix()) Then
 
                                 totalSoFar += 1
 
@@ -551,10 +551,10 @@ Partial Public Class MainForm
 
                                 If bReturnUsername Then
                                     'Format the follower ID with a separator so we can extract the description name
-                                    profileListViewItem.Text = followerID & UiStrings.bth() & totalSoFar & UiStrings.bth() & strUserProfileURL
+                                    profileListViewItem.Text = followerID & UiStrings.Pipe() & totalSoFar & UiStrings.Pipe() & strUserProfileURL
                                 Else
-                                    ' With bReturnUsername the text is built as ID, bth, running
-                                    ' index, bth, page URL, so a caller can split on bth to
+                                    ' With bReturnUsername the text is built as ID, Pipe, running
+                                    ' index, Pipe, page URL, so a caller can split on Pipe to
                                     ' recover the index and source.
                                     profileListViewItem.Text = followerID
                                 End If
@@ -579,44 +579,44 @@ Partial Public Class MainForm
                 Else
                     'Profile grab
 
-                    For Each textAreaObject As HtmlNode In strHtml.DocumentNode.SelectNodes(UiStrings.bzu())
+                    For Each textAreaObject As HtmlNode In strHtml.DocumentNode.SelectNodes(UiStrings.ProfilePostXPath())
 
-                        ' Only the first bzv child is read, because the Exit For below stops after
-                        ' one. Its bzq value is HTML-decoded, URL-decoded and run through three
+                        ' Only the first ChildLinkXPath child is read, because the Exit For below stops after
+                        ' one. Its HrefAttribute value is HTML-decoded, URL-decoded and run through three
                         ' replacements.
-                        If textAreaObject.SelectNodes(UiStrings.bzv()) IsNot Nothing Then
+                        If textAreaObject.SelectNodes(UiStrings.ChildLinkXPath()) IsNot Nothing Then
 
-                            For Each userIDObject As HtmlNode In textAreaObject.SelectNodes(UiStrings.bzv())
+                            For Each userIDObject As HtmlNode In textAreaObject.SelectNodes(UiStrings.ChildLinkXPath())
 
                                 'Will get either link or name here
-                                followerID = userIDObject.GetAttributeValue(UiStrings.bzq(), UiStrings.ata())
+                                followerID = userIDObject.GetAttributeValue(UiStrings.HrefAttribute(), UiStrings.ata())
                                 followerID = HttpUtility.HtmlDecode(followerID)
                                 followerID = HttpUtility.UrlDecode(followerID)
-                                followerID = Replace(followerID, UiStrings.bzw(), UiStrings.ata(), 1, -1, CompareMethod.Binary)
-                                followerID = Replace(followerID, UiStrings.bzx(), UiStrings.bzy(), 1, -1, CompareMethod.Binary)
-                                followerID = Replace(followerID, UiStrings.bzz(), UiStrings.caa(), 1, -1, CompareMethod.Binary)
+                                followerID = Replace(followerID, UiStrings.NotesAnchor(), UiStrings.ata(), 1, -1, CompareMethod.Binary)
+                                followerID = Replace(followerID, UiStrings.ProfileHttpPrefix(), UiStrings.ProfileHttpsPrefix(), 1, -1, CompareMethod.Binary)
+                                followerID = Replace(followerID, UiStrings.EscapedSlash(), UiStrings.UnescapedSlash(), 1, -1, CompareMethod.Binary)
 
                                 'Remove the tags after the equals sign here if found
-                                If bGrabNames AndAlso InStr(followerID, UiStrings.cab(), CompareMethod.Binary) > 0 Then
-                                    ' With bGrabNames, everything from the first cab onward is
+                                If bGrabNames AndAlso InStr(followerID, UiStrings.EqualsSign(), CompareMethod.Binary) > 0 Then
+                                    ' With bGrabNames, everything from the first EqualsSign onward is
                                     ' dropped.
-                                    followerID = Mid(followerID, 1, InStr(followerID, UiStrings.cab(), CompareMethod.Binary) - 1)
+                                    followerID = Mid(followerID, 1, InStr(followerID, UiStrings.EqualsSign(), CompareMethod.Binary) - 1)
                                 End If
 
                                 Exit For
 
                             Next
 
-                            ' The double negative means the ID is kept only if it starts with bab
-                            ' and does not contain byv.
-                            If Not (Not LCase(followerID).StartsWith(UiStrings.bab()) Or LCase(followerID).Contains(UiStrings.byv())) Then
+                            ' The double negative means the ID is kept only if it starts with HttpLinkPrefix
+                            ' and does not contain TaggedPathMarker.
+                            If Not (Not LCase(followerID).StartsWith(UiStrings.HttpLinkPrefix()) Or LCase(followerID).Contains(UiStrings.TaggedPathMarker())) Then
 
-                                If followerID.Contains(UiStrings.aux()) Then followerID = Mid(followerID, 1, followerID.LastIndexOf(UiStrings.aux()))
+                                If followerID.Contains(UiStrings.PostPathMarker()) Then followerID = Mid(followerID, 1, followerID.LastIndexOf(UiStrings.PostPathMarker()))
                                 followerID = followerID.TrimEnd("/"c)
-                                ' Mid counts from 1 and LastIndexOf from 0, so a brn match at
+                                ' Mid counts from 1 and LastIndexOf from 0, so a Slash match at
                                 ' index 4 starts Mid at the sixth character, index 5. No match
                                 ' gives -1 and keeps the whole string.
-                                followerID = Mid(followerID, followerID.LastIndexOf(UiStrings.brn()) + 2)
+                                followerID = Mid(followerID, followerID.LastIndexOf(UiStrings.Slash()) + 2)
 
                                 'Add the follow to the list
                                 If iD.IndexOf(followerID) = -1 Or bReturnUsername Then
@@ -625,7 +625,7 @@ Partial Public Class MainForm
                                     ' set, in which case duplicates are added.
                                     totalSoFar += 1
 
-                                    Trace.TraceInformation(UiStrings.cac() & followerID)
+                                    Trace.TraceInformation(UiStrings.FoundUserTrace() & followerID)
 
                                     iD.Add(followerID)
 
@@ -645,29 +645,29 @@ Partial Public Class MainForm
 
                 End If
 
-                ' The label part depends on strTypeSearch, followed by iD.Count, brn and the limit
+                ' The label part depends on strTypeSearch, followed by iD.Count, Slash and the limit
                 ' iSoFar.
-                Me.NProgressBar1.Properties.Text = UiStrings.bux() & IIf(strTypeSearch = UiStrings.buy() Or strTypeSearch = UiStrings.buz() Or strTypeSearch = UiStrings.bva() Or (strTypeSearch = UiStrings.bvb() And strEqualityType = UiStrings.bvc()), UiStrings.bmm(), UiStrings.bvd()) & UiStrings.bfk() & iD.Count & UiStrings.brn() & iSoFar
+                Me.NProgressBar1.Properties.Text = UiStrings.CollectedProgressStart() & IIf(strTypeSearch = UiStrings.LikeType() Or strTypeSearch = UiStrings.ReblogType() Or strTypeSearch = UiStrings.CommentType() Or (strTypeSearch = UiStrings.ScrapeType() And strEqualityType = UiStrings.PostsGatherMode()), UiStrings.CollectedPostsText(), UiStrings.CollectedUsersText()) & UiStrings.ColonSpace() & iD.Count & UiStrings.Slash() & iSoFar
                 Application.DoEvents()
 
                 If Not bLimitReached Then
 
-                    Trace.TraceInformation(UiStrings.cad())
+                    Trace.TraceInformation(UiStrings.LoadingMoreTrace())
 
                     Dim strExec As String
-                    ' Scrolling continues only if strExec ends up equal to cag. With bGrabNames
-                    ' that value comes from the cae script; otherwise it is cag when caf returns
+                    ' Scrolling continues only if strExec ends up equal to NextPageState. With bGrabNames
+                    ' that value comes from the NextPageStateScript script; otherwise it is NextPageState when NoNextPageScript returns
                     ' false and ata when it returns true.
                     If bGrabNames Then
 
                         'Needs to be a different function call if we're trying to grab names
-                        strExec = .EvalScript(UiStrings.cae(), False)
+                        strExec = .EvalScript(UiStrings.NextPageStateScript(), False)
 
                     Else
 
                         'Integrated in the first scroll
-                        If Not (.EvalScript(UiStrings.caf())) Then
-                            strExec = UiStrings.cag()
+                        If Not (.EvalScript(UiStrings.NoNextPageScript())) Then
+                            strExec = UiStrings.NextPageState()
                         Else
                             strExec = UiStrings.ata()
                         End If
@@ -675,13 +675,13 @@ Partial Public Class MainForm
                     End If
 
                     'EXEC the script to scroll
-                    Trace.TraceInformation(UiStrings.cah() & strExec)
+                    Trace.TraceInformation(UiStrings.NextPageCheckTrace() & strExec)
 
-                    If strExec = UiStrings.cag() Then
+                    If strExec = UiStrings.NextPageState() Then
                         'Only wait if proper data is actually loading
 
-                        If IsNumeric(strPauseSeconds) And strPauseSeconds <> UiStrings.blk() Then
-                            ' The pause applies only to numeric text that differs from blk.
+                        If IsNumeric(strPauseSeconds) And strPauseSeconds <> UiStrings.ZeroText() Then
+                            ' The pause applies only to numeric text that differs from ZeroText.
                             AppState.Delay(strPauseSeconds)
                         End If
 
@@ -695,23 +695,23 @@ Partial Public Class MainForm
 
                             sDocURL = .Url.ToString()
 
-                            Trace.TraceInformation(UiStrings.cai() & sDocURL)
+                            Trace.TraceInformation(UiStrings.CurrentPageTrace() & sDocURL)
 
                             If bGrabNames Then
                                 'Explicitly return response as we require to know what we're getting back from the Javascript call
-                                strExec = .EvalScript(UiStrings.caj(), False)
+                                strExec = .EvalScript(UiStrings.OpenNextPageNamesScript(), False)
                             Else
                                 'Just returns true if the height is different
-                                .EvalScript(UiStrings.cak())
+                                .EvalScript(UiStrings.OpenNextPageScript())
                             End If
 
-                            ' In grab-names mode strExec now holds the caj script's reply;
-                            ' otherwise it still holds cag.
-                            Trace.TraceInformation(UiStrings.cal() & strExec)
+                            ' In grab-names mode strExec now holds the OpenNextPageNamesScript script's reply;
+                            ' otherwise it still holds NextPageState.
+                            Trace.TraceInformation(UiStrings.NextPageTrace() & strExec)
 
                         Catch
 
-                            Trace.TraceInformation(UiStrings.cam())
+                            Trace.TraceInformation(UiStrings.NextPageFailedTrace())
 
                             bLimitReached = True
 
@@ -735,24 +735,24 @@ Partial Public Class MainForm
 
                         End While
 
-                        Trace.TraceInformation(UiStrings.can() & .Url.ToString())
+                        Trace.TraceInformation(UiStrings.NowOnPageTrace() & .Url.ToString())
 
                         ' Then waits for the marker that matches the mode before the next pass
                         ' parses again.
                         If bGrabNames Then
-                            WaitForPage(UiStrings.cao(), False)
+                            WaitForPage(UiStrings.FollowerClassMarker(), False)
                         Else
-                            WaitForPage(UiStrings.cap(), False)
+                            WaitForPage(UiStrings.PostClassMarker(), False)
                         End If
 
-                        Trace.TraceInformation(UiStrings.caq())
+                        Trace.TraceInformation(UiStrings.NextPageLoadedTrace())
 
                         ' Exit Sub here skips the limit check and ends the method directly.
                         If AppState.StopThread Then Exit Sub
 
                     Else
 
-                        Trace.TraceInformation(UiStrings.car())
+                        Trace.TraceInformation(UiStrings.NoMorePagesTrace())
                         ' No scroll was triggered, which means no more content, so this counts as
                         ' the end of the list.
                         bLimitReached = True
@@ -779,7 +779,7 @@ Partial Public Class MainForm
     Private Function PageContainsText(ByVal text As String, ByVal matchCase As Boolean) As Boolean
         Dim html As String
         Try
-            html = CStr(_mainBrowser.EvalScript(UiStrings.bnx, False))
+            html = CStr(_mainBrowser.EvalScript(UiStrings.PageHtmlScript, False))
         Catch
             Return False
         End Try
@@ -812,7 +812,7 @@ Partial Public Class MainForm
         ' the worker must allow cancellation or CancelAsync throws InvalidOperationException.
         If bwGeneral.IsBusy Then
             'Wait to completely finish first
-            Trace.TraceInformation(UiStrings.cas())
+            Trace.TraceInformation(UiStrings.WaitingForWorkerTrace())
             bwGeneral.CancelAsync()
             ' IsBusy clears only when the completion posted back to the UI thread is handled, so
             ' pumping messages here is what lets this loop end when it runs on the UI thread.
@@ -846,22 +846,22 @@ Partial Public Class MainForm
         Dim bTagFound As Boolean
 
         If searchSingleOrDblTag Then
-            bTagFound = (webHtml.DocumentNode.SelectSingleNode(UiStrings.cat() & tagToGetFrom & UiStrings.cau() & singleTagOrDblTag & UiStrings.cav() & doubleTagOrAttribute & UiStrings.caw()) IsNot Nothing)
+            bTagFound = (webHtml.DocumentNode.SelectSingleNode(UiStrings.DoubleSlash() & tagToGetFrom & UiStrings.AttributeMatchXPathStart() & singleTagOrDblTag & UiStrings.AttributeMatchXPathJoin() & doubleTagOrAttribute & UiStrings.AttributeMatchXPathEnd()) IsNot Nothing)
         Else
-            bTagFound = (webHtml.DocumentNode.SelectSingleNode(UiStrings.cat() & tagToGetFrom & UiStrings.cax() & singleTagOrDblTag & UiStrings.cay() & doubleTagOrAttribute & UiStrings.caz()) IsNot Nothing)
+            bTagFound = (webHtml.DocumentNode.SelectSingleNode(UiStrings.DoubleSlash() & tagToGetFrom & UiStrings.ChildMatchXPathStart() & singleTagOrDblTag & UiStrings.ChildMatchXPathJoin() & doubleTagOrAttribute & UiStrings.ChildMatchXPathEnd()) IsNot Nothing)
         End If
 
         If bTagFound = True Then
 
             If searchSingleOrDblTag Then
-                reNode = webHtml.DocumentNode.SelectSingleNode(UiStrings.cat() & tagToGetFrom & UiStrings.cau() & singleTagOrDblTag & UiStrings.cav() & doubleTagOrAttribute & UiStrings.caw())
+                reNode = webHtml.DocumentNode.SelectSingleNode(UiStrings.DoubleSlash() & tagToGetFrom & UiStrings.AttributeMatchXPathStart() & singleTagOrDblTag & UiStrings.AttributeMatchXPathJoin() & doubleTagOrAttribute & UiStrings.AttributeMatchXPathEnd())
             Else
-                reNode = webHtml.DocumentNode.SelectSingleNode(UiStrings.cat() & tagToGetFrom & UiStrings.cax() & singleTagOrDblTag & UiStrings.cay() & doubleTagOrAttribute & UiStrings.caz())
+                reNode = webHtml.DocumentNode.SelectSingleNode(UiStrings.DoubleSlash() & tagToGetFrom & UiStrings.ChildMatchXPathStart() & singleTagOrDblTag & UiStrings.ChildMatchXPathJoin() & doubleTagOrAttribute & UiStrings.ChildMatchXPathEnd())
             End If
 
-            ' Only the argument is lowercased, so any casing of the cba name selects inner text;
+            ' Only the argument is lowercased, so any casing of the InnerTextAttribute name selects inner text;
             ' any other name reads that attribute, falling back to ata when it is absent.
-            If LCase(attributeToGet) = UiStrings.cba() Then
+            If LCase(attributeToGet) = UiStrings.InnerTextAttribute() Then
                 ReadProfileValue = reNode.InnerText
             Else
                 ReadProfileValue = reNode.GetAttributeValue(attributeToGet, UiStrings.ata())

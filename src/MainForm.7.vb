@@ -18,28 +18,28 @@ Partial Public Class MainForm
 
         ' The post type entries are keyed by is the job type named in mode.
         Dim postType As String = mode
-        For Each kind As String In New String() {Resources.UiStrings.buz, Resources.UiStrings.buy, Resources.UiStrings.bva, Resources.UiStrings.bvb}
+        For Each kind As String In New String() {Resources.UiStrings.ReblogType, Resources.UiStrings.LikeType, Resources.UiStrings.CommentType, Resources.UiStrings.ScrapeType}
             If mode.Contains(kind) Then postType = kind
         Next
 
         ' Follower and following lists hold users, whatever the caller's gather mode.
-        If source = Resources.UiStrings.bvm Or source = Resources.UiStrings.bvl Then gatherMode = Resources.UiStrings.cbe
+        If source = Resources.UiStrings.FollowingListSource Or source = Resources.UiStrings.FollowersListSource Then gatherMode = Resources.UiStrings.UsersGatherMode
 
-        If target.StartsWith(Resources.UiStrings.bab) Then
+        If target.StartsWith(Resources.UiStrings.HttpLinkPrefix) Then
             url = target
-        ElseIf source = Resources.UiStrings.buu Or source.StartsWith(Resources.UiStrings.buj) Then
-            url = Resources.UiStrings.byp() & HttpUtility.UrlEncode(target) & Resources.UiStrings.byq()
-        ElseIf source = Resources.UiStrings.buk Then
-            url = Resources.UiStrings.cdj & Resources.UiStrings.cdi & HttpUtility.UrlEncode(target)
-        ElseIf source = Resources.UiStrings.bul Then
-            baseUrl = Resources.UiStrings.brs & target & ".tumblr.com"
+        ElseIf source = Resources.UiStrings.TagsSource Or source.StartsWith(Resources.UiStrings.LikedBySource) Then
+            url = Resources.UiStrings.TagPageUrlStart() & HttpUtility.UrlEncode(target) & Resources.UiStrings.TagPageUrlEnd()
+        ElseIf source = Resources.UiStrings.SearchSource Then
+            url = Resources.UiStrings.SearchBaseUrl & Resources.UiStrings.SearchPath & HttpUtility.UrlEncode(target)
+        ElseIf source = Resources.UiStrings.BlogSource Then
+            baseUrl = Resources.UiStrings.HttpsPrefix & target & ".tumblr.com"
             url = baseUrl
-        ElseIf source = Resources.UiStrings.bvl Then
-            url = Resources.UiStrings.bfm & "/blog/" & target & "/followers"
-        ElseIf source = Resources.UiStrings.bvm Then
-            url = Resources.UiStrings.bfm & "/following"
+        ElseIf source = Resources.UiStrings.FollowersListSource Then
+            url = Resources.UiStrings.SiteBaseUrl & "/blog/" & target & "/followers"
+        ElseIf source = Resources.UiStrings.FollowingListSource Then
+            url = Resources.UiStrings.SiteBaseUrl & "/following"
         Else
-            url = Resources.UiStrings.bfm & Resources.UiStrings.bft()
+            url = Resources.UiStrings.SiteBaseUrl & Resources.UiStrings.DashboardUrlPath()
         End If
 
         ' Each page is read whole and filtered, so entries FilterList drops don't count toward the
@@ -47,7 +47,7 @@ Partial Public Class MainForm
         Do
             Trace.TraceInformation("Gather page: " & url)
             _mainBrowser.LoadUrl(url).WaitOne()
-            _lastStatus = If(CStr(_mainBrowser.EvalScript(Resources.UiStrings.bnx, False)), Resources.UiStrings.ata)
+            _lastStatus = If(CStr(_mainBrowser.EvalScript(Resources.UiStrings.PageHtmlScript, False)), Resources.UiStrings.ata)
             countBefore = items.Count
             _captchaText = Resources.UiStrings.ata
             nextUrl = ScrapeEntries(gatherMode, source, False, items, stopAtLast, baseUrl, counter, Integer.MaxValue, 1, postType)
@@ -64,7 +64,7 @@ Partial Public Class MainForm
     ''' _captchaText. Mode picks the branch family, source picks the page layout, and
     ''' _hasSecondaryPage picks between two layouts. items is ByRef and is never cleared here, so
     ''' entries from earlier calls still count toward the limit and toward the duplicate check.
-    ''' baseUrl is read only in the bul branch, and postType only in the bvc branch.
+    ''' baseUrl is read only in the BlogSource branch, and postType only in the PostsGatherMode branch.
     ''' </summary>
     Private Function ScrapeEntries(ByVal mode As String, ByVal source As String, ByVal useScript As Boolean, ByRef items As ArrayList, ByVal stopAtLast As Boolean, ByVal baseUrl As String, ByRef counter As Integer, ByVal pageSize As Integer, ByVal pageCount As Integer, ByVal postType As String) As String
 
@@ -80,9 +80,9 @@ Partial Public Class MainForm
         Try
             If useScript = True Then
                 ' With useScript the page comes from the browser's script result. Otherwise it
-                ' comes from the cached _lastStatus text, which the buk branch reads and rewrites
+                ' comes from the cached _lastStatus text, which the SearchSource branch reads and rewrites
                 ' later.
-                doc.LoadHtml(CStr(_mainBrowser.EvalScript(Resources.UiStrings.bnx, False)))
+                doc.LoadHtml(CStr(_mainBrowser.EvalScript(Resources.UiStrings.PageHtmlScript, False)))
             Else
                 doc.LoadHtml(_lastStatus)
             End If
@@ -90,51 +90,51 @@ Partial Public Class MainForm
 
             ' Logs mode, source and the _isCaptchaShown flag before any branching, so each run can
             ' be matched to the branch it took.
-            Trace.TraceInformation(Resources.UiStrings.cbb & mode)
-            Trace.TraceInformation(Resources.UiStrings.cbc & source)
-            Trace.TraceInformation(Resources.UiStrings.cbd & _isCaptchaShown)
+            Trace.TraceInformation(Resources.UiStrings.ScrapeModeTrace & mode)
+            Trace.TraceInformation(Resources.UiStrings.ScrapeSourceTrace & source)
+            Trace.TraceInformation(Resources.UiStrings.CaptchaShownTrace & _isCaptchaShown)
 
-            ' Only the cbe and bvc modes collect anything. Any other mode skips straight to the
+            ' Only the UsersGatherMode and PostsGatherMode modes collect anything. Any other mode skips straight to the
             ' next-page step with IsMatching still False.
-            If mode = Resources.UiStrings.cbe Then
+            If mode = Resources.UiStrings.UsersGatherMode Then
                 ' Because Or does not short-circuit, both comparisons are evaluated. Either source
                 ' value leads into the same parsing code.
-                If source = Resources.UiStrings.bvh Or source = Resources.UiStrings.buu Then
+                If source = Resources.UiStrings.DashboardSource Or source = Resources.UiStrings.TagsSource Then
 
-                    ' _hasSecondaryPage picks between the cbf-node layout and the cbl-node layout.
+                    ' _hasSecondaryPage picks between the BlogItemXPath-node layout and the UserItemXPath-node layout.
                     ' Both layouts feed the same items list and use the same limit.
                     If _hasSecondaryPage Then
                         ' added for safety with latest HAP assumption SelectNodes returns null if no path matches not empty nodeslist
 
-                        If doc.DocumentNode.SelectNodes(Resources.UiStrings.cbf) IsNot Nothing Then
+                        If doc.DocumentNode.SelectNodes(Resources.UiStrings.BlogItemXPath) IsNot Nothing Then
 
                             ' Each SelectNodes call runs the query again, so the count logged here
                             ' and the nodes iterated come from separate evaluations of the same
                             ' path.
-                            Trace.TraceInformation(Resources.UiStrings.cbg & doc.DocumentNode.SelectNodes(Resources.UiStrings.cbf).Count)
+                            Trace.TraceInformation(Resources.UiStrings.NodesFoundTrace & doc.DocumentNode.SelectNodes(Resources.UiStrings.BlogItemXPath).Count)
 
-                            For Each node As HtmlAgilityPack.HtmlNode In doc.DocumentNode.SelectNodes(Resources.UiStrings.cbf)
-                                ' A node without the cbh attribute yields ata. Such a node then
+                            For Each node As HtmlAgilityPack.HtmlNode In doc.DocumentNode.SelectNodes(Resources.UiStrings.BlogItemXPath)
+                                ' A node without the TitleAttribute attribute yields ata. Such a node then
                                 ' matches neither marker test below and adds nothing.
-                                sNewFeed = node.GetAttributeValue(Resources.UiStrings.cbh, Resources.UiStrings.ata)
+                                sNewFeed = node.GetAttributeValue(Resources.UiStrings.TitleAttribute, Resources.UiStrings.ata)
                                 ' If either marker is present, both markers are stripped. Whatever
                                 ' text remains becomes the key.
-                                If sNewFeed.Contains(Resources.UiStrings.cbi) Or sNewFeed.Contains(Resources.UiStrings.cbj) Then
-                                    sNewFeed = Replace(sNewFeed, Resources.UiStrings.cbi, Resources.UiStrings.ata).Trim
-                                    sNewFeed = Replace(sNewFeed, Resources.UiStrings.cbj, Resources.UiStrings.ata).Trim
+                                If sNewFeed.Contains(Resources.UiStrings.UnfollowTitleMarker) Or sNewFeed.Contains(Resources.UiStrings.FollowTitleMarker) Then
+                                    sNewFeed = Replace(sNewFeed, Resources.UiStrings.UnfollowTitleMarker, Resources.UiStrings.ata).Trim
+                                    sNewFeed = Replace(sNewFeed, Resources.UiStrings.FollowTitleMarker, Resources.UiStrings.ata).Trim
                                     ' ArrayList.Contains scans the list with string equality, so
-                                    ' each distinct key is added only once. Any key containing bbp
+                                    ' each distinct key is added only once. Any key containing SingleSpace
                                     ' is always rejected.
-                                    If (items.Contains(sNewFeed) = False) And sNewFeed.Contains(Resources.UiStrings.bbp) = False Then
+                                    If (items.Contains(sNewFeed) = False) And sNewFeed.Contains(Resources.UiStrings.SingleSpace) = False Then
                                         items.Add(sNewFeed)
                                     End If
-                                ElseIf sNewFeed.Contains(Resources.UiStrings.cbk) Then
+                                ElseIf sNewFeed.Contains(Resources.UiStrings.TitleSuffixMarker) Then
                                     ' IndexOf is zero-based and gives the number of characters
-                                    ' before cbk, while Mid is one-based. For example, if cbk
+                                    ' before TitleSuffixMarker, while Mid is one-based. For example, if TitleSuffixMarker
                                     ' starts at index 6, Mid(s, 1, 6) keeps the first six
                                     ' characters, which is everything before the marker.
-                                    sNewFeed = Mid(sNewFeed, 1, sNewFeed.IndexOf(Resources.UiStrings.cbk)).Trim
-                                    If (items.Contains(sNewFeed) = False) And sNewFeed.Contains(Resources.UiStrings.bbp) = False Then
+                                    sNewFeed = Mid(sNewFeed, 1, sNewFeed.IndexOf(Resources.UiStrings.TitleSuffixMarker)).Trim
+                                    If (items.Contains(sNewFeed) = False) And sNewFeed.Contains(Resources.UiStrings.SingleSpace) = False Then
                                         items.Add(sNewFeed)
                                     End If
                                 End If
@@ -152,23 +152,23 @@ Partial Public Class MainForm
 
                         End If
                     Else
-                        If doc.DocumentNode.SelectNodes(Resources.UiStrings.cbl) IsNot Nothing Then
+                        If doc.DocumentNode.SelectNodes(Resources.UiStrings.UserItemXPath) IsNot Nothing Then
 
-                            Trace.TraceInformation(Resources.UiStrings.cbg & doc.DocumentNode.SelectNodes(Resources.UiStrings.cbl).Count)
+                            Trace.TraceInformation(Resources.UiStrings.NodesFoundTrace & doc.DocumentNode.SelectNodes(Resources.UiStrings.UserItemXPath).Count)
 
-                            For Each node As HtmlAgilityPack.HtmlNode In doc.DocumentNode.SelectNodes(Resources.UiStrings.cbl)
+                            For Each node As HtmlAgilityPack.HtmlNode In doc.DocumentNode.SelectNodes(Resources.UiStrings.UserItemXPath)
 
-                                ' A cbl node without a bzv child is only logged and skipped, but
+                                ' A UserItemXPath node without a ChildLinkXPath child is only logged and skipped, but
                                 ' the limit check below still runs for it.
-                                If node.SelectSingleNode(Resources.UiStrings.bzv) Is Nothing Then
-                                    Trace.TraceInformation(Resources.UiStrings.cbm)
+                                If node.SelectSingleNode(Resources.UiStrings.ChildLinkXPath) Is Nothing Then
+                                    Trace.TraceInformation(Resources.UiStrings.UserWithoutLinkTrace)
                                 Else
-                                    Trace.TraceInformation(Resources.UiStrings.cbn & node.SelectSingleNode(Resources.UiStrings.bzv).InnerText)
-                                    ' Here the key is the text content of the bzv child, not an
+                                    Trace.TraceInformation(Resources.UiStrings.ScrapedUserTrace & node.SelectSingleNode(Resources.UiStrings.ChildLinkXPath).InnerText)
+                                    ' Here the key is the text content of the ChildLinkXPath child, not an
                                     ' attribute.
-                                    sNewFeed = node.SelectSingleNode(Resources.UiStrings.bzv).InnerText
+                                    sNewFeed = node.SelectSingleNode(Resources.UiStrings.ChildLinkXPath).InnerText
 
-                                    If (items.Contains(sNewFeed) = False) And sNewFeed.Contains(Resources.UiStrings.bbp) = False Then
+                                    If (items.Contains(sNewFeed) = False) And sNewFeed.Contains(Resources.UiStrings.SingleSpace) = False Then
                                         items.Add(sNewFeed)
                                     End If
 
@@ -183,25 +183,25 @@ Partial Public Class MainForm
                         End If
                     End If
 
-                ElseIf source.StartsWith(Resources.UiStrings.buj) Then
+                ElseIf source.StartsWith(Resources.UiStrings.LikedBySource) Then
 
-                    ' This branch mirrors the bvh/buu secondary layout, but it has no cbk
-                    ' fallback. Keys without cbi or cbj are ignored.
+                    ' This branch mirrors the DashboardSource/TagsSource secondary layout, but it has no TitleSuffixMarker
+                    ' fallback. Keys without UnfollowTitleMarker or FollowTitleMarker are ignored.
                     If _hasSecondaryPage Then
-                        If doc.DocumentNode.SelectNodes(Resources.UiStrings.cbf) IsNot Nothing Then
+                        If doc.DocumentNode.SelectNodes(Resources.UiStrings.BlogItemXPath) IsNot Nothing Then
 
-                            Trace.TraceInformation(Resources.UiStrings.cbg & doc.DocumentNode.SelectNodes(Resources.UiStrings.cbf).Count)
+                            Trace.TraceInformation(Resources.UiStrings.NodesFoundTrace & doc.DocumentNode.SelectNodes(Resources.UiStrings.BlogItemXPath).Count)
 
-                            For Each node As HtmlAgilityPack.HtmlNode In doc.DocumentNode.SelectNodes(Resources.UiStrings.cbf)
+                            For Each node As HtmlAgilityPack.HtmlNode In doc.DocumentNode.SelectNodes(Resources.UiStrings.BlogItemXPath)
 
-                                sNewFeed = node.GetAttributeValue(Resources.UiStrings.cbh, Resources.UiStrings.ata)
-                                If sNewFeed.Contains(Resources.UiStrings.cbi) Or sNewFeed.Contains(Resources.UiStrings.cbj) Then
+                                sNewFeed = node.GetAttributeValue(Resources.UiStrings.TitleAttribute, Resources.UiStrings.ata)
+                                If sNewFeed.Contains(Resources.UiStrings.UnfollowTitleMarker) Or sNewFeed.Contains(Resources.UiStrings.FollowTitleMarker) Then
 
 
-                                    sNewFeed = Replace(sNewFeed, Resources.UiStrings.cbi, Resources.UiStrings.ata).Trim
-                                    sNewFeed = Replace(sNewFeed, Resources.UiStrings.cbj, Resources.UiStrings.ata).Trim
+                                    sNewFeed = Replace(sNewFeed, Resources.UiStrings.UnfollowTitleMarker, Resources.UiStrings.ata).Trim
+                                    sNewFeed = Replace(sNewFeed, Resources.UiStrings.FollowTitleMarker, Resources.UiStrings.ata).Trim
 
-                                    If (items.Contains(sNewFeed) = False) And sNewFeed.Contains(Resources.UiStrings.bbp) = False Then
+                                    If (items.Contains(sNewFeed) = False) And sNewFeed.Contains(Resources.UiStrings.SingleSpace) = False Then
                                         items.Add(sNewFeed)
                                     End If
 
@@ -215,19 +215,19 @@ Partial Public Class MainForm
 
                         End If
                     Else
-                        If doc.DocumentNode.SelectNodes(Resources.UiStrings.cbo) IsNot Nothing Then
+                        If doc.DocumentNode.SelectNodes(Resources.UiStrings.LikeNoteXPath) IsNot Nothing Then
 
-                            For Each node As HtmlAgilityPack.HtmlNode In doc.DocumentNode.SelectNodes(Resources.UiStrings.cbo)
-                                ' The key comes from the href-like bzq attribute of the second bzv
+                            For Each node As HtmlAgilityPack.HtmlNode In doc.DocumentNode.SelectNodes(Resources.UiStrings.LikeNoteXPath)
+                                ' The key comes from the href-like HrefAttribute attribute of the second ChildLinkXPath
                                 ' child. A node with fewer than two such children is skipped.
-                                If node.SelectNodes(Resources.UiStrings.bzv) Is Nothing OrElse node.SelectNodes(Resources.UiStrings.bzv).Count < 2 Then Continue For
-                                sNewFeed = node.SelectNodes(Resources.UiStrings.bzv)(1).GetAttributeValue(Resources.UiStrings.bzq, Resources.UiStrings.ata)
+                                If node.SelectNodes(Resources.UiStrings.ChildLinkXPath) Is Nothing OrElse node.SelectNodes(Resources.UiStrings.ChildLinkXPath).Count < 2 Then Continue For
+                                sNewFeed = node.SelectNodes(Resources.UiStrings.ChildLinkXPath)(1).GetAttributeValue(Resources.UiStrings.HrefAttribute, Resources.UiStrings.ata)
 
-                                ' cbp is removed from the key before the duplicate check, so keys
-                                ' that differ only by cbp collapse into one entry.
-                                sNewFeed = Replace(sNewFeed, Resources.UiStrings.cbp, Resources.UiStrings.ata)
+                                ' NoteHttpsPrefix is removed from the key before the duplicate check, so keys
+                                ' that differ only by NoteHttpsPrefix collapse into one entry.
+                                sNewFeed = Replace(sNewFeed, Resources.UiStrings.NoteHttpsPrefix, Resources.UiStrings.ata)
 
-                                If (items.Contains(sNewFeed) = False) And sNewFeed.Contains(Resources.UiStrings.bbp) = False Then
+                                If (items.Contains(sNewFeed) = False) And sNewFeed.Contains(Resources.UiStrings.SingleSpace) = False Then
                                     items.Add(sNewFeed)
                                 End If
                                 If items.Count >= (pageSize * pageCount) Then
@@ -238,26 +238,26 @@ Partial Public Class MainForm
                             Next
                         End If
                     End If
-                ElseIf source = Resources.UiStrings.bvm Or source = Resources.UiStrings.bvl Then
+                ElseIf source = Resources.UiStrings.FollowingListSource Or source = Resources.UiStrings.FollowersListSource Then
 
-                    ' Only the first cbq container is searched. If cbq matches nothing, nothing
+                    ' Only the first BlogListXPath container is searched. If BlogListXPath matches nothing, nothing
                     ' is collected.
-                    If doc.DocumentNode.SelectNodes(Resources.UiStrings.cbq) IsNot Nothing AndAlso doc.DocumentNode.SelectNodes(Resources.UiStrings.cbq)(0).SelectNodes(Resources.UiStrings.cbr) IsNot Nothing Then
-                        For Each node As HtmlAgilityPack.HtmlNode In doc.DocumentNode.SelectNodes(Resources.UiStrings.cbq)(0).SelectNodes(Resources.UiStrings.cbr)
+                    If doc.DocumentNode.SelectNodes(Resources.UiStrings.BlogListXPath) IsNot Nothing AndAlso doc.DocumentNode.SelectNodes(Resources.UiStrings.BlogListXPath)(0).SelectNodes(Resources.UiStrings.BlogLinkXPath) IsNot Nothing Then
+                        For Each node As HtmlAgilityPack.HtmlNode In doc.DocumentNode.SelectNodes(Resources.UiStrings.BlogListXPath)(0).SelectNodes(Resources.UiStrings.BlogLinkXPath)
                             ' DoEvents lets the form handle pending messages during a long loop,
                             ' so UI events can run between nodes.
                             System.Windows.Forms.Application.DoEvents()
                             Try
                                 ' Any failure while reading or reshaping the attribute through GetBetween
                                 ' skips only this node.
-                                sNewFeed = node.GetAttributeValue(Resources.UiStrings.bzq, Resources.UiStrings.ata)
-                                sNewFeed = CStr(AppState.GetBetween(sNewFeed, Resources.UiStrings.cat, Resources.UiStrings.bha, False))
+                                sNewFeed = node.GetAttributeValue(Resources.UiStrings.HrefAttribute, Resources.UiStrings.ata)
+                                sNewFeed = CStr(AppState.GetBetween(sNewFeed, Resources.UiStrings.DoubleSlash, Resources.UiStrings.DotText, False))
                             Catch
                                 Continue For
                             End Try
 
                             ' Unlike the other branches, this one also rejects a key equal to ata.
-                            If (items.Contains(sNewFeed) = False) And sNewFeed.Contains(Resources.UiStrings.bbp) = False And sNewFeed <> Resources.UiStrings.ata Then
+                            If (items.Contains(sNewFeed) = False) And sNewFeed.Contains(Resources.UiStrings.SingleSpace) = False And sNewFeed <> Resources.UiStrings.ata Then
                                 items.Add(sNewFeed)
                             End If
                             If items.Count >= (pageSize * pageCount) Then
@@ -267,27 +267,27 @@ Partial Public Class MainForm
                         Next
 
                     End If
-                ElseIf source = Resources.UiStrings.buk Then
+                ElseIf source = Resources.UiStrings.SearchSource Then
 
                     ' The loop bound comes from the two-argument ajg call on _lastStatus. For … To
                     ' includes the bound, so a result of 4 gives five passes.
-                    Trace.TraceInformation(Resources.UiStrings.cbs & AppState.ajg(_lastStatus, Resources.UiStrings.cbt))
+                    Trace.TraceInformation(Resources.UiStrings.SearchResultsTrace & AppState.ajg(_lastStatus, Resources.UiStrings.BlogNameMarker))
 
-                    For loopvar As Integer = 0 To AppState.ajg(_lastStatus, Resources.UiStrings.cbt)
+                    For loopvar As Integer = 0 To AppState.ajg(_lastStatus, Resources.UiStrings.BlogNameMarker)
                         ' Each pass asks GetBetween for a fragment of the current _lastStatus. That
                         ' fragment is removed below, which changes what the next pass gets back.
-                        sNewFeed = CStr(AppState.GetBetween(_lastStatus, Resources.UiStrings.cbt, Resources.UiStrings.awb, True))
-                        Trace.TraceInformation(Resources.UiStrings.cbu & sNewFeed)
-                        If sNewFeed.Contains(Resources.UiStrings.bfe) Then
+                        sNewFeed = CStr(AppState.GetBetween(_lastStatus, Resources.UiStrings.BlogNameMarker, Resources.UiStrings.CommaText, True))
+                        Trace.TraceInformation(Resources.UiStrings.SearchResultTrace & sNewFeed)
+                        If sNewFeed.Contains(Resources.UiStrings.Colon) Then
                             ' Removing the matched fragment from _lastStatus changes the cached
                             ' page for later passes. It also changes the page for the next-page
                             ' step below, which reads _lastStatus again.
                             _lastStatus = Replace(_lastStatus, sNewFeed, Resources.UiStrings.ata)
-                            sNewFeed = CStr(AppState.GetBetween(sNewFeed, Resources.UiStrings.bfe, Resources.UiStrings.awb, False))
-                            ' The fragment is narrowed with GetBetween, and cbv is stripped before the
+                            sNewFeed = CStr(AppState.GetBetween(sNewFeed, Resources.UiStrings.Colon, Resources.UiStrings.CommaText, False))
+                            ' The fragment is narrowed with GetBetween, and DoubleQuote is stripped before the
                             ' duplicate check.
-                            sNewFeed = Replace(sNewFeed, Resources.UiStrings.cbv, Resources.UiStrings.ata)
-                            If items.Contains(sNewFeed) = False And sNewFeed.Contains(Resources.UiStrings.bbp) = False Then
+                            sNewFeed = Replace(sNewFeed, Resources.UiStrings.DoubleQuote, Resources.UiStrings.ata)
+                            If items.Contains(sNewFeed) = False And sNewFeed.Contains(Resources.UiStrings.SingleSpace) = False Then
                                 items.Add(sNewFeed)
                             End If
 
@@ -302,17 +302,17 @@ Partial Public Class MainForm
 
                     ' This second pass over the parsed doc runs only when the first loop did not
                     ' reach the cap.
-                    Trace.TraceInformation(Resources.UiStrings.cbw & (doc.DocumentNode.SelectNodes(Resources.UiStrings.cbx) Is Nothing).ToString)
-                    If Not IsMatching AndAlso doc.DocumentNode.SelectNodes(Resources.UiStrings.cbx) IsNot Nothing Then
+                    Trace.TraceInformation(Resources.UiStrings.NoSearchResultListTrace & (doc.DocumentNode.SelectNodes(Resources.UiStrings.SearchResultsXPath) Is Nothing).ToString)
+                    If Not IsMatching AndAlso doc.DocumentNode.SelectNodes(Resources.UiStrings.SearchResultsXPath) IsNot Nothing Then
 
-                        For Each node As HtmlAgilityPack.HtmlNode In doc.DocumentNode.SelectNodes(Resources.UiStrings.cbx)(0).SelectNodes(Resources.UiStrings.cby)
+                        For Each node As HtmlAgilityPack.HtmlNode In doc.DocumentNode.SelectNodes(Resources.UiStrings.SearchResultsXPath)(0).SelectNodes(Resources.UiStrings.ListItemXPath)
 
-                            ' The key is the text of the second bzv child. Unlike the other
-                            ' branches, there is no bbp filter here. A node with fewer than two
-                            ' bzv children is skipped.
-                            If node.SelectNodes(Resources.UiStrings.bzv) Is Nothing OrElse node.SelectNodes(Resources.UiStrings.bzv).Count < 2 Then Continue For
-                            sNewFeed = node.SelectNodes(Resources.UiStrings.bzv)(1).InnerText
-                            Trace.TraceInformation(Resources.UiStrings.cbz & sNewFeed)
+                            ' The key is the text of the second ChildLinkXPath child. Unlike the other
+                            ' branches, there is no SingleSpace filter here. A node with fewer than two
+                            ' ChildLinkXPath children is skipped.
+                            If node.SelectNodes(Resources.UiStrings.ChildLinkXPath) Is Nothing OrElse node.SelectNodes(Resources.UiStrings.ChildLinkXPath).Count < 2 Then Continue For
+                            sNewFeed = node.SelectNodes(Resources.UiStrings.ChildLinkXPath)(1).InnerText
+                            Trace.TraceInformation(Resources.UiStrings.SearchUserTrace & sNewFeed)
 
                             If items.Contains(sNewFeed) = False Then
                                 items.Add(sNewFeed)
@@ -325,59 +325,59 @@ Partial Public Class MainForm
                         Next
                     End If
                 End If
-                Trace.TraceInformation(Resources.UiStrings.cca)
-            ElseIf mode = Resources.UiStrings.bvc Then
-                If source = Resources.UiStrings.bvh Or source = Resources.UiStrings.buu Then
+                Trace.TraceInformation(Resources.UiStrings.UsersCollectedTrace)
+            ElseIf mode = Resources.UiStrings.PostsGatherMode Then
+                If source = Resources.UiStrings.DashboardSource Or source = Resources.UiStrings.TagsSource Then
 
-                    ' In bvc mode the bvh/buu secondary layout builds keys per postType. It also
+                    ' In PostsGatherMode mode the DashboardSource/TagsSource secondary layout builds keys per postType. It also
                     ' applies the LastBlogPostID stop rule.
                     If _hasSecondaryPage Then
                         ' added for safety with latest HAP assumption SelectNodes returns null if no path matches not empty nodeslist
 
-                        If doc.DocumentNode.SelectSingleNode(Resources.UiStrings.ccb) IsNot Nothing Then
+                        If doc.DocumentNode.SelectSingleNode(Resources.UiStrings.FullPostXPath) IsNot Nothing Then
 
-                            Trace.TraceInformation(Resources.UiStrings.ccc)
+                            Trace.TraceInformation(Resources.UiStrings.FullPostsFoundTrace)
                             ' The script result is discarded. The loop below still walks the doc
                             ' loaded at the top.
-                            _mainBrowser.EvalScript(Resources.UiStrings.bnx, False)
-                            For Each node As HtmlAgilityPack.HtmlNode In doc.DocumentNode.SelectNodes(Resources.UiStrings.ccb)
+                            _mainBrowser.EvalScript(Resources.UiStrings.PageHtmlScript, False)
+                            For Each node As HtmlAgilityPack.HtmlNode In doc.DocumentNode.SelectNodes(Resources.UiStrings.FullPostXPath)
                                 ' Each node has its own Try. A missing child or a bad index is
                                 ' logged, and the loop moves on to the next node.
                                 Try
-                                    If postType = Resources.UiStrings.buz Then
-                                        ' A node without ccd matches makes SelectNodes return
+                                    If postType = Resources.UiStrings.ReblogType Then
+                                        ' A node without HrefLinkXPath matches makes SelectNodes return
                                         ' Nothing. Then .Count throws, and the inner Catch logs it
                                         ' and continues.
-                                        If node.SelectNodes(Resources.UiStrings.ccd).Count = 0 Then
+                                        If node.SelectNodes(Resources.UiStrings.HrefLinkXPath).Count = 0 Then
                                             Continue For
                                         Else
-                                            ' The key is the second ccd link's bzq attribute, then
-                                            ' bth, then that link's text. If the node has only one
-                                            ' ccd link, the index throws into the inner Catch.
-                                            sNewFeed = node.SelectNodes(Resources.UiStrings.ccd)(1).GetAttributeValue(Resources.UiStrings.bzq, Resources.UiStrings.ata) & Resources.UiStrings.bth & node.SelectNodes(Resources.UiStrings.ccd)(1).InnerText
+                                            ' The key is the second HrefLinkXPath link's HrefAttribute attribute, then
+                                            ' Pipe, then that link's text. If the node has only one
+                                            ' HrefLinkXPath link, the index throws into the inner Catch.
+                                            sNewFeed = node.SelectNodes(Resources.UiStrings.HrefLinkXPath)(1).GetAttributeValue(Resources.UiStrings.HrefAttribute, Resources.UiStrings.ata) & Resources.UiStrings.Pipe & node.SelectNodes(Resources.UiStrings.HrefLinkXPath)(1).InnerText
                                             ' Split on the pipe character takes the second
                                             ' segment. When it equals ata, the node is skipped. A
                                             ' key with no pipe throws, and the node is logged and
                                             ' skipped.
                                             If sNewFeed.Split("|"c)(1) = Resources.UiStrings.ata Then Continue For
                                         End If
-                                    ElseIf postType = Resources.UiStrings.buy Or postType = Resources.UiStrings.bva Or postType = Resources.UiStrings.bvb Then
-                                        If node.SelectSingleNode(Resources.UiStrings.ccd) Is Nothing Then Continue For
-                                        ' The first ccd link is used when its bzq attribute
-                                        ' contains cce. Otherwise the second ccd link is used, in
-                                        ' the same "attribute, bth, text" form.
-                                        If node.SelectSingleNode(Resources.UiStrings.ccd).GetAttributeValue(Resources.UiStrings.bzq, Resources.UiStrings.ata).Contains(Resources.UiStrings.cce) Then
-                                            sNewFeed = node.SelectSingleNode(Resources.UiStrings.ccd).GetAttributeValue(Resources.UiStrings.bzq, Resources.UiStrings.ata) & Resources.UiStrings.bth & node.SelectSingleNode(Resources.UiStrings.ccd).InnerText
+                                    ElseIf postType = Resources.UiStrings.LikeType Or postType = Resources.UiStrings.CommentType Or postType = Resources.UiStrings.ScrapeType Then
+                                        If node.SelectSingleNode(Resources.UiStrings.HrefLinkXPath) Is Nothing Then Continue For
+                                        ' The first HrefLinkXPath link is used when its HrefAttribute attribute
+                                        ' contains PostLinkMarker. Otherwise the second HrefLinkXPath link is used, in
+                                        ' the same "attribute, Pipe, text" form.
+                                        If node.SelectSingleNode(Resources.UiStrings.HrefLinkXPath).GetAttributeValue(Resources.UiStrings.HrefAttribute, Resources.UiStrings.ata).Contains(Resources.UiStrings.PostLinkMarker) Then
+                                            sNewFeed = node.SelectSingleNode(Resources.UiStrings.HrefLinkXPath).GetAttributeValue(Resources.UiStrings.HrefAttribute, Resources.UiStrings.ata) & Resources.UiStrings.Pipe & node.SelectSingleNode(Resources.UiStrings.HrefLinkXPath).InnerText
                                         Else
-                                            sNewFeed = node.SelectNodes(Resources.UiStrings.ccd)(1).GetAttributeValue(Resources.UiStrings.bzq, Resources.UiStrings.ata) & Resources.UiStrings.bth & node.SelectNodes(Resources.UiStrings.ccd)(1).InnerText
+                                            sNewFeed = node.SelectNodes(Resources.UiStrings.HrefLinkXPath)(1).GetAttributeValue(Resources.UiStrings.HrefAttribute, Resources.UiStrings.ata) & Resources.UiStrings.Pipe & node.SelectNodes(Resources.UiStrings.HrefLinkXPath)(1).InnerText
                                         End If
-                                        Trace.TraceInformation(Resources.UiStrings.ccf & sNewFeed)
+                                        Trace.TraceInformation(Resources.UiStrings.PostKeyTrace & sNewFeed)
                                     Else
-                                        ' For any other postType, the key is just the bzq
-                                        ' attribute of the ccg child. Nodes without one are
+                                        ' For any other postType, the key is just the HrefAttribute
+                                        ' attribute of the PermalinkXPath child. Nodes without one are
                                         ' skipped.
-                                        If node.SelectSingleNode(Resources.UiStrings.ccg) Is Nothing Then Continue For
-                                        sNewFeed = node.SelectSingleNode(Resources.UiStrings.ccg).GetAttributeValue(Resources.UiStrings.bzq, Resources.UiStrings.ata)
+                                        If node.SelectSingleNode(Resources.UiStrings.PermalinkXPath) Is Nothing Then Continue For
+                                        sNewFeed = node.SelectSingleNode(Resources.UiStrings.PermalinkXPath).GetAttributeValue(Resources.UiStrings.HrefAttribute, Resources.UiStrings.ata)
                                     End If
 
                                     ' Meeting the saved LastBlogPostID with stopAtLast set ends
@@ -385,7 +385,7 @@ Partial Public Class MainForm
                                     ' this pass stay in items.
                                     If stopAtLast = True And sNewFeed = AppSettingsModule.Settings.LastBlogPostID Then
 
-                                        Trace.TraceInformation(Resources.UiStrings.cch)
+                                        Trace.TraceInformation(Resources.UiStrings.LastSeenPostTrace)
                                         Exit For
 
                                     Else
@@ -396,11 +396,11 @@ Partial Public Class MainForm
                                     End If
 
                                     ' LastBlogPostID is set above before this filter, so it may
-                                    ' hold a key without cce that is never added to items.
-                                    If sNewFeed.Contains(Resources.UiStrings.cce) Then
+                                    ' hold a key without PostLinkMarker that is never added to items.
+                                    If sNewFeed.Contains(Resources.UiStrings.PostLinkMarker) Then
 
-                                        If (items.Contains(sNewFeed) = False) And sNewFeed.Contains(Resources.UiStrings.bbp) = False Then
-                                            Trace.TraceInformation(Resources.UiStrings.cci)
+                                        If (items.Contains(sNewFeed) = False) And sNewFeed.Contains(Resources.UiStrings.SingleSpace) = False Then
+                                            Trace.TraceInformation(Resources.UiStrings.PostAddedTrace)
                                             items.Add(sNewFeed)
                                         End If
                                         If items.Count >= (pageSize * pageCount) Then
@@ -409,47 +409,47 @@ Partial Public Class MainForm
                                         End If
                                     End If
                                 Catch ex As Exception
-                                    Trace.TraceInformation(Resources.UiStrings.ccj & ex.Message)
+                                    Trace.TraceInformation(Resources.UiStrings.PostNodeErrorTrace & ex.Message)
                                 End Try
                             Next
-                            Trace.TraceInformation(Resources.UiStrings.cck)
+                            Trace.TraceInformation(Resources.UiStrings.PostsCollectedTrace)
                         End If
                     Else
-                        ' When _isCaptchaShown is True the ccl existence check is skipped. If ccl
+                        ' When _isCaptchaShown is True the PostDivXPath existence check is skipped. If PostDivXPath
                         ' then matches nothing, the loop below has no nodes to walk.
-                        If _isCaptchaShown Or (Not _isCaptchaShown AndAlso doc.DocumentNode.SelectSingleNode(Resources.UiStrings.ccl) IsNot Nothing) Then
+                        If _isCaptchaShown Or (Not _isCaptchaShown AndAlso doc.DocumentNode.SelectSingleNode(Resources.UiStrings.PostDivXPath) IsNot Nothing) Then
 
-                            Trace.TraceInformation(Resources.UiStrings.ccm)
+                            Trace.TraceInformation(Resources.UiStrings.PostsFoundTrace)
 
-                            For Each node As HtmlAgilityPack.HtmlNode In If(doc.DocumentNode.SelectNodes(Resources.UiStrings.ccl), Enumerable.Empty(Of HtmlAgilityPack.HtmlNode)())
+                            For Each node As HtmlAgilityPack.HtmlNode In If(doc.DocumentNode.SelectNodes(Resources.UiStrings.PostDivXPath), Enumerable.Empty(Of HtmlAgilityPack.HtmlNode)())
                                 Try
-                                    If postType = Resources.UiStrings.buz Then
-                                        ' For buz the key joins the cco and ccp attributes of the
-                                        ' ccn child with bth, then strips ccq. A missing ccn
+                                    If postType = Resources.UiStrings.ReblogType Then
+                                        ' For ReblogType the key joins the ReblogButtonHrefAttribute and PostIdAttribute attributes of the
+                                        ' ReblogButtonXPath child with Pipe, then strips ReblogQueryMarker. A missing ReblogButtonXPath
                                         ' throws into the inner Catch.
-                                        sNewFeed = node.SelectSingleNode(Resources.UiStrings.ccn).GetAttributeValue(Resources.UiStrings.cco, Resources.UiStrings.ata) & Resources.UiStrings.bth & node.SelectSingleNode(Resources.UiStrings.ccn).GetAttributeValue(Resources.UiStrings.ccp, Resources.UiStrings.ata)
-                                        sNewFeed = Replace(sNewFeed, Resources.UiStrings.ccq, Resources.UiStrings.ata)
-                                    ElseIf postType = Resources.UiStrings.buy Or postType = Resources.UiStrings.bva Or postType = Resources.UiStrings.bvb And mode = Resources.UiStrings.bvc Then
-                                        If node.SelectSingleNode(Resources.UiStrings.ccg) Is Nothing Then Continue For
-                                        ' The key joins the ccg child's bzq attribute with the ccn
-                                        ' child's ccr attribute. A missing ccn throws into the
+                                        sNewFeed = node.SelectSingleNode(Resources.UiStrings.ReblogButtonXPath).GetAttributeValue(Resources.UiStrings.ReblogButtonHrefAttribute, Resources.UiStrings.ata) & Resources.UiStrings.Pipe & node.SelectSingleNode(Resources.UiStrings.ReblogButtonXPath).GetAttributeValue(Resources.UiStrings.PostIdAttribute, Resources.UiStrings.ata)
+                                        sNewFeed = Replace(sNewFeed, Resources.UiStrings.ReblogQueryMarker, Resources.UiStrings.ata)
+                                    ElseIf postType = Resources.UiStrings.LikeType Or postType = Resources.UiStrings.CommentType Or postType = Resources.UiStrings.ScrapeType And mode = Resources.UiStrings.PostsGatherMode Then
+                                        If node.SelectSingleNode(Resources.UiStrings.PermalinkXPath) Is Nothing Then Continue For
+                                        ' The key joins the PermalinkXPath child's HrefAttribute attribute with the ReblogButtonXPath
+                                        ' child's ReblogButtonLinkAttribute attribute. A missing ReblogButtonXPath throws into the
                                         ' inner Catch.
-                                        sNewFeed = node.SelectSingleNode(Resources.UiStrings.ccg).GetAttributeValue(Resources.UiStrings.bzq, Resources.UiStrings.ata) & Resources.UiStrings.bth & node.SelectSingleNode(Resources.UiStrings.ccn).GetAttributeValue(Resources.UiStrings.ccr, Resources.UiStrings.ata)
+                                        sNewFeed = node.SelectSingleNode(Resources.UiStrings.PermalinkXPath).GetAttributeValue(Resources.UiStrings.HrefAttribute, Resources.UiStrings.ata) & Resources.UiStrings.Pipe & node.SelectSingleNode(Resources.UiStrings.ReblogButtonXPath).GetAttributeValue(Resources.UiStrings.ReblogButtonLinkAttribute, Resources.UiStrings.ata)
                                     Else
-                                        If node.SelectSingleNode(Resources.UiStrings.ccg) Is Nothing Then Continue For
-                                        sNewFeed = node.SelectSingleNode(Resources.UiStrings.ccg).GetAttributeValue(Resources.UiStrings.bzq, Resources.UiStrings.ata)
+                                        If node.SelectSingleNode(Resources.UiStrings.PermalinkXPath) Is Nothing Then Continue For
+                                        sNewFeed = node.SelectSingleNode(Resources.UiStrings.PermalinkXPath).GetAttributeValue(Resources.UiStrings.HrefAttribute, Resources.UiStrings.ata)
                                     End If
 
                                     If stopAtLast = True And sNewFeed = AppSettingsModule.Settings.LastBlogPostID Then
 
-                                        Trace.TraceInformation(Resources.UiStrings.cch)
+                                        Trace.TraceInformation(Resources.UiStrings.LastSeenPostTrace)
                                         Exit For
 
                                     Else
                                         If AppSettingsModule.Settings.LastBlogPostID = Resources.UiStrings.ata Then AppSettingsModule.Settings.LastBlogPostID = sNewFeed
                                     End If
 
-                                    If (items.Contains(sNewFeed) = False) And sNewFeed.Contains(Resources.UiStrings.bbp) = False Then
+                                    If (items.Contains(sNewFeed) = False) And sNewFeed.Contains(Resources.UiStrings.SingleSpace) = False Then
                                         items.Add(sNewFeed)
                                     End If
                                     If items.Count >= (pageSize * pageCount) Then
@@ -457,43 +457,43 @@ Partial Public Class MainForm
                                         Exit For
                                     End If
                                 Catch ex As Exception
-                                    Trace.TraceInformation(Resources.UiStrings.ccj & ex.Message)
+                                    Trace.TraceInformation(Resources.UiStrings.PostNodeErrorTrace & ex.Message)
                                 End Try
                             Next
-                            Trace.TraceInformation(Resources.UiStrings.cck)
+                            Trace.TraceInformation(Resources.UiStrings.PostsCollectedTrace)
                         End If
                     End If
-                ElseIf source.StartsWith(Resources.UiStrings.buj) Then
+                ElseIf source.StartsWith(Resources.UiStrings.LikedBySource) Then
 
-                    ' In bvc mode this source is handled only for the secondary layout. Otherwise
+                    ' In PostsGatherMode mode this source is handled only for the secondary layout. Otherwise
                     ' nothing is collected.
                     If _hasSecondaryPage Then
                         ' added for safety with latest HAP assumption SelectNodes returns null if no path matches not empty nodeslist
 
-                        If doc.DocumentNode.SelectNodes(Resources.UiStrings.cbf) IsNot Nothing Then
+                        If doc.DocumentNode.SelectNodes(Resources.UiStrings.BlogItemXPath) IsNot Nothing Then
 
-                            Trace.TraceInformation(Resources.UiStrings.cbg & doc.DocumentNode.SelectNodes(Resources.UiStrings.cbf).Count)
+                            Trace.TraceInformation(Resources.UiStrings.NodesFoundTrace & doc.DocumentNode.SelectNodes(Resources.UiStrings.BlogItemXPath).Count)
 
-                            For Each node As HtmlAgilityPack.HtmlNode In doc.DocumentNode.SelectNodes(Resources.UiStrings.cbf)
-                                ' Nodes need at least two bzv links. The first supplies an id and
+                            For Each node As HtmlAgilityPack.HtmlNode In doc.DocumentNode.SelectNodes(Resources.UiStrings.BlogItemXPath)
+                                ' Nodes need at least two ChildLinkXPath links. The first supplies an id and
                                 ' the second supplies the address.
-                                If node.SelectNodes(Resources.UiStrings.bzv) IsNot Nothing AndAlso node.SelectNodes(Resources.UiStrings.bzv).Count >= 2 Then
-                                    sNewFeed = node.SelectNodes(Resources.UiStrings.bzv)(0).GetAttributeValue(Resources.UiStrings.bzq, Resources.UiStrings.ata)
+                                If node.SelectNodes(Resources.UiStrings.ChildLinkXPath) IsNot Nothing AndAlso node.SelectNodes(Resources.UiStrings.ChildLinkXPath).Count >= 2 Then
+                                    sNewFeed = node.SelectNodes(Resources.UiStrings.ChildLinkXPath)(0).GetAttributeValue(Resources.UiStrings.HrefAttribute, Resources.UiStrings.ata)
 
-                                    sNewFeed = Replace(sNewFeed, Resources.UiStrings.brs, Resources.UiStrings.ata)
-                                    sNewFeed = Replace(sNewFeed, Resources.UiStrings.brt, Resources.UiStrings.ata)
-                                    ' The key is cut at the first bha. A link without bha is
+                                    sNewFeed = Replace(sNewFeed, Resources.UiStrings.HttpsPrefix, Resources.UiStrings.ata)
+                                    sNewFeed = Replace(sNewFeed, Resources.UiStrings.BlogLinkHttpPrefix, Resources.UiStrings.ata)
+                                    ' The key is cut at the first DotText. A link without DotText is
                                     ' skipped.
-                                    If sNewFeed.IndexOf(Resources.UiStrings.bha) < 0 Then Continue For
-                                    sNewFeed = Mid(sNewFeed, 1, sNewFeed.IndexOf(Resources.UiStrings.bha))
+                                    If sNewFeed.IndexOf(Resources.UiStrings.DotText) < 0 Then Continue For
+                                    sNewFeed = Mid(sNewFeed, 1, sNewFeed.IndexOf(Resources.UiStrings.DotText))
 
-                                    ' The final key is the second link's bzq attribute, then bth,
+                                    ' The final key is the second link's HrefAttribute attribute, then Pipe,
                                     ' then the id trimmed from the first link.
-                                    sNewFeed = node.SelectNodes(Resources.UiStrings.bzv)(1).GetAttributeValue(Resources.UiStrings.bzq, Resources.UiStrings.ata) & Resources.UiStrings.bth & sNewFeed 'added since there is no specific link now to video blog
+                                    sNewFeed = node.SelectNodes(Resources.UiStrings.ChildLinkXPath)(1).GetAttributeValue(Resources.UiStrings.HrefAttribute, Resources.UiStrings.ata) & Resources.UiStrings.Pipe & sNewFeed 'added since there is no specific link now to video blog
 
                                     If stopAtLast = True And sNewFeed = AppSettingsModule.Settings.LastBlogPostID Then
 
-                                        Trace.TraceInformation(Resources.UiStrings.cch)
+                                        Trace.TraceInformation(Resources.UiStrings.LastSeenPostTrace)
                                         Exit For
 
                                     Else
@@ -501,17 +501,17 @@ Partial Public Class MainForm
                                     End If
 
 
-                                    If (items.Contains(sNewFeed) = False) And sNewFeed.Contains(Resources.UiStrings.bbp) = False Then
-                                        Trace.TraceInformation(Resources.UiStrings.ccs & sNewFeed)
+                                    If (items.Contains(sNewFeed) = False) And sNewFeed.Contains(Resources.UiStrings.SingleSpace) = False Then
+                                        Trace.TraceInformation(Resources.UiStrings.PostAddedKeyTrace & sNewFeed)
                                         items.Add(sNewFeed)
                                     Else
-                                        Trace.TraceInformation(Resources.UiStrings.cct & sNewFeed)
+                                        Trace.TraceInformation(Resources.UiStrings.PostSkippedTrace & sNewFeed)
                                     End If
 
                                     If items.Count >= (pageSize * pageCount) Then
                                         ' Logs the item count, pageSize and pageCount that
                                         ' triggered the limit.
-                                        Trace.TraceInformation(Resources.UiStrings.ccu & items.Count & Resources.UiStrings.bmw & pageSize & Resources.UiStrings.bmw & pageCount)
+                                        Trace.TraceInformation(Resources.UiStrings.LimitReachedTrace & items.Count & Resources.UiStrings.CommaSpace & pageSize & Resources.UiStrings.CommaSpace & pageCount)
                                         IsMatching = True
                                         Exit For
                                     End If
@@ -520,28 +520,28 @@ Partial Public Class MainForm
                         End If
                     End If
 
-                ElseIf source = Resources.UiStrings.bul Then
-                    ' sNewFeedTerminator is shared by all bul layouts. In the cda layout it
+                ElseIf source = Resources.UiStrings.BlogSource Then
+                    ' sNewFeedTerminator is shared by all BlogSource layouts. In the PostLinkXPathPrefix layout it
                     ' carries the previous address from one node to the next.
                     Dim sNewFeedTerminator As String = Resources.UiStrings.ata
                     ' The stop rule checks the id saved before this page, while LastBlogPostID
                     ' records the first key of this page for the next run.
                     Dim sLastPostID As String = AppSettingsModule.Settings.LastBlogPostID
 
-                    ' Only the first layout that has at least one match is processed: ccv, then
-                    ' ccw, then ccx, then the cda path, then cdd.
-                    If doc.DocumentNode.SelectSingleNode(Resources.UiStrings.ccv) IsNot Nothing Then
-                        For Each node As HtmlAgilityPack.HtmlNode In doc.DocumentNode.SelectNodes(Resources.UiStrings.ccv)
-                            If node.SelectSingleNode(Resources.UiStrings.bzv) Is Nothing Then Continue For
-                            sNewFeedTerminator = node.SelectSingleNode(Resources.UiStrings.bzv).GetAttributeValue(Resources.UiStrings.bzq, Resources.UiStrings.ata)
+                    ' Only the first layout that has at least one match is processed: ArticleXPath, then
+                    ' PostPermalinkXPath, then PostReblogsXPath, then the PostLinkXPathPrefix path, then PostListItemXPath.
+                    If doc.DocumentNode.SelectSingleNode(Resources.UiStrings.ArticleXPath) IsNot Nothing Then
+                        For Each node As HtmlAgilityPack.HtmlNode In doc.DocumentNode.SelectNodes(Resources.UiStrings.ArticleXPath)
+                            If node.SelectSingleNode(Resources.UiStrings.ChildLinkXPath) Is Nothing Then Continue For
+                            sNewFeedTerminator = node.SelectSingleNode(Resources.UiStrings.ChildLinkXPath).GetAttributeValue(Resources.UiStrings.HrefAttribute, Resources.UiStrings.ata)
 
-                            ' ExtractCount turns the bzq attribute of the node's bzv child into
+                            ' ExtractCount turns the HrefAttribute attribute of the node's ChildLinkXPath child into
                             ' the key.
                             sNewFeed = ExtractCount(sNewFeedTerminator)
 
                             If stopAtLast = True And sNewFeed = sLastPostID Then
 
-                                Trace.TraceInformation(Resources.UiStrings.cch)
+                                Trace.TraceInformation(Resources.UiStrings.LastSeenPostTrace)
                                 Exit For
 
                             Else
@@ -550,7 +550,7 @@ Partial Public Class MainForm
                                 If AppSettingsModule.Settings.LastBlogPostID = sLastPostID Then AppSettingsModule.Settings.LastBlogPostID = sNewFeed
                             End If
 
-                            If (items.Contains(sNewFeed) = False) And sNewFeed.Contains(Resources.UiStrings.bbp) = False Then
+                            If (items.Contains(sNewFeed) = False) And sNewFeed.Contains(Resources.UiStrings.SingleSpace) = False Then
                                 items.Add(sNewFeed)
                             End If
 
@@ -559,25 +559,25 @@ Partial Public Class MainForm
                                 Exit For
                             End If
                         Next
-                    ElseIf doc.DocumentNode.SelectSingleNode(Resources.UiStrings.ccw) IsNot Nothing Then
-                        For Each node As HtmlAgilityPack.HtmlNode In doc.DocumentNode.SelectNodes(Resources.UiStrings.ccw)
+                    ElseIf doc.DocumentNode.SelectSingleNode(Resources.UiStrings.PostPermalinkXPath) IsNot Nothing Then
+                        For Each node As HtmlAgilityPack.HtmlNode In doc.DocumentNode.SelectNodes(Resources.UiStrings.PostPermalinkXPath)
 
                             ' Here the address is read from the matched node itself, not from a
                             ' child.
-                            sNewFeedTerminator = node.GetAttributeValue(Resources.UiStrings.bzq, Resources.UiStrings.ata)
+                            sNewFeedTerminator = node.GetAttributeValue(Resources.UiStrings.HrefAttribute, Resources.UiStrings.ata)
 
                             sNewFeed = ExtractCount(sNewFeedTerminator)
 
                             If stopAtLast = True And sNewFeed = sLastPostID Then
 
-                                Trace.TraceInformation(Resources.UiStrings.cch)
+                                Trace.TraceInformation(Resources.UiStrings.LastSeenPostTrace)
                                 Exit For
 
                             Else
                                 If AppSettingsModule.Settings.LastBlogPostID = sLastPostID Then AppSettingsModule.Settings.LastBlogPostID = sNewFeed
                             End If
 
-                            If (items.Contains(sNewFeed) = False) And sNewFeed.Contains(Resources.UiStrings.bbp) = False Then
+                            If (items.Contains(sNewFeed) = False) And sNewFeed.Contains(Resources.UiStrings.SingleSpace) = False Then
                                 items.Add(sNewFeed)
                             End If
 
@@ -587,28 +587,28 @@ Partial Public Class MainForm
                             End If
                         Next
 
-                    ElseIf doc.DocumentNode.SelectSingleNode(Resources.UiStrings.ccx) IsNot Nothing Then
-                        For Each node As HtmlAgilityPack.HtmlNode In doc.DocumentNode.SelectNodes(Resources.UiStrings.ccx)
-                            If node.SelectSingleNode(Resources.UiStrings.ccy) Is Nothing Then Continue For
-                            sNewFeed = node.SelectSingleNode(Resources.UiStrings.ccy).GetAttributeValue(Resources.UiStrings.bzq, Resources.UiStrings.ata)
-                            ' InStr is one-based and returns 0 when ccz is absent. Mid then starts
-                            ' 8 characters after the match position: with ccz at 5 the key starts
+                    ElseIf doc.DocumentNode.SelectSingleNode(Resources.UiStrings.PostReblogsXPath) IsNot Nothing Then
+                        For Each node As HtmlAgilityPack.HtmlNode In doc.DocumentNode.SelectNodes(Resources.UiStrings.PostReblogsXPath)
+                            If node.SelectSingleNode(Resources.UiStrings.ReblogLinkXPath) Is Nothing Then Continue For
+                            sNewFeed = node.SelectSingleNode(Resources.UiStrings.ReblogLinkXPath).GetAttributeValue(Resources.UiStrings.HrefAttribute, Resources.UiStrings.ata)
+                            ' InStr is one-based and returns 0 when ReblogPathMarker is absent. Mid then starts
+                            ' 8 characters after the match position: with ReblogPathMarker at 5 the key starts
                             ' at 13, and with no match it starts at 8.
-                            sNewFeed = Mid(sNewFeed, InStr(sNewFeed, Resources.UiStrings.ccz, CompareMethod.Binary) + 8)
-                            ' Every brn is replaced with bth, so the key uses the same separator
-                            ' as the bvc keys.
-                            sNewFeed = Replace(sNewFeed, Resources.UiStrings.brn, Resources.UiStrings.bth)
+                            sNewFeed = Mid(sNewFeed, InStr(sNewFeed, Resources.UiStrings.ReblogPathMarker, CompareMethod.Binary) + 8)
+                            ' Every Slash is replaced with Pipe, so the key uses the same separator
+                            ' as the PostsGatherMode keys.
+                            sNewFeed = Replace(sNewFeed, Resources.UiStrings.Slash, Resources.UiStrings.Pipe)
 
                             If stopAtLast = True And sNewFeed = sLastPostID Then
 
-                                Trace.TraceInformation(Resources.UiStrings.cch)
+                                Trace.TraceInformation(Resources.UiStrings.LastSeenPostTrace)
                                 Exit For
 
                             Else
                                 If AppSettingsModule.Settings.LastBlogPostID = sLastPostID Then AppSettingsModule.Settings.LastBlogPostID = sNewFeed
                             End If
 
-                            If (items.Contains(sNewFeed) = False) And sNewFeed.Contains(Resources.UiStrings.bbp) = False Then
+                            If (items.Contains(sNewFeed) = False) And sNewFeed.Contains(Resources.UiStrings.SingleSpace) = False Then
                                 items.Add(sNewFeed)
                             End If
                             If items.Count >= (pageSize * pageCount) Then
@@ -616,36 +616,36 @@ Partial Public Class MainForm
                                 Exit For
                             End If
                         Next
-                    ElseIf doc.DocumentNode.SelectSingleNode(Resources.UiStrings.cda + baseUrl.TrimEnd(New Char() {"/"c}) + Resources.UiStrings.cdb) IsNot Nothing Then
-                        For Each node As HtmlAgilityPack.HtmlNode In doc.DocumentNode.SelectNodes(Resources.UiStrings.cda + baseUrl.TrimEnd(New Char() {"/"c}) + Resources.UiStrings.cdb) ':last() marks the last post address in feed
+                    ElseIf doc.DocumentNode.SelectSingleNode(Resources.UiStrings.PostLinkXPathPrefix + baseUrl.TrimEnd(New Char() {"/"c}) + Resources.UiStrings.PostLinkXPathSuffix) IsNot Nothing Then
+                        For Each node As HtmlAgilityPack.HtmlNode In doc.DocumentNode.SelectNodes(Resources.UiStrings.PostLinkXPathPrefix + baseUrl.TrimEnd(New Char() {"/"c}) + Resources.UiStrings.PostLinkXPathSuffix) ':last() marks the last post address in feed
                             ' AppState.aiv is checked on every node, so setting it stops this loop
                             ' early. It also suppresses the next-page step below.
                             If AppState.aiv Then Exit For
                             ' A node whose address contains the previous node's address is
                             ' skipped. The first node is never skipped because sNewFeedTerminator
                             ' still equals ata then.
-                            If sNewFeedTerminator <> Resources.UiStrings.ata And node.GetAttributeValue(Resources.UiStrings.bzq, Resources.UiStrings.ata).Contains(sNewFeedTerminator) Then Continue For
+                            If sNewFeedTerminator <> Resources.UiStrings.ata And node.GetAttributeValue(Resources.UiStrings.HrefAttribute, Resources.UiStrings.ata).Contains(sNewFeedTerminator) Then Continue For
 
-                            sNewFeedTerminator = node.GetAttributeValue(Resources.UiStrings.bzq, Resources.UiStrings.ata)
+                            sNewFeedTerminator = node.GetAttributeValue(Resources.UiStrings.HrefAttribute, Resources.UiStrings.ata)
 
-                            If sNewFeedTerminator.StartsWith(Resources.UiStrings.cdc) Then
-                                ' Addresses starting with cdc are narrowed through GetBetween with bab
-                                ' and axu, and any trailing apostrophes are removed.
-                                sNewFeedTerminator = AppState.GetBetween(sNewFeedTerminator, Resources.UiStrings.bab, Resources.UiStrings.axu, True).ToString.TrimEnd(New Char() {"'"c})
+                            If sNewFeedTerminator.StartsWith(Resources.UiStrings.JavaScriptUrlPrefix) Then
+                                ' Addresses starting with JavaScriptUrlPrefix are narrowed through GetBetween with HttpLinkPrefix
+                                ' and SingleQuote, and any trailing apostrophes are removed.
+                                sNewFeedTerminator = AppState.GetBetween(sNewFeedTerminator, Resources.UiStrings.HttpLinkPrefix, Resources.UiStrings.SingleQuote, True).ToString.TrimEnd(New Char() {"'"c})
                             End If
 
                             sNewFeed = ExtractCount(sNewFeedTerminator)
 
                             If stopAtLast = True And sNewFeed = sLastPostID Then
 
-                                Trace.TraceInformation(Resources.UiStrings.cch)
+                                Trace.TraceInformation(Resources.UiStrings.LastSeenPostTrace)
                                 Exit For
 
                             Else
                                 If AppSettingsModule.Settings.LastBlogPostID = sLastPostID Then AppSettingsModule.Settings.LastBlogPostID = sNewFeed
                             End If
 
-                            If (items.Contains(sNewFeed) = False) And sNewFeed.Contains(Resources.UiStrings.bbp) = False Then
+                            If (items.Contains(sNewFeed) = False) And sNewFeed.Contains(Resources.UiStrings.SingleSpace) = False Then
                                 items.Add(sNewFeed)
                             End If
                             If items.Count >= (pageSize * pageCount) Then
@@ -653,25 +653,25 @@ Partial Public Class MainForm
                                 Exit For
                             End If
                         Next
-                    ElseIf doc.DocumentNode.SelectSingleNode(Resources.UiStrings.cdd) IsNot Nothing Then
-                        For Each node As HtmlAgilityPack.HtmlNode In doc.DocumentNode.SelectNodes(Resources.UiStrings.cdd)
-                            If node.SelectSingleNode(Resources.UiStrings.ccy) Is Nothing Then Continue For
-                            sNewFeed = node.SelectSingleNode(Resources.UiStrings.ccy).GetAttributeValue(Resources.UiStrings.bzq, Resources.UiStrings.ata)
-                            ' Same extraction as the ccx layout: cut 8 characters past ccz, then
-                            ' replace brn with bth.
-                            sNewFeed = Mid(sNewFeed, InStr(sNewFeed, Resources.UiStrings.ccz, CompareMethod.Binary) + 8)
-                            sNewFeed = Replace(sNewFeed, Resources.UiStrings.brn, Resources.UiStrings.bth)
+                    ElseIf doc.DocumentNode.SelectSingleNode(Resources.UiStrings.PostListItemXPath) IsNot Nothing Then
+                        For Each node As HtmlAgilityPack.HtmlNode In doc.DocumentNode.SelectNodes(Resources.UiStrings.PostListItemXPath)
+                            If node.SelectSingleNode(Resources.UiStrings.ReblogLinkXPath) Is Nothing Then Continue For
+                            sNewFeed = node.SelectSingleNode(Resources.UiStrings.ReblogLinkXPath).GetAttributeValue(Resources.UiStrings.HrefAttribute, Resources.UiStrings.ata)
+                            ' Same extraction as the PostReblogsXPath layout: cut 8 characters past ReblogPathMarker, then
+                            ' replace Slash with Pipe.
+                            sNewFeed = Mid(sNewFeed, InStr(sNewFeed, Resources.UiStrings.ReblogPathMarker, CompareMethod.Binary) + 8)
+                            sNewFeed = Replace(sNewFeed, Resources.UiStrings.Slash, Resources.UiStrings.Pipe)
 
                             If stopAtLast = True And sNewFeed = sLastPostID Then
 
-                                Trace.TraceInformation(Resources.UiStrings.cch)
+                                Trace.TraceInformation(Resources.UiStrings.LastSeenPostTrace)
                                 Exit For
 
                             Else
                                 If AppSettingsModule.Settings.LastBlogPostID = sLastPostID Then AppSettingsModule.Settings.LastBlogPostID = sNewFeed
                             End If
 
-                            If (items.Contains(sNewFeed) = False) And sNewFeed.Contains(Resources.UiStrings.bbp) = False Then
+                            If (items.Contains(sNewFeed) = False) And sNewFeed.Contains(Resources.UiStrings.SingleSpace) = False Then
                                 items.Add(sNewFeed)
                             End If
                             If items.Count >= (pageSize * pageCount) Then
@@ -682,44 +682,44 @@ Partial Public Class MainForm
                     End If
 
                 End If
-                Trace.TraceInformation(Resources.UiStrings.cca)
+                Trace.TraceInformation(Resources.UiStrings.UsersCollectedTrace)
             End If
             ' The next-page value is derived only when no limit was reached and aiv is not set.
-            ' For buj sources nothing is assigned, so _captchaText keeps whatever it held before
+            ' For LikedBySource sources nothing is assigned, so _captchaText keeps whatever it held before
             ' this call.
             If Not IsMatching And Not AppState.aiv Then
 
-                Trace.TraceInformation(Resources.UiStrings.cde)
+                Trace.TraceInformation(Resources.UiStrings.LookingForNextPageTrace)
 
-                If source = Resources.UiStrings.buu Then
-                    ' For buu and bvh the next-page value is bfm followed by the bzq attribute of
-                    ' the cdf node. If cdf is absent, _captchaText is left unchanged.
-                    If doc.DocumentNode.SelectSingleNode(Resources.UiStrings.cdf) IsNot Nothing Then
-                        _captchaText = Resources.UiStrings.bfm & doc.DocumentNode.SelectSingleNode(Resources.UiStrings.cdf).GetAttributeValue(Resources.UiStrings.bzq, Resources.UiStrings.ata)
+                If source = Resources.UiStrings.TagsSource Then
+                    ' For TagsSource and DashboardSource the next-page value is SiteBaseUrl followed by the HrefAttribute attribute of
+                    ' the NextPageLinkXPath node. If NextPageLinkXPath is absent, _captchaText is left unchanged.
+                    If doc.DocumentNode.SelectSingleNode(Resources.UiStrings.NextPageLinkXPath) IsNot Nothing Then
+                        _captchaText = Resources.UiStrings.SiteBaseUrl & doc.DocumentNode.SelectSingleNode(Resources.UiStrings.NextPageLinkXPath).GetAttributeValue(Resources.UiStrings.HrefAttribute, Resources.UiStrings.ata)
                     End If
-                ElseIf source = Resources.UiStrings.bvh Then
-                    If doc.DocumentNode.SelectSingleNode(Resources.UiStrings.cdf) IsNot Nothing Then
-                        _captchaText = Resources.UiStrings.bfm & doc.DocumentNode.SelectSingleNode(Resources.UiStrings.cdf).GetAttributeValue(Resources.UiStrings.bzq, Resources.UiStrings.ata)
+                ElseIf source = Resources.UiStrings.DashboardSource Then
+                    If doc.DocumentNode.SelectSingleNode(Resources.UiStrings.NextPageLinkXPath) IsNot Nothing Then
+                        _captchaText = Resources.UiStrings.SiteBaseUrl & doc.DocumentNode.SelectSingleNode(Resources.UiStrings.NextPageLinkXPath).GetAttributeValue(Resources.UiStrings.HrefAttribute, Resources.UiStrings.ata)
                     End If
-                ElseIf source = Resources.UiStrings.bvm Or source = Resources.UiStrings.bvl Then
+                ElseIf source = Resources.UiStrings.FollowingListSource Or source = Resources.UiStrings.FollowersListSource Then
 
-                    ' For bvm and bvl the next-page value is always the fixed cdg string.
-                    _captchaText = Resources.UiStrings.cdg
+                    ' For FollowingListSource and FollowersListSource the next-page value is always the fixed NoNextPage string.
+                    _captchaText = Resources.UiStrings.NoNextPage
 
-                ElseIf source.StartsWith(Resources.UiStrings.buj) Then
+                ElseIf source.StartsWith(Resources.UiStrings.LikedBySource) Then
 
-                ElseIf source = Resources.UiStrings.buk Then
-                    ' This reads _lastStatus again, so any fragments the buk loop removed earlier
+                ElseIf source = Resources.UiStrings.SearchSource Then
+                    ' This reads _lastStatus again, so any fragments the SearchSource loop removed earlier
                     ' in this call are no longer in it.
-                    If _lastStatus.Contains(Resources.UiStrings.cdh) Then
+                    If _lastStatus.Contains(Resources.UiStrings.NextPageMarker) Then
                         ' get last video link from video page here
-                        _captchaText = CStr(AppState.GetBetween(_lastStatus, Resources.UiStrings.cdi, Resources.UiStrings.awb, True))
-                        ' The value is cut just before cbv. If cbv is absent, IndexOf gives -1 and
+                        _captchaText = CStr(AppState.GetBetween(_lastStatus, Resources.UiStrings.SearchPath, Resources.UiStrings.CommaText, True))
+                        ' The value is cut just before DoubleQuote. If DoubleQuote is absent, IndexOf gives -1 and
                         ' Mid throws into the outer Catch.
-                        _captchaText = Mid(_captchaText, 1, _captchaText.IndexOf(Resources.UiStrings.cbv))
-                        ' HtmlDecode turns HTML entities back into characters before the cdj
+                        _captchaText = Mid(_captchaText, 1, _captchaText.IndexOf(Resources.UiStrings.DoubleQuote))
+                        ' HtmlDecode turns HTML entities back into characters before the SearchBaseUrl
                         ' prefix is added.
-                        _captchaText = Resources.UiStrings.cdj + HttpUtility.HtmlDecode(_captchaText)
+                        _captchaText = Resources.UiStrings.SearchBaseUrl + HttpUtility.HtmlDecode(_captchaText)
                     End If
 
                 End If
@@ -734,7 +734,7 @@ Partial Public Class MainForm
         Catch ex As Exception
             ' Any failure is logged and swallowed. Entries added before it stay in items, and the
             ' function returns ata, so the caller gets no next page.
-            Trace.TraceInformation(Resources.UiStrings.cdk & ex.Message)
+            Trace.TraceInformation(Resources.UiStrings.ScrapeErrorTrace & ex.Message)
             _captchaText = Resources.UiStrings.ata
         End Try
         doc = Nothing
@@ -754,7 +754,7 @@ Partial Public Class MainForm
             Exit Sub
         End If
         If txtScrapeAmount.Text = "0" Or Len(txtScrapeAmount.Text) > 8 Or Not IsNumeric(txtScrapeAmount.Text) Then txtScrapeAmount.Text = 100
-        GatherItems(Resources.UiStrings.bvb, False, items, cboScrapeGatherFrom.SelectedItem.ToString(), If(radScrapeUsernames.Checked, Resources.UiStrings.cbe, Resources.UiStrings.bvc),
+        GatherItems(Resources.UiStrings.ScrapeType, False, items, cboScrapeGatherFrom.SelectedItem.ToString(), If(radScrapeUsernames.Checked, Resources.UiStrings.UsersGatherMode, Resources.UiStrings.PostsGatherMode),
                     If(txtScrapeTarget.Text.StartsWith("#"), "", txtScrapeTarget.Text.Trim()), CInt(txtScrapeAmount.Text), "")
         IO.File.WriteAllLines(txtScrapeSaveToFile.Text, items.Cast(Of String)())
         MsgBox(items.Count & " entries scraped")

@@ -574,8 +574,8 @@ FailedToGetID:
         Dim counts(1) As String
         Dim paths() As String = {UiStrings.FollowingXPath(), UiStrings.FollowersXPath()}
 
-        view.LoadUrl(UiStrings.bfm & UiStrings.bft()).WaitOne()
-        doc.LoadHtml(If(CStr(view.EvalScript(UiStrings.bnx, False)), ""))
+        view.LoadUrl(UiStrings.SiteBaseUrl & UiStrings.DashboardUrlPath()).WaitOne()
+        doc.LoadHtml(If(CStr(view.EvalScript(UiStrings.PageHtmlScript, False)), ""))
         For i As Integer = 0 To 1
             Dim node As HtmlNode = doc.DocumentNode.SelectSingleNode(paths(i))
             If node IsNot Nothing Then counts(i) = System.Text.RegularExpressions.Regex.Replace(node.InnerText, "[^0-9]", "")
@@ -616,14 +616,14 @@ FailedToGetID:
         NProgressBar1.Properties.Maximum = likeTarget
         NProgressBar1.Properties.Text = "Getting posts to like"
 
-        GatherItems(UiStrings.buy, False, posts, cboLikeGatherFrom.SelectedItem.ToString(), UiStrings.GatherMode, txtLikeTarget.Text.Trim(), likeTarget, "")
+        GatherItems(UiStrings.LikeType, False, posts, cboLikeGatherFrom.SelectedItem.ToString(), UiStrings.GatherMode, txtLikeTarget.Text.Trim(), likeTarget, "")
 
         For Each post As String In posts
             If AppState.StopRequested Then Exit For
             NProgressBar1.Properties.Text = "Liking post " & (liked + 1) & "/" & likeTarget
             Trace.TraceInformation(NProgressBar1.Properties.Text & ": " & post)
 
-            _mainBrowser.LoadUrl(If(post.StartsWith(UiStrings.bab), post.Split("|"c)(0), UiStrings.brs & txtLikeTarget.Text.Trim() & ".tumblr.com/post/" & post.Split("|"c)(1))).WaitOne()
+            _mainBrowser.LoadUrl(If(post.StartsWith(UiStrings.HttpLinkPrefix), post.Split("|"c)(0), UiStrings.HttpsPrefix & txtLikeTarget.Text.Trim() & ".tumblr.com/post/" & post.Split("|"c)(1))).WaitOne()
             Try
                 _mainBrowser.EvalScript("document.getElementById('like_button').click()", False)
                 WaitWhileLoading()
@@ -633,7 +633,7 @@ FailedToGetID:
             End Try
 
             Using command As System.Data.SQLite.SQLiteCommand = DatabaseHelper.Connection.CreateCommand()
-                command.CommandText = "INSERT INTO " & UiStrings.byg() & " (" & UiStrings.bxy() & ") VALUES (@username)"
+                command.CommandText = "INSERT INTO " & UiStrings.LikesTable() & " (" & UiStrings.UsernameColumn() & ") VALUES (@username)"
                 command.Parameters.AddWithValue("@username", LCase(post))
                 command.ExecuteNonQuery()
             End Using

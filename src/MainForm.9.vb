@@ -127,7 +127,7 @@ Partial Public Class MainForm
         If AppState.StopRequested Then GoTo Cancel_Unfollow
 
         'Get currently following from storage
-        arrUnfollowList = DatabaseHelper.SelectList(UiStrings.bmb(), UiStrings.bxt(), STOR_FOLLOWED & AppState.YES & UiStrings.axu())
+        arrUnfollowList = DatabaseHelper.SelectList(UiStrings.FollowsTable(), UiStrings.FollowsUsernameColumn(), STOR_FOLLOWED & AppState.YES & UiStrings.SingleQuote())
 
         Trace.TraceInformation("arrUnfollowList count = " & arrNonFollowersList.Count)
 
@@ -136,7 +136,7 @@ Partial Public Class MainForm
             arrNonFollowersList.Clear()
             ' Collects names from the LINK_NONFOLLOWERS_LIST page into arrNonFollowersList,
             ' passing 99999 as the item limit.
-            GatherItems(UiStrings.bur(), False, arrNonFollowersList, UiStrings.FollowersSource(), UiStrings.cbe(), AppState.CurrentBlog, 99999, UiStrings.ata())
+            GatherItems(UiStrings.UnfollowType(), False, arrNonFollowersList, UiStrings.FollowersSource(), UiStrings.UsersGatherMode(), AppState.CurrentBlog, 99999, UiStrings.ata())
 
             If AppState.StopRequested Then Exit Sub
 
@@ -163,7 +163,7 @@ Partial Public Class MainForm
         Trace.TraceInformation("arrUnfollowList count = " & arrUnfollowList.Count)
         ' The list and the requested count go to FilterList together with UnfollowsGet. Only the
         ' stop flag is checked afterwards.
-        FilterList(arrUnfollowList, UiStrings.bur(), intUnFollowCount, UiStrings.ata())
+        FilterList(arrUnfollowList, UiStrings.UnfollowType(), intUnFollowCount, UiStrings.ata())
         Trace.TraceInformation("Done updating unfollow list")
 
         If AppState.StopRequested Then GoTo Cancel_Unfollow
@@ -214,7 +214,7 @@ unfollow_start:
                 Trace.TraceInformation(strCurrentUser & " - starting unfollow")
                 ' Loading a blank page first means the script below cannot read a result left over
                 ' from the previous user's page.
-                _secondaryBrowser.LoadUrl(UiStrings.bgj()).WaitOne()
+                _secondaryBrowser.LoadUrl(UiStrings.BlankPageUrl()).WaitOne()
                 _secondaryBrowser.LoadUrl(LINK_HTTP + strCurrentUser + strFollowingPageStart + strCurrentUser + strFollowingPageEnd).WaitOne()
 
                 AppState.Delay(1)
@@ -262,7 +262,7 @@ unfollow_start:
                 ' The loop also ends on any answer not starting with eREADY, so strResults here
                 ' holds either that answer or a clean ready answer.
                 AppState.Delay(1)
-                _secondaryBrowser.LoadUrl(UiStrings.bgj())
+                _secondaryBrowser.LoadUrl(UiStrings.BlankPageUrl())
 
                 ' Only an answer exactly equal to sUNFOLLOW_ERROR leaves _commentPosted False. Any
                 ' other answer, including a clean ready one, is recorded as an error below and not
@@ -294,7 +294,7 @@ unfollow_start:
                     Settings.lngUnfollowsAllTime = CStr(CLng(Settings.lngUnfollowsAllTime) + 1)
                     Settings.Save()
                     'Add to storage for user
-                    DatabaseHelper.InsertDelimitedRecords(UiStrings.bmb(), COL_RESULT, COL_SUCCESS, UiStrings.ExistingNameFilterStart() & Replace(strCurrentUser, "'", "''") & SQL_AND_SITE & AppState.YES & UiStrings.SqlQuote(), Nothing, Nothing)
+                    DatabaseHelper.InsertDelimitedRecords(UiStrings.FollowsTable(), COL_RESULT, COL_SUCCESS, UiStrings.ExistingNameFilterStart() & Replace(strCurrentUser, "'", "''") & SQL_AND_SITE & AppState.YES & UiStrings.SqlQuote(), Nothing, Nothing)
 
                     ' No pause follows the last unfollow, since the loop ends immediately
                     ' afterwards.
@@ -322,7 +322,7 @@ unfollow_start:
                 ElseIf Not AppState.StopRequested And _commentPosted Then
                     ' A user not counted is still marked COL_ERROR in storage, so the stored
                     ' result reflects this attempt.
-                    DatabaseHelper.InsertDelimitedRecords(UiStrings.bmb(), COL_RESULT, COL_ERROR, UiStrings.ExistingNameFilterStart() & Replace(strCurrentUser, "'", "''") & SQL_AND_SITE & AppState.YES & UiStrings.SqlQuote(), Nothing, Nothing)
+                    DatabaseHelper.InsertDelimitedRecords(UiStrings.FollowsTable(), COL_RESULT, COL_ERROR, UiStrings.ExistingNameFilterStart() & Replace(strCurrentUser, "'", "''") & SQL_AND_SITE & AppState.YES & UiStrings.SqlQuote(), Nothing, Nothing)
                 End If
 
                 ' Ends the session once the target number of successes is reached, even if
@@ -618,7 +618,7 @@ Cancel_Unfollow:
     ''' </summary>
     Private Sub OnWebWorkerDoWork(ByVal sender As Object, ByVal e As System.ComponentModel.DoWorkEventArgs) Handles bwGeneral.DoWork
 
-        If (e.Argument(0) = UiStrings.bfq()) Then
+        If (e.Argument(0) = UiStrings.HttpRequestWorkerArgument()) Then
             Dim request As HttpWebRequest = CType(e.Argument(1), HttpWebRequest)
             Dim response As HttpWebResponse
 

@@ -77,7 +77,7 @@ Partial Class SettingsForm
         Me.chkEnableProxy.AutoSize = True
         Me.chkEnableProxy.Font = New System.Drawing.Font(Global.Resources.UiStrings.auc(), 9.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.chkEnableProxy.Location = New System.Drawing.Point(32, 61)
-        Me.chkEnableProxy.Name = Global.Resources.UiStrings.aqj()
+        Me.chkEnableProxy.Name = Global.Resources.UiStrings.SettingsEnableProxyCheckName()
         Me.chkEnableProxy.Palette.BaseScheme = CType(29, Nevron.UI.WinForm.Controls.ColorScheme)
         Me.chkEnableProxy.Palette.Border = System.Drawing.Color.FromArgb(CType(CType(65, Byte), Integer), CType(CType(131, Byte), Integer), CType(CType(111, Byte), Integer))
         Me.chkEnableProxy.Palette.Caption = System.Drawing.Color.FromArgb(CType(CType(63, Byte), Integer), CType(CType(92, Byte), Integer), CType(CType(122, Byte), Integer))
@@ -100,7 +100,7 @@ Partial Class SettingsForm
         Me.chkEnableProxy.Palette.Window = System.Drawing.Color.FromArgb(CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer))
         Me.chkEnableProxy.Size = New System.Drawing.Size(106, 20)
         Me.chkEnableProxy.TabIndex = 0
-        Me.chkEnableProxy.Text = Global.Resources.UiStrings.dmk()
+        Me.chkEnableProxy.Text = Global.Resources.UiStrings.SettingsEnableProxyCheckText()
         Me.chkEnableProxy.TransparentBackground = True
         Me.chkEnableProxy.UseVisualStyleBackColor = False
         '
@@ -109,7 +109,7 @@ Partial Class SettingsForm
         Me.btnOK.Anchor = System.Windows.Forms.AnchorStyles.Bottom
         Me.btnOK.ButtonProperties.ShowFocusRect = False
         Me.btnOK.Location = New System.Drawing.Point(133, 426)
-        Me.btnOK.Name = Global.Resources.UiStrings.axi()
+        Me.btnOK.Name = Global.Resources.UiStrings.DialogOkButtonName()
         Me.btnOK.Palette.BaseScheme = CType(29, Nevron.UI.WinForm.Controls.ColorScheme)
         Me.btnOK.Palette.Border = System.Drawing.Color.FromArgb(CType(CType(65, Byte), Integer), CType(CType(131, Byte), Integer), CType(CType(111, Byte), Integer))
         Me.btnOK.Palette.Caption = System.Drawing.Color.FromArgb(CType(CType(63, Byte), Integer), CType(CType(92, Byte), Integer), CType(CType(122, Byte), Integer))
@@ -132,7 +132,7 @@ Partial Class SettingsForm
         Me.btnOK.Palette.Window = System.Drawing.Color.FromArgb(CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer))
         Me.btnOK.Size = New System.Drawing.Size(77, 26)
         Me.btnOK.TabIndex = 1
-        Me.btnOK.Text = Global.Resources.UiStrings.axj()
+        Me.btnOK.Text = Global.Resources.UiStrings.SettingsOkButtonText()
         Me.btnOK.UseVisualStyleBackColor = False
         '
         'NGrouper1
@@ -152,11 +152,11 @@ Partial Class SettingsForm
         Me.NGrouper1.HeaderFillInfo.Gradient1 = System.Drawing.Color.FromArgb(CType(CType(55, Byte), Integer), CType(CType(80, Byte), Integer), CType(CType(106, Byte), Integer))
         Me.NGrouper1.HeaderFillInfo.Gradient2 = System.Drawing.Color.FromArgb(CType(CType(55, Byte), Integer), CType(CType(80, Byte), Integer), CType(CType(106, Byte), Integer))
         Me.NGrouper1.HeaderItem.MinimumSize = New Nevron.GraphicsCore.NSize(0, 60)
-        Me.NGrouper1.HeaderItem.Style.FontInfo = New Nevron.UI.NThemeFontInfo(Global.Resources.UiStrings.axk(), 17.0!, CType(0, Nevron.GraphicsCore.FontStyleEx))
-        Me.NGrouper1.HeaderItem.Text = Global.Resources.UiStrings.cwo()
+        Me.NGrouper1.HeaderItem.Style.FontInfo = New Nevron.UI.NThemeFontInfo(Global.Resources.UiStrings.GrouperHeaderFontName(), 17.0!, CType(0, Nevron.GraphicsCore.FontStyleEx))
+        Me.NGrouper1.HeaderItem.Text = Global.Resources.UiStrings.SettingsTitle()
         Me.NGrouper1.HeaderItem.TreatAsOneEntity = False
         Me.NGrouper1.Location = New System.Drawing.Point(0, 0)
-        Me.NGrouper1.Name = Global.Resources.UiStrings.axm()
+        Me.NGrouper1.Name = Global.Resources.UiStrings.Grouper1Name()
         Me.NGrouper1.Palette.BaseScheme = CType(29, Nevron.UI.WinForm.Controls.ColorScheme)
         Me.NGrouper1.Palette.Border = System.Drawing.Color.FromArgb(CType(CType(65, Byte), Integer), CType(CType(131, Byte), Integer), CType(CType(111, Byte), Integer))
         Me.NGrouper1.Palette.Caption = System.Drawing.Color.FromArgb(CType(CType(63, Byte), Integer), CType(CType(92, Byte), Integer), CType(CType(122, Byte), Integer))
@@ -180,7 +180,7 @@ Partial Class SettingsForm
         DirectCast(Me.NGrouper1.ShadowInfo, Nevron.UI.WinForm.Controls.NRenderInfo).Draw = False
         Me.NGrouper1.Size = New System.Drawing.Size(425, 459)
         Me.NGrouper1.TabIndex = 89
-        Me.NGrouper1.Text = Global.Resources.UiStrings.axm()
+        Me.NGrouper1.Text = Global.Resources.UiStrings.Grouper1Name()
         '
         'NTabControl1
         '
@@ -190,7 +190,7 @@ Partial Class SettingsForm
         Me.NTabControl1.Dock = System.Windows.Forms.DockStyle.Fill
         Me.NTabControl1.Font = New System.Drawing.Font(Global.Resources.UiStrings.auc(), 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.NTabControl1.Location = New System.Drawing.Point(1, 61)
-        Me.NTabControl1.Name = Global.Resources.UiStrings.dml()
+        Me.NTabControl1.Name = Global.Resources.UiStrings.SettingsTabControlName()
         Me.NTabControl1.Padding = New System.Windows.Forms.Padding(4, 29, 4, 4)
         Me.NTabControl1.Palette.BaseScheme = CType(29, Nevron.UI.WinForm.Controls.ColorScheme)
         Me.NTabControl1.Palette.Border = System.Drawing.Color.FromArgb(CType(CType(65, Byte), Integer), CType(CType(131, Byte), Integer), CType(CType(111, Byte), Integer))
@@ -229,10 +229,10 @@ Partial Class SettingsForm
         Me.tabGeneral.Controls.Add(Me.chkSkipFollowedBefore)
         Me.tabGeneral.Controls.Add(Me.chkDisablePreview)
         Me.tabGeneral.Location = New System.Drawing.Point(4, 29)
-        Me.tabGeneral.Name = Global.Resources.UiStrings.dmm()
+        Me.tabGeneral.Name = Global.Resources.UiStrings.SettingsGeneralTabPageName()
         Me.tabGeneral.Size = New System.Drawing.Size(415, 324)
         Me.tabGeneral.TabIndex = 3
-        Me.tabGeneral.Text = Global.Resources.UiStrings.cnd()
+        Me.tabGeneral.Text = Global.Resources.UiStrings.GeneralTabName()
         '
         'chkPlaySound
         '
@@ -241,7 +241,7 @@ Partial Class SettingsForm
         Me.chkPlaySound.AutoSize = True
         Me.chkPlaySound.Font = New System.Drawing.Font(Global.Resources.UiStrings.auc(), 9.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.chkPlaySound.Location = New System.Drawing.Point(33, 210)
-        Me.chkPlaySound.Name = Global.Resources.UiStrings.asg()
+        Me.chkPlaySound.Name = Global.Resources.UiStrings.SettingsPlaySoundCheckName()
         Me.chkPlaySound.Palette.BaseScheme = CType(29, Nevron.UI.WinForm.Controls.ColorScheme)
         Me.chkPlaySound.Palette.Border = System.Drawing.Color.FromArgb(CType(CType(65, Byte), Integer), CType(CType(131, Byte), Integer), CType(CType(111, Byte), Integer))
         Me.chkPlaySound.Palette.Caption = System.Drawing.Color.FromArgb(CType(CType(63, Byte), Integer), CType(CType(92, Byte), Integer), CType(CType(122, Byte), Integer))
@@ -264,7 +264,7 @@ Partial Class SettingsForm
         Me.chkPlaySound.Palette.Window = System.Drawing.Color.FromArgb(CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer))
         Me.chkPlaySound.Size = New System.Drawing.Size(243, 20)
         Me.chkPlaySound.TabIndex = 5
-        Me.chkPlaySound.Text = Global.Resources.UiStrings.dmn()
+        Me.chkPlaySound.Text = Global.Resources.UiStrings.SettingsPlaySoundCheckText()
         Me.chkPlaySound.TransparentBackground = True
         Me.chkPlaySound.UseVisualStyleBackColor = False
         '
@@ -275,7 +275,7 @@ Partial Class SettingsForm
         Me.chkWindowsStartup.AutoSize = True
         Me.chkWindowsStartup.Font = New System.Drawing.Font(Global.Resources.UiStrings.auc(), 9.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.chkWindowsStartup.Location = New System.Drawing.Point(33, 173)
-        Me.chkWindowsStartup.Name = Global.Resources.UiStrings.asf()
+        Me.chkWindowsStartup.Name = Global.Resources.UiStrings.SettingsWindowsStartupCheckName()
         Me.chkWindowsStartup.Palette.BaseScheme = CType(29, Nevron.UI.WinForm.Controls.ColorScheme)
         Me.chkWindowsStartup.Palette.Border = System.Drawing.Color.FromArgb(CType(CType(65, Byte), Integer), CType(CType(131, Byte), Integer), CType(CType(111, Byte), Integer))
         Me.chkWindowsStartup.Palette.Caption = System.Drawing.Color.FromArgb(CType(CType(63, Byte), Integer), CType(CType(92, Byte), Integer), CType(CType(122, Byte), Integer))
@@ -298,7 +298,7 @@ Partial Class SettingsForm
         Me.chkWindowsStartup.Palette.Window = System.Drawing.Color.FromArgb(CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer))
         Me.chkWindowsStartup.Size = New System.Drawing.Size(268, 20)
         Me.chkWindowsStartup.TabIndex = 4
-        Me.chkWindowsStartup.Text = Global.Resources.UiStrings.dmo()
+        Me.chkWindowsStartup.Text = Global.Resources.UiStrings.SettingsWindowsStartupCheckText()
         Me.chkWindowsStartup.TransparentBackground = True
         Me.chkWindowsStartup.UseVisualStyleBackColor = False
         '
@@ -309,7 +309,7 @@ Partial Class SettingsForm
         Me.chkSkipCommentedBefore.AutoSize = True
         Me.chkSkipCommentedBefore.Font = New System.Drawing.Font(Global.Resources.UiStrings.auc(), 9.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.chkSkipCommentedBefore.Location = New System.Drawing.Point(33, 136)
-        Me.chkSkipCommentedBefore.Name = Global.Resources.UiStrings.dmp()
+        Me.chkSkipCommentedBefore.Name = Global.Resources.UiStrings.SettingsSkipCommentedCheckName()
         Me.chkSkipCommentedBefore.Palette.BaseScheme = CType(29, Nevron.UI.WinForm.Controls.ColorScheme)
         Me.chkSkipCommentedBefore.Palette.Border = System.Drawing.Color.FromArgb(CType(CType(65, Byte), Integer), CType(CType(131, Byte), Integer), CType(CType(111, Byte), Integer))
         Me.chkSkipCommentedBefore.Palette.Caption = System.Drawing.Color.FromArgb(CType(CType(63, Byte), Integer), CType(CType(92, Byte), Integer), CType(CType(122, Byte), Integer))
@@ -332,7 +332,7 @@ Partial Class SettingsForm
         Me.chkSkipCommentedBefore.Palette.Window = System.Drawing.Color.FromArgb(CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer))
         Me.chkSkipCommentedBefore.Size = New System.Drawing.Size(281, 20)
         Me.chkSkipCommentedBefore.TabIndex = 3
-        Me.chkSkipCommentedBefore.Text = Global.Resources.UiStrings.dmq()
+        Me.chkSkipCommentedBefore.Text = Global.Resources.UiStrings.SettingsSkipCommentedCheckText()
         Me.chkSkipCommentedBefore.TransparentBackground = True
         Me.chkSkipCommentedBefore.UseVisualStyleBackColor = False
         '
@@ -343,7 +343,7 @@ Partial Class SettingsForm
         Me.chkSkipLikedBefore.AutoSize = True
         Me.chkSkipLikedBefore.Font = New System.Drawing.Font(Global.Resources.UiStrings.auc(), 9.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.chkSkipLikedBefore.Location = New System.Drawing.Point(33, 99)
-        Me.chkSkipLikedBefore.Name = Global.Resources.UiStrings.arc()
+        Me.chkSkipLikedBefore.Name = Global.Resources.UiStrings.SettingsSkipLikedCheckName()
         Me.chkSkipLikedBefore.Palette.BaseScheme = CType(29, Nevron.UI.WinForm.Controls.ColorScheme)
         Me.chkSkipLikedBefore.Palette.Border = System.Drawing.Color.FromArgb(CType(CType(65, Byte), Integer), CType(CType(131, Byte), Integer), CType(CType(111, Byte), Integer))
         Me.chkSkipLikedBefore.Palette.Caption = System.Drawing.Color.FromArgb(CType(CType(63, Byte), Integer), CType(CType(92, Byte), Integer), CType(CType(122, Byte), Integer))
@@ -366,7 +366,7 @@ Partial Class SettingsForm
         Me.chkSkipLikedBefore.Palette.Window = System.Drawing.Color.FromArgb(CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer))
         Me.chkSkipLikedBefore.Size = New System.Drawing.Size(240, 20)
         Me.chkSkipLikedBefore.TabIndex = 2
-        Me.chkSkipLikedBefore.Text = Global.Resources.UiStrings.dmr()
+        Me.chkSkipLikedBefore.Text = Global.Resources.UiStrings.SettingsSkipLikedCheckText()
         Me.chkSkipLikedBefore.TransparentBackground = True
         Me.chkSkipLikedBefore.UseVisualStyleBackColor = False
         '
@@ -377,7 +377,7 @@ Partial Class SettingsForm
         Me.chkSkipFollowedBefore.AutoSize = True
         Me.chkSkipFollowedBefore.Font = New System.Drawing.Font(Global.Resources.UiStrings.auc(), 9.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.chkSkipFollowedBefore.Location = New System.Drawing.Point(33, 62)
-        Me.chkSkipFollowedBefore.Name = Global.Resources.UiStrings.aqn()
+        Me.chkSkipFollowedBefore.Name = Global.Resources.UiStrings.SettingsSkipFollowedCheckName()
         Me.chkSkipFollowedBefore.Palette.BaseScheme = CType(29, Nevron.UI.WinForm.Controls.ColorScheme)
         Me.chkSkipFollowedBefore.Palette.Border = System.Drawing.Color.FromArgb(CType(CType(65, Byte), Integer), CType(CType(131, Byte), Integer), CType(CType(111, Byte), Integer))
         Me.chkSkipFollowedBefore.Palette.Caption = System.Drawing.Color.FromArgb(CType(CType(63, Byte), Integer), CType(CType(92, Byte), Integer), CType(CType(122, Byte), Integer))
@@ -400,7 +400,7 @@ Partial Class SettingsForm
         Me.chkSkipFollowedBefore.Palette.Window = System.Drawing.Color.FromArgb(CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer))
         Me.chkSkipFollowedBefore.Size = New System.Drawing.Size(225, 20)
         Me.chkSkipFollowedBefore.TabIndex = 1
-        Me.chkSkipFollowedBefore.Text = Global.Resources.UiStrings.dms()
+        Me.chkSkipFollowedBefore.Text = Global.Resources.UiStrings.SettingsSkipFollowedCheckText()
         Me.chkSkipFollowedBefore.TransparentBackground = True
         Me.chkSkipFollowedBefore.UseVisualStyleBackColor = False
         '
@@ -411,7 +411,7 @@ Partial Class SettingsForm
         Me.chkDisablePreview.AutoSize = True
         Me.chkDisablePreview.Font = New System.Drawing.Font(Global.Resources.UiStrings.auc(), 9.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.chkDisablePreview.Location = New System.Drawing.Point(279, 56)
-        Me.chkDisablePreview.Name = Global.Resources.UiStrings.aqp()
+        Me.chkDisablePreview.Name = Global.Resources.UiStrings.SettingsDisablePreviewCheckName()
         Me.chkDisablePreview.Palette.BaseScheme = CType(29, Nevron.UI.WinForm.Controls.ColorScheme)
         Me.chkDisablePreview.Palette.Border = System.Drawing.Color.FromArgb(CType(CType(65, Byte), Integer), CType(CType(131, Byte), Integer), CType(CType(111, Byte), Integer))
         Me.chkDisablePreview.Palette.Caption = System.Drawing.Color.FromArgb(CType(CType(63, Byte), Integer), CType(CType(92, Byte), Integer), CType(CType(122, Byte), Integer))
@@ -434,7 +434,7 @@ Partial Class SettingsForm
         Me.chkDisablePreview.Palette.Window = System.Drawing.Color.FromArgb(CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer))
         Me.chkDisablePreview.Size = New System.Drawing.Size(307, 20)
         Me.chkDisablePreview.TabIndex = 0
-        Me.chkDisablePreview.Text = Global.Resources.UiStrings.dmt()
+        Me.chkDisablePreview.Text = Global.Resources.UiStrings.SettingsDisablePreviewCheckText()
         Me.chkDisablePreview.TransparentBackground = True
         Me.chkDisablePreview.UseVisualStyleBackColor = False
         Me.chkDisablePreview.Visible = False
@@ -454,10 +454,10 @@ Partial Class SettingsForm
         Me.tabTimeDelay.Controls.Add(Me.txtInterval)
         Me.tabTimeDelay.Controls.Add(Me.Label6)
         Me.tabTimeDelay.Location = New System.Drawing.Point(4, 29)
-        Me.tabTimeDelay.Name = Global.Resources.UiStrings.dmu()
+        Me.tabTimeDelay.Name = Global.Resources.UiStrings.SettingsTimeDelayTabPageName()
         Me.tabTimeDelay.Size = New System.Drawing.Size(415, 324)
         Me.tabTimeDelay.TabIndex = 2
-        Me.tabTimeDelay.Text = Global.Resources.UiStrings.cnf()
+        Me.tabTimeDelay.Text = Global.Resources.UiStrings.IntervalsTabName()
         '
         'chkTakeBreaks
         '
@@ -466,7 +466,7 @@ Partial Class SettingsForm
         Me.chkTakeBreaks.AutoSize = True
         Me.chkTakeBreaks.Font = New System.Drawing.Font(Global.Resources.UiStrings.auc(), 9.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.chkTakeBreaks.Location = New System.Drawing.Point(22, 181)
-        Me.chkTakeBreaks.Name = Global.Resources.UiStrings.asj()
+        Me.chkTakeBreaks.Name = Global.Resources.UiStrings.SettingsTakeBreaksCheckName()
         Me.chkTakeBreaks.Palette.BaseScheme = CType(29, Nevron.UI.WinForm.Controls.ColorScheme)
         Me.chkTakeBreaks.Palette.Border = System.Drawing.Color.FromArgb(CType(CType(65, Byte), Integer), CType(CType(131, Byte), Integer), CType(CType(111, Byte), Integer))
         Me.chkTakeBreaks.Palette.Caption = System.Drawing.Color.FromArgb(CType(CType(63, Byte), Integer), CType(CType(92, Byte), Integer), CType(CType(122, Byte), Integer))
@@ -489,7 +489,7 @@ Partial Class SettingsForm
         Me.chkTakeBreaks.Palette.Window = System.Drawing.Color.FromArgb(CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer))
         Me.chkTakeBreaks.Size = New System.Drawing.Size(173, 20)
         Me.chkTakeBreaks.TabIndex = 25
-        Me.chkTakeBreaks.Text = Global.Resources.UiStrings.dmv()
+        Me.chkTakeBreaks.Text = Global.Resources.UiStrings.SettingsTakeBreaksCheckText()
         Me.chkTakeBreaks.TransparentBackground = True
         Me.chkTakeBreaks.UseVisualStyleBackColor = False
         '
@@ -498,16 +498,16 @@ Partial Class SettingsForm
         Me.Label16.AutoSize = True
         Me.Label16.Font = New System.Drawing.Font(Global.Resources.UiStrings.auc(), 9.75!)
         Me.Label16.Location = New System.Drawing.Point(221, 218)
-        Me.Label16.Name = Global.Resources.UiStrings.czz()
+        Me.Label16.Name = Global.Resources.UiStrings.SettingsLabel16Name()
         Me.Label16.Size = New System.Drawing.Size(69, 16)
         Me.Label16.TabIndex = 24
-        Me.Label16.Text = Global.Resources.UiStrings.dmw()
+        Me.Label16.Text = Global.Resources.UiStrings.SettingsBreakActionsUnitText()
         '
         'txtBreakMinutes
         '
         Me.txtBreakMinutes.Font = New System.Drawing.Font(Global.Resources.UiStrings.auc(), 9.75!)
         Me.txtBreakMinutes.Location = New System.Drawing.Point(298, 217)
-        Me.txtBreakMinutes.Name = Global.Resources.UiStrings.asi()
+        Me.txtBreakMinutes.Name = Global.Resources.UiStrings.SettingsBreakMinutesBoxName()
         Me.txtBreakMinutes.Palette.BaseScheme = CType(29, Nevron.UI.WinForm.Controls.ColorScheme)
         Me.txtBreakMinutes.Palette.Border = System.Drawing.Color.FromArgb(CType(CType(65, Byte), Integer), CType(CType(131, Byte), Integer), CType(CType(111, Byte), Integer))
         Me.txtBreakMinutes.Palette.Caption = System.Drawing.Color.FromArgb(CType(CType(63, Byte), Integer), CType(CType(92, Byte), Integer), CType(CType(122, Byte), Integer))
@@ -530,23 +530,23 @@ Partial Class SettingsForm
         Me.txtBreakMinutes.Palette.Window = System.Drawing.Color.FromArgb(CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer))
         Me.txtBreakMinutes.Size = New System.Drawing.Size(35, 20)
         Me.txtBreakMinutes.TabIndex = 22
-        Me.txtBreakMinutes.Text = Global.Resources.UiStrings.dmx()
+        Me.txtBreakMinutes.Text = Global.Resources.UiStrings.DefaultBreakMinutes()
         '
         'Label17
         '
         Me.Label17.AutoSize = True
         Me.Label17.Font = New System.Drawing.Font(Global.Resources.UiStrings.auc(), 9.75!)
         Me.Label17.Location = New System.Drawing.Point(339, 218)
-        Me.Label17.Name = Global.Resources.UiStrings.daa()
+        Me.Label17.Name = Global.Resources.UiStrings.SettingsLabel17Name()
         Me.Label17.Size = New System.Drawing.Size(54, 16)
         Me.Label17.TabIndex = 23
-        Me.Label17.Text = Global.Resources.UiStrings.dmy()
+        Me.Label17.Text = Global.Resources.UiStrings.SettingsBreakMinutesUnitText()
         '
         'txtBreakActions
         '
         Me.txtBreakActions.Font = New System.Drawing.Font(Global.Resources.UiStrings.auc(), 9.75!)
         Me.txtBreakActions.Location = New System.Drawing.Point(180, 217)
-        Me.txtBreakActions.Name = Global.Resources.UiStrings.ash()
+        Me.txtBreakActions.Name = Global.Resources.UiStrings.SettingsBreakActionsBoxName()
         Me.txtBreakActions.Palette.BaseScheme = CType(29, Nevron.UI.WinForm.Controls.ColorScheme)
         Me.txtBreakActions.Palette.Border = System.Drawing.Color.FromArgb(CType(CType(65, Byte), Integer), CType(CType(131, Byte), Integer), CType(CType(111, Byte), Integer))
         Me.txtBreakActions.Palette.Caption = System.Drawing.Color.FromArgb(CType(CType(63, Byte), Integer), CType(CType(92, Byte), Integer), CType(CType(122, Byte), Integer))
@@ -569,17 +569,17 @@ Partial Class SettingsForm
         Me.txtBreakActions.Palette.Window = System.Drawing.Color.FromArgb(CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer))
         Me.txtBreakActions.Size = New System.Drawing.Size(35, 20)
         Me.txtBreakActions.TabIndex = 21
-        Me.txtBreakActions.Text = Global.Resources.UiStrings.cxc()
+        Me.txtBreakActions.Text = Global.Resources.UiStrings.DefaultBreakActions()
         '
         'Label15
         '
         Me.Label15.AutoSize = True
         Me.Label15.Font = New System.Drawing.Font(Global.Resources.UiStrings.auc(), 9.75!)
         Me.Label15.Location = New System.Drawing.Point(19, 218)
-        Me.Label15.Name = Global.Resources.UiStrings.czx()
+        Me.Label15.Name = Global.Resources.UiStrings.SettingsLabel15Name()
         Me.Label15.Size = New System.Drawing.Size(155, 16)
         Me.Label15.TabIndex = 20
-        Me.Label15.Text = Global.Resources.UiStrings.dmz()
+        Me.Label15.Text = Global.Resources.UiStrings.SettingsBreakAfterText()
         '
         'Label3
         '
@@ -589,13 +589,13 @@ Partial Class SettingsForm
         Me.Label3.Name = Global.Resources.UiStrings.azs()
         Me.Label3.Size = New System.Drawing.Size(19, 16)
         Me.Label3.TabIndex = 12
-        Me.Label3.Text = Global.Resources.UiStrings.dna()
+        Me.Label3.Text = Global.Resources.UiStrings.SettingsIntervalToText()
         '
         'txtInterval2
         '
         Me.txtInterval2.Font = New System.Drawing.Font(Global.Resources.UiStrings.auc(), 9.75!)
         Me.txtInterval2.Location = New System.Drawing.Point(297, 131)
-        Me.txtInterval2.Name = Global.Resources.UiStrings.aql()
+        Me.txtInterval2.Name = Global.Resources.UiStrings.SettingsInterval2BoxName()
         Me.txtInterval2.Palette.BaseScheme = CType(29, Nevron.UI.WinForm.Controls.ColorScheme)
         Me.txtInterval2.Palette.Border = System.Drawing.Color.FromArgb(CType(CType(65, Byte), Integer), CType(CType(131, Byte), Integer), CType(CType(111, Byte), Integer))
         Me.txtInterval2.Palette.Caption = System.Drawing.Color.FromArgb(CType(CType(63, Byte), Integer), CType(CType(92, Byte), Integer), CType(CType(122, Byte), Integer))
@@ -618,33 +618,33 @@ Partial Class SettingsForm
         Me.txtInterval2.Palette.Window = System.Drawing.Color.FromArgb(CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer))
         Me.txtInterval2.Size = New System.Drawing.Size(35, 20)
         Me.txtInterval2.TabIndex = 1
-        Me.txtInterval2.Text = Global.Resources.UiStrings.blk()
+        Me.txtInterval2.Text = Global.Resources.UiStrings.ZeroText()
         '
         'Label4
         '
         Me.Label4.AutoSize = True
         Me.Label4.Font = New System.Drawing.Font(Global.Resources.UiStrings.auc(), 8.25!, CType((System.Drawing.FontStyle.Bold Or System.Drawing.FontStyle.Underline), System.Drawing.FontStyle), System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.Label4.Location = New System.Drawing.Point(19, 87)
-        Me.Label4.Name = Global.Resources.UiStrings.azp()
+        Me.Label4.Name = Global.Resources.UiStrings.SettingsLabel4Name()
         Me.Label4.Size = New System.Drawing.Size(351, 13)
         Me.Label4.TabIndex = 10
-        Me.Label4.Text = Global.Resources.UiStrings.dnb()
+        Me.Label4.Text = Global.Resources.UiStrings.SettingsRandomWaitText()
         '
         'Label5
         '
         Me.Label5.AutoSize = True
         Me.Label5.Font = New System.Drawing.Font(Global.Resources.UiStrings.auc(), 9.75!)
         Me.Label5.Location = New System.Drawing.Point(337, 133)
-        Me.Label5.Name = Global.Resources.UiStrings.azm()
+        Me.Label5.Name = Global.Resources.UiStrings.SettingsLabel5Name()
         Me.Label5.Size = New System.Drawing.Size(60, 16)
         Me.Label5.TabIndex = 9
-        Me.Label5.Text = Global.Resources.UiStrings.dnc()
+        Me.Label5.Text = Global.Resources.UiStrings.SettingsIntervalUnitText()
         '
         'txtInterval
         '
         Me.txtInterval.Font = New System.Drawing.Font(Global.Resources.UiStrings.auc(), 9.75!)
         Me.txtInterval.Location = New System.Drawing.Point(235, 131)
-        Me.txtInterval.Name = Global.Resources.UiStrings.apn()
+        Me.txtInterval.Name = Global.Resources.UiStrings.SettingsIntervalBoxName()
         Me.txtInterval.Palette.BaseScheme = CType(29, Nevron.UI.WinForm.Controls.ColorScheme)
         Me.txtInterval.Palette.Border = System.Drawing.Color.FromArgb(CType(CType(65, Byte), Integer), CType(CType(131, Byte), Integer), CType(CType(111, Byte), Integer))
         Me.txtInterval.Palette.Caption = System.Drawing.Color.FromArgb(CType(CType(63, Byte), Integer), CType(CType(92, Byte), Integer), CType(CType(122, Byte), Integer))
@@ -667,17 +667,17 @@ Partial Class SettingsForm
         Me.txtInterval.Palette.Window = System.Drawing.Color.FromArgb(CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer))
         Me.txtInterval.Size = New System.Drawing.Size(35, 20)
         Me.txtInterval.TabIndex = 0
-        Me.txtInterval.Text = Global.Resources.UiStrings.blk()
+        Me.txtInterval.Text = Global.Resources.UiStrings.ZeroText()
         '
         'Label6
         '
         Me.Label6.AutoSize = True
         Me.Label6.Font = New System.Drawing.Font(Global.Resources.UiStrings.auc(), 9.75!)
         Me.Label6.Location = New System.Drawing.Point(19, 133)
-        Me.Label6.Name = Global.Resources.UiStrings.dam()
+        Me.Label6.Name = Global.Resources.UiStrings.SettingsLabel6Name()
         Me.Label6.Size = New System.Drawing.Size(210, 16)
         Me.Label6.TabIndex = 8
-        Me.Label6.Text = Global.Resources.UiStrings.dnd()
+        Me.Label6.Text = Global.Resources.UiStrings.SettingsIntervalFromText()
         '
         'tabProxies
         '
@@ -695,20 +695,20 @@ Partial Class SettingsForm
         Me.tabProxies.Controls.Add(Me.Label7)
         Me.tabProxies.Controls.Add(Me.chkEnableProxy)
         Me.tabProxies.Location = New System.Drawing.Point(4, 29)
-        Me.tabProxies.Name = Global.Resources.UiStrings.dne()
+        Me.tabProxies.Name = Global.Resources.UiStrings.SettingsProxiesTabPageName()
         Me.tabProxies.Size = New System.Drawing.Size(415, 324)
         Me.tabProxies.TabIndex = 1
-        Me.tabProxies.Text = Global.Resources.UiStrings.bek()
+        Me.tabProxies.Text = Global.Resources.UiStrings.ProxyKeyword()
         '
         'lblProxyInfo
         '
         Me.lblProxyInfo.Font = New System.Drawing.Font(Global.Resources.UiStrings.auc(), 9.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.lblProxyInfo.ForeColor = System.Drawing.Color.FromArgb(CType(CType(193, Byte), Integer), CType(CType(201, Byte), Integer), CType(CType(209, Byte), Integer))
         Me.lblProxyInfo.Location = New System.Drawing.Point(32, 229)
-        Me.lblProxyInfo.Name = Global.Resources.UiStrings.dnf()
+        Me.lblProxyInfo.Name = Global.Resources.UiStrings.SettingsProxyInfoLabelName()
         Me.lblProxyInfo.Size = New System.Drawing.Size(360, 98)
         Me.lblProxyInfo.TabIndex = 28
-        Me.lblProxyInfo.Text = Global.Resources.UiStrings.dng()
+        Me.lblProxyInfo.Text = Global.Resources.UiStrings.SettingsProxyInfoText()
         Me.lblProxyInfo.Visible = False
         '
         'lblProxies
@@ -717,10 +717,10 @@ Partial Class SettingsForm
         Me.lblProxies.Font = New System.Drawing.Font(Global.Resources.UiStrings.auc(), 9.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.lblProxies.ForeColor = System.Drawing.Color.FromArgb(CType(CType(193, Byte), Integer), CType(CType(201, Byte), Integer), CType(CType(209, Byte), Integer))
         Me.lblProxies.Location = New System.Drawing.Point(32, 197)
-        Me.lblProxies.Name = Global.Resources.UiStrings.dnh()
+        Me.lblProxies.Name = Global.Resources.UiStrings.SettingsProxiesLabelName()
         Me.lblProxies.Size = New System.Drawing.Size(128, 16)
         Me.lblProxies.TabIndex = 27
-        Me.lblProxies.Text = Global.Resources.UiStrings.dni()
+        Me.lblProxies.Text = Global.Resources.UiStrings.SettingsProxiesLabelText()
         Me.lblProxies.TextAlign = System.Drawing.ContentAlignment.MiddleLeft
         '
         'chkUseProxyForAllAccounts
@@ -730,7 +730,7 @@ Partial Class SettingsForm
         Me.chkUseProxyForAllAccounts.AutoSize = True
         Me.chkUseProxyForAllAccounts.Font = New System.Drawing.Font(Global.Resources.UiStrings.auc(), 9.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.chkUseProxyForAllAccounts.Location = New System.Drawing.Point(32, 127)
-        Me.chkUseProxyForAllAccounts.Name = Global.Resources.UiStrings.aqm()
+        Me.chkUseProxyForAllAccounts.Name = Global.Resources.UiStrings.SettingsUseProxyForAllCheckName()
         Me.chkUseProxyForAllAccounts.Palette.BaseScheme = CType(29, Nevron.UI.WinForm.Controls.ColorScheme)
         Me.chkUseProxyForAllAccounts.Palette.Border = System.Drawing.Color.FromArgb(CType(CType(65, Byte), Integer), CType(CType(131, Byte), Integer), CType(CType(111, Byte), Integer))
         Me.chkUseProxyForAllAccounts.Palette.Caption = System.Drawing.Color.FromArgb(CType(CType(63, Byte), Integer), CType(CType(92, Byte), Integer), CType(CType(122, Byte), Integer))
@@ -753,7 +753,7 @@ Partial Class SettingsForm
         Me.chkUseProxyForAllAccounts.Palette.Window = System.Drawing.Color.FromArgb(CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer))
         Me.chkUseProxyForAllAccounts.Size = New System.Drawing.Size(203, 20)
         Me.chkUseProxyForAllAccounts.TabIndex = 4
-        Me.chkUseProxyForAllAccounts.Text = Global.Resources.UiStrings.dnj()
+        Me.chkUseProxyForAllAccounts.Text = Global.Resources.UiStrings.SettingsUseProxyForAllCheckText()
         Me.chkUseProxyForAllAccounts.TransparentBackground = True
         Me.chkUseProxyForAllAccounts.UseVisualStyleBackColor = False
         '
@@ -761,7 +761,7 @@ Partial Class SettingsForm
         '
         Me.txtProxyPassword.Font = New System.Drawing.Font(Global.Resources.UiStrings.auc(), 9.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.txtProxyPassword.Location = New System.Drawing.Point(332, 161)
-        Me.txtProxyPassword.Name = Global.Resources.UiStrings.dnk()
+        Me.txtProxyPassword.Name = Global.Resources.UiStrings.SettingsProxyPasswordBoxName()
         Me.txtProxyPassword.Palette.BaseScheme = CType(29, Nevron.UI.WinForm.Controls.ColorScheme)
         Me.txtProxyPassword.Palette.Border = System.Drawing.Color.FromArgb(CType(CType(65, Byte), Integer), CType(CType(131, Byte), Integer), CType(CType(111, Byte), Integer))
         Me.txtProxyPassword.Palette.Caption = System.Drawing.Color.FromArgb(CType(CType(63, Byte), Integer), CType(CType(92, Byte), Integer), CType(CType(122, Byte), Integer))
@@ -784,7 +784,7 @@ Partial Class SettingsForm
         Me.txtProxyPassword.Palette.Window = System.Drawing.Color.FromArgb(CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer))
         Me.txtProxyPassword.Size = New System.Drawing.Size(106, 20)
         Me.txtProxyPassword.TabIndex = 16
-        Me.txtProxyPassword.Text = Global.Resources.UiStrings.dnl()
+        Me.txtProxyPassword.Text = Global.Resources.UiStrings.SettingsEmptyProxyText()
         Me.txtProxyPassword.Visible = False
         '
         'Label1
@@ -795,14 +795,14 @@ Partial Class SettingsForm
         Me.Label1.Name = Global.Resources.UiStrings.aue()
         Me.Label1.Size = New System.Drawing.Size(71, 16)
         Me.Label1.TabIndex = 15
-        Me.Label1.Text = Global.Resources.UiStrings.dep()
+        Me.Label1.Text = Global.Resources.UiStrings.SettingsProxyPasswordLabelText()
         Me.Label1.Visible = False
         '
         'txtProxyUsername
         '
         Me.txtProxyUsername.Font = New System.Drawing.Font(Global.Resources.UiStrings.auc(), 9.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.txtProxyUsername.Location = New System.Drawing.Point(332, 135)
-        Me.txtProxyUsername.Name = Global.Resources.UiStrings.dnm()
+        Me.txtProxyUsername.Name = Global.Resources.UiStrings.SettingsProxyUsernameBoxName()
         Me.txtProxyUsername.Palette.BaseScheme = CType(29, Nevron.UI.WinForm.Controls.ColorScheme)
         Me.txtProxyUsername.Palette.Border = System.Drawing.Color.FromArgb(CType(CType(65, Byte), Integer), CType(CType(131, Byte), Integer), CType(CType(111, Byte), Integer))
         Me.txtProxyUsername.Palette.Caption = System.Drawing.Color.FromArgb(CType(CType(63, Byte), Integer), CType(CType(92, Byte), Integer), CType(CType(122, Byte), Integer))
@@ -825,7 +825,7 @@ Partial Class SettingsForm
         Me.txtProxyUsername.Palette.Window = System.Drawing.Color.FromArgb(CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer))
         Me.txtProxyUsername.Size = New System.Drawing.Size(106, 20)
         Me.txtProxyUsername.TabIndex = 14
-        Me.txtProxyUsername.Text = Global.Resources.UiStrings.dnl()
+        Me.txtProxyUsername.Text = Global.Resources.UiStrings.SettingsEmptyProxyText()
         Me.txtProxyUsername.Visible = False
         '
         'Label2
@@ -836,14 +836,14 @@ Partial Class SettingsForm
         Me.Label2.Name = Global.Resources.UiStrings.dbr()
         Me.Label2.Size = New System.Drawing.Size(74, 16)
         Me.Label2.TabIndex = 13
-        Me.Label2.Text = Global.Resources.UiStrings.dnn()
+        Me.Label2.Text = Global.Resources.UiStrings.SettingsProxyUsernameLabelText()
         Me.Label2.Visible = False
         '
         'txtPort
         '
         Me.txtPort.Font = New System.Drawing.Font(Global.Resources.UiStrings.auc(), 9.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.txtPort.Location = New System.Drawing.Point(235, 93)
-        Me.txtPort.Name = Global.Resources.UiStrings.aqi()
+        Me.txtPort.Name = Global.Resources.UiStrings.SettingsPortBoxName()
         Me.txtPort.Palette.BaseScheme = CType(29, Nevron.UI.WinForm.Controls.ColorScheme)
         Me.txtPort.Palette.Border = System.Drawing.Color.FromArgb(CType(CType(65, Byte), Integer), CType(CType(131, Byte), Integer), CType(CType(111, Byte), Integer))
         Me.txtPort.Palette.Caption = System.Drawing.Color.FromArgb(CType(CType(63, Byte), Integer), CType(CType(92, Byte), Integer), CType(CType(122, Byte), Integer))
@@ -866,23 +866,23 @@ Partial Class SettingsForm
         Me.txtPort.Palette.Window = System.Drawing.Color.FromArgb(CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer))
         Me.txtPort.Size = New System.Drawing.Size(48, 20)
         Me.txtPort.TabIndex = 3
-        Me.txtPort.Text = Global.Resources.UiStrings.dno()
+        Me.txtPort.Text = Global.Resources.UiStrings.SettingsEmptyPortText()
         '
         'Label8
         '
         Me.Label8.AutoSize = True
         Me.Label8.Font = New System.Drawing.Font(Global.Resources.UiStrings.auc(), 9.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.Label8.Location = New System.Drawing.Point(198, 95)
-        Me.Label8.Name = Global.Resources.UiStrings.cxq()
+        Me.Label8.Name = Global.Resources.UiStrings.SettingsLabel8Name()
         Me.Label8.Size = New System.Drawing.Size(35, 16)
         Me.Label8.TabIndex = 2
-        Me.Label8.Text = Global.Resources.UiStrings.dnp()
+        Me.Label8.Text = Global.Resources.UiStrings.SettingsPortLabelText()
         '
         'txtProxy
         '
         Me.txtProxy.Font = New System.Drawing.Font(Global.Resources.UiStrings.auc(), 9.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.txtProxy.Location = New System.Drawing.Point(78, 93)
-        Me.txtProxy.Name = Global.Resources.UiStrings.aqh()
+        Me.txtProxy.Name = Global.Resources.UiStrings.SettingsProxyBoxName()
         Me.txtProxy.Palette.BaseScheme = CType(29, Nevron.UI.WinForm.Controls.ColorScheme)
         Me.txtProxy.Palette.Border = System.Drawing.Color.FromArgb(CType(CType(65, Byte), Integer), CType(CType(131, Byte), Integer), CType(CType(111, Byte), Integer))
         Me.txtProxy.Palette.Caption = System.Drawing.Color.FromArgb(CType(CType(63, Byte), Integer), CType(CType(92, Byte), Integer), CType(CType(122, Byte), Integer))
@@ -905,34 +905,34 @@ Partial Class SettingsForm
         Me.txtProxy.Palette.Window = System.Drawing.Color.FromArgb(CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer))
         Me.txtProxy.Size = New System.Drawing.Size(106, 20)
         Me.txtProxy.TabIndex = 1
-        Me.txtProxy.Text = Global.Resources.UiStrings.dnl()
+        Me.txtProxy.Text = Global.Resources.UiStrings.SettingsEmptyProxyText()
         '
         'Label9
         '
         Me.Label9.AutoSize = True
         Me.Label9.Font = New System.Drawing.Font(Global.Resources.UiStrings.auc(), 9.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.Label9.Location = New System.Drawing.Point(29, 95)
-        Me.Label9.Name = Global.Resources.UiStrings.cxs()
+        Me.Label9.Name = Global.Resources.UiStrings.SettingsLabel9Name()
         Me.Label9.Size = New System.Drawing.Size(45, 16)
         Me.Label9.TabIndex = 9
-        Me.Label9.Text = Global.Resources.UiStrings.dnq()
+        Me.Label9.Text = Global.Resources.UiStrings.SettingsProxyLabelText()
         '
         'Label7
         '
         Me.Label7.AutoSize = True
         Me.Label7.Font = New System.Drawing.Font(Global.Resources.UiStrings.auc(), 9.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.Label7.Location = New System.Drawing.Point(29, 26)
-        Me.Label7.Name = Global.Resources.UiStrings.cxw()
+        Me.Label7.Name = Global.Resources.UiStrings.SettingsLabel7Name()
         Me.Label7.Size = New System.Drawing.Size(177, 16)
         Me.Label7.TabIndex = 5
-        Me.Label7.Text = Global.Resources.UiStrings.dnr()
+        Me.Label7.Text = Global.Resources.UiStrings.SettingsConnectThroughProxyText()
         '
         'btnCancel
         '
         Me.btnCancel.Anchor = System.Windows.Forms.AnchorStyles.Bottom
         Me.btnCancel.ButtonProperties.ShowFocusRect = False
         Me.btnCancel.Location = New System.Drawing.Point(216, 426)
-        Me.btnCancel.Name = Global.Resources.UiStrings.aui()
+        Me.btnCancel.Name = Global.Resources.UiStrings.SettingsCancelButtonName()
         Me.btnCancel.Palette.BaseScheme = CType(29, Nevron.UI.WinForm.Controls.ColorScheme)
         Me.btnCancel.Palette.Border = System.Drawing.Color.FromArgb(CType(CType(65, Byte), Integer), CType(CType(131, Byte), Integer), CType(CType(111, Byte), Integer))
         Me.btnCancel.Palette.Caption = System.Drawing.Color.FromArgb(CType(CType(63, Byte), Integer), CType(CType(92, Byte), Integer), CType(CType(122, Byte), Integer))
@@ -955,7 +955,7 @@ Partial Class SettingsForm
         Me.btnCancel.Palette.Window = System.Drawing.Color.FromArgb(CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer))
         Me.btnCancel.Size = New System.Drawing.Size(77, 26)
         Me.btnCancel.TabIndex = 2
-        Me.btnCancel.Text = Global.Resources.UiStrings.auj()
+        Me.btnCancel.Text = Global.Resources.UiStrings.SettingsCancelButtonText()
         Me.btnCancel.UseVisualStyleBackColor = False
         '
         'chkDisableBrowserImages
@@ -966,7 +966,7 @@ Partial Class SettingsForm
         Me.chkDisableBrowserImages.Font = New System.Drawing.Font(Global.Resources.UiStrings.auc(), 9.75!)
         Me.chkDisableBrowserImages.ImeMode = System.Windows.Forms.ImeMode.NoControl
         Me.chkDisableBrowserImages.Location = New System.Drawing.Point(33, 246)
-        Me.chkDisableBrowserImages.Name = Global.Resources.UiStrings.asn()
+        Me.chkDisableBrowserImages.Name = Global.Resources.UiStrings.SettingsDisableImagesCheckName()
         Me.chkDisableBrowserImages.Palette.BaseScheme = CType(29, Nevron.UI.WinForm.Controls.ColorScheme)
         Me.chkDisableBrowserImages.Palette.Border = System.Drawing.Color.FromArgb(CType(CType(65, Byte), Integer), CType(CType(131, Byte), Integer), CType(CType(111, Byte), Integer))
         Me.chkDisableBrowserImages.Palette.Caption = System.Drawing.Color.FromArgb(CType(CType(63, Byte), Integer), CType(CType(92, Byte), Integer), CType(CType(122, Byte), Integer))
@@ -989,7 +989,7 @@ Partial Class SettingsForm
         Me.chkDisableBrowserImages.Palette.Window = System.Drawing.Color.FromArgb(CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer))
         Me.chkDisableBrowserImages.Size = New System.Drawing.Size(307, 20)
         Me.chkDisableBrowserImages.TabIndex = 9
-        Me.chkDisableBrowserImages.Text = Global.Resources.UiStrings.dns()
+        Me.chkDisableBrowserImages.Text = Global.Resources.UiStrings.SettingsDisableImagesCheckText()
         Me.chkDisableBrowserImages.TransparentBackground = True
         Me.chkDisableBrowserImages.UseVisualStyleBackColor = False
         '
@@ -1002,9 +1002,9 @@ Partial Class SettingsForm
         Me.ControlBox = False
         Me.Controls.Add(Me.NGrouper1)
         Me.Icon = CType(resources.GetObject(Global.Resources.UiStrings.aun()), System.Drawing.Icon)
-        Me.Name = Global.Resources.UiStrings.dnt()
+        Me.Name = Global.Resources.UiStrings.SettingsFormName()
         Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterScreen
-        Me.Text = Global.Resources.UiStrings.cwo()
+        Me.Text = Global.Resources.UiStrings.SettingsTitle()
         CType(Me.NGrouper1, System.ComponentModel.ISupportInitialize).EndInit()
         Me.NGrouper1.ResumeLayout(False)
         Me.NTabControl1.ResumeLayout(False)

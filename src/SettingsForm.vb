@@ -75,34 +75,34 @@ Public Class SettingsForm
         ' is only traced. The Settings and proxy saves below still run.
         Try
             If chkWindowsStartup.Checked = True Then
-                Trace.TraceInformation(Global.Resources.UiStrings.dnu())
+                Trace.TraceInformation(Global.Resources.UiStrings.AddingToStartupTrace())
                 ' Opens the current-user key that the other branch opens, creating it when it is
                 ' missing, with write access, and stores the running executable's path under the
-                ' bbw() value name.
-                Dim rkApp As Microsoft.Win32.RegistryKey = Microsoft.Win32.Registry.CurrentUser.CreateSubKey(Global.Resources.UiStrings.dnv())
-                rkApp.SetValue(Global.Resources.UiStrings.bbw(), Application.ExecutablePath)
+                ' StartupRegistryValueName() value name.
+                Dim rkApp As Microsoft.Win32.RegistryKey = Microsoft.Win32.Registry.CurrentUser.CreateSubKey(Global.Resources.UiStrings.StartupRunRegistryPath())
+                rkApp.SetValue(Global.Resources.UiStrings.StartupRegistryValueName(), Application.ExecutablePath)
                 rkApp.Close()
             Else
-                Trace.TraceInformation(Global.Resources.UiStrings.dnw())
-                Dim rkApp As Microsoft.Win32.RegistryKey = Microsoft.Win32.Registry.CurrentUser.OpenSubKey(Global.Resources.UiStrings.dnv(), True)
+                Trace.TraceInformation(Global.Resources.UiStrings.RemovingFromStartupTrace())
+                Dim rkApp As Microsoft.Win32.RegistryKey = Microsoft.Win32.Registry.CurrentUser.OpenSubKey(Global.Resources.UiStrings.StartupRunRegistryPath(), True)
                 ' Removes the value written above, if it is there. The value name must match the one
                 ' used in the checked branch.
-                rkApp.DeleteValue(Global.Resources.UiStrings.bbw(), False)
+                rkApp.DeleteValue(Global.Resources.UiStrings.StartupRegistryValueName(), False)
                 rkApp.Close()
             End If
         Catch ex As Exception
-            Trace.TraceInformation(Global.Resources.UiStrings.dnx() & "" & ex.Message)
+            Trace.TraceInformation(Global.Resources.UiStrings.StartupEntryErrorTrace() & "" & ex.Message)
         End Try
 
         ' The stored record joins the enable flag, host, port, username and password with the
-        ' awb() separator, in that order. Only the last argument differs between the branches:
+        ' CommaText() separator, in that order. Only the last argument differs between the branches:
         ' ata() for all accounts, or the same per-account selector that Load reads with.
         If chkUseProxyForAllAccounts.Checked = True Then
-            DatabaseHelper.InsertDelimitedRecords(Global.Resources.UiStrings.bed(), Global.Resources.UiStrings.dny(), IIf(chkEnableProxy.Checked = True, Global.Resources.UiStrings.awj(), Global.Resources.UiStrings.blk()) & Global.Resources.UiStrings.awb() & txtProxy.Text & Global.Resources.UiStrings.awb() & txtPort.Text & Global.Resources.UiStrings.awb() &
-                         txtProxyUsername.Text & Global.Resources.UiStrings.awb() & txtProxyPassword.Text, Global.Resources.UiStrings.ata(), Nothing, Nothing)
+            DatabaseHelper.InsertDelimitedRecords(Global.Resources.UiStrings.AccountsTable(), Global.Resources.UiStrings.ProxySettingsColumns(), IIf(chkEnableProxy.Checked = True, Global.Resources.UiStrings.OneValue(), Global.Resources.UiStrings.ZeroText()) & Global.Resources.UiStrings.CommaText() & txtProxy.Text & Global.Resources.UiStrings.CommaText() & txtPort.Text & Global.Resources.UiStrings.CommaText() &
+                         txtProxyUsername.Text & Global.Resources.UiStrings.CommaText() & txtProxyPassword.Text, Global.Resources.UiStrings.ata(), Nothing, Nothing)
         Else
-            DatabaseHelper.InsertDelimitedRecords(Global.Resources.UiStrings.bed(), Global.Resources.UiStrings.dny(), IIf(chkEnableProxy.Checked = True, Global.Resources.UiStrings.awj(), Global.Resources.UiStrings.blk()) & Global.Resources.UiStrings.awb() & txtProxy.Text & Global.Resources.UiStrings.awb() & txtPort.Text & Global.Resources.UiStrings.awb() &
-                        txtProxyUsername.Text & Global.Resources.UiStrings.awb() & txtProxyPassword.Text, Global.Resources.UiStrings.bef() & AppState.CurrentAccount & Global.Resources.UiStrings.axu(), Nothing, Nothing)
+            DatabaseHelper.InsertDelimitedRecords(Global.Resources.UiStrings.AccountsTable(), Global.Resources.UiStrings.ProxySettingsColumns(), IIf(chkEnableProxy.Checked = True, Global.Resources.UiStrings.OneValue(), Global.Resources.UiStrings.ZeroText()) & Global.Resources.UiStrings.CommaText() & txtProxy.Text & Global.Resources.UiStrings.CommaText() & txtPort.Text & Global.Resources.UiStrings.CommaText() &
+                        txtProxyUsername.Text & Global.Resources.UiStrings.CommaText() & txtProxyPassword.Text, Global.Resources.UiStrings.AccountUsernameFilter() & AppState.CurrentAccount & Global.Resources.UiStrings.SingleQuote(), Nothing, Nothing)
         End If
         ' The flag is saved after the proxy record, and Settings.Save runs once at the end, so
         ' nothing is persisted until every field has been assigned.
@@ -124,15 +124,15 @@ Public Class SettingsForm
         ' palette values are the ones that remain.
         AppState.CenterForm(Me)
 
-        If ActiveTabName = Global.Resources.UiStrings.cnf() Then
+        If ActiveTabName = Global.Resources.UiStrings.IntervalsTabName() Then
             'time delay
             NTabControl1.SelectedIndex = 1
 
-        ElseIf ActiveTabName = Global.Resources.UiStrings.cnd() Then
+        ElseIf ActiveTabName = Global.Resources.UiStrings.GeneralTabName() Then
             'general
             NTabControl1.SelectedIndex = 0
 
-        ElseIf ActiveTabName = Global.Resources.UiStrings.bek() Then
+        ElseIf ActiveTabName = Global.Resources.UiStrings.ProxyKeyword() Then
             NTabControl1.SelectedIndex = 2
 
         Else
@@ -164,11 +164,11 @@ Public Class SettingsForm
 
         ' Each proxy field is read separately with the per-account selector and ata() as the
         ' default. The stored flag string is converted to Boolean by Visual Basic.
-        chkEnableProxy.Checked = DatabaseHelper.SelectString(Global.Resources.UiStrings.bed(), Global.Resources.UiStrings.bee(), Global.Resources.UiStrings.bef() & AppState.CurrentAccount & Global.Resources.UiStrings.axu(), Global.Resources.UiStrings.ata())
-        txtProxy.Text = DatabaseHelper.SelectString(Global.Resources.UiStrings.bed(), Global.Resources.UiStrings.bek(), Global.Resources.UiStrings.bef() & AppState.CurrentAccount & Global.Resources.UiStrings.axu(), Global.Resources.UiStrings.ata())
-        txtPort.Text = DatabaseHelper.SelectString(Global.Resources.UiStrings.bed(), Global.Resources.UiStrings.bem(), Global.Resources.UiStrings.bef() & AppState.CurrentAccount & Global.Resources.UiStrings.axu(), Global.Resources.UiStrings.ata())
-        txtProxyUsername.Text = DatabaseHelper.SelectString(Global.Resources.UiStrings.bed(), Global.Resources.UiStrings.beo(), Global.Resources.UiStrings.bef() & AppState.CurrentAccount & Global.Resources.UiStrings.axu(), Global.Resources.UiStrings.ata())
-        txtProxyPassword.Text = DatabaseHelper.SelectString(Global.Resources.UiStrings.bed(), Global.Resources.UiStrings.bep(), Global.Resources.UiStrings.bef() & AppState.CurrentAccount & Global.Resources.UiStrings.axu(), Global.Resources.UiStrings.ata())
+        chkEnableProxy.Checked = DatabaseHelper.SelectString(Global.Resources.UiStrings.AccountsTable(), Global.Resources.UiStrings.AccountProxyEnabledColumn(), Global.Resources.UiStrings.AccountUsernameFilter() & AppState.CurrentAccount & Global.Resources.UiStrings.SingleQuote(), Global.Resources.UiStrings.ata())
+        txtProxy.Text = DatabaseHelper.SelectString(Global.Resources.UiStrings.AccountsTable(), Global.Resources.UiStrings.ProxyKeyword(), Global.Resources.UiStrings.AccountUsernameFilter() & AppState.CurrentAccount & Global.Resources.UiStrings.SingleQuote(), Global.Resources.UiStrings.ata())
+        txtPort.Text = DatabaseHelper.SelectString(Global.Resources.UiStrings.AccountsTable(), Global.Resources.UiStrings.AccountProxyPortColumn(), Global.Resources.UiStrings.AccountUsernameFilter() & AppState.CurrentAccount & Global.Resources.UiStrings.SingleQuote(), Global.Resources.UiStrings.ata())
+        txtProxyUsername.Text = DatabaseHelper.SelectString(Global.Resources.UiStrings.AccountsTable(), Global.Resources.UiStrings.AccountProxyUsernameColumn(), Global.Resources.UiStrings.AccountUsernameFilter() & AppState.CurrentAccount & Global.Resources.UiStrings.SingleQuote(), Global.Resources.UiStrings.ata())
+        txtProxyPassword.Text = DatabaseHelper.SelectString(Global.Resources.UiStrings.AccountsTable(), Global.Resources.UiStrings.AccountProxyPasswordColumn(), Global.Resources.UiStrings.AccountUsernameFilter() & AppState.CurrentAccount & Global.Resources.UiStrings.SingleQuote(), Global.Resources.UiStrings.ata())
         ' The for-all-accounts checkbox comes from Settings, not from the database, while the
         ' proxy fields above always come from the current account's selector.
         chkUseProxyForAllAccounts.Checked = Settings.chkUseProxyForAllAccounts
@@ -189,7 +189,7 @@ Public Class SettingsForm
             ' onto the object it returns.
             CallByName(CallByName(aControl, Global.Resources.UiStrings.auv(), CallType.Get), Global.Resources.UiStrings.ayf(), CallType.Let, CType(29, Nevron.UI.WinForm.Controls.ColorScheme))
             CallByName(CallByName(aControl, Global.Resources.UiStrings.auv(), CallType.Get), Global.Resources.UiStrings.ayg(), CallType.Let, Color.FromArgb(65, 131, 111))
-            CallByName(CallByName(aControl, Global.Resources.UiStrings.auv(), CallType.Get), Global.Resources.UiStrings.dnz(), CallType.Let, Color.FromArgb(63, 92, 122))
+            CallByName(CallByName(aControl, Global.Resources.UiStrings.auv(), CallType.Get), Global.Resources.UiStrings.SettingsPaletteCaptionMember(), CallType.Let, Color.FromArgb(63, 92, 122))
             CallByName(CallByName(aControl, Global.Resources.UiStrings.auv(), CallType.Get), Global.Resources.UiStrings.ayi(), CallType.Let, Color.FromArgb(255, 255, 255))
             CallByName(CallByName(aControl, Global.Resources.UiStrings.auv(), CallType.Get), Global.Resources.UiStrings.ayj(), CallType.Let, Color.FromArgb(63, 92, 122))
             CallByName(CallByName(aControl, Global.Resources.UiStrings.auv(), CallType.Get), Global.Resources.UiStrings.ayk(), CallType.Let, Color.FromArgb(63, 92, 122))

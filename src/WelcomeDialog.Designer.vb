@@ -50,12 +50,12 @@ Partial Class WelcomeDialog
         Me.NGrouper1.HeaderFillInfo.Gradient1 = System.Drawing.Color.FromArgb(CType(CType(63, Byte), Integer), CType(CType(92, Byte), Integer), CType(CType(122, Byte), Integer))
         Me.NGrouper1.HeaderFillInfo.Gradient2 = System.Drawing.Color.FromArgb(CType(CType(63, Byte), Integer), CType(CType(92, Byte), Integer), CType(CType(122, Byte), Integer))
         Me.NGrouper1.HeaderItem.MinimumSize = New Nevron.GraphicsCore.NSize(0, 60)
-        Me.NGrouper1.HeaderItem.Style.FontInfo = New Nevron.UI.NThemeFontInfo(Resources.UiStrings.axk(), 21.0!)
-        Me.NGrouper1.HeaderItem.Text = Resources.UiStrings.diy()
+        Me.NGrouper1.HeaderItem.Style.FontInfo = New Nevron.UI.NThemeFontInfo(Resources.UiStrings.GrouperHeaderFontName(), 21.0!)
+        Me.NGrouper1.HeaderItem.Text = Resources.UiStrings.WelcomeTitle()
         Me.NGrouper1.HeaderItem.TreatAsOneEntity = False
         Me.NGrouper1.HeaderStrokeInfo.Color = System.Drawing.Color.FromArgb(CType(CType(193, Byte), Integer), CType(CType(201, Byte), Integer), CType(CType(209, Byte), Integer))
         Me.NGrouper1.Location = New System.Drawing.Point(0, 0)
-        Me.NGrouper1.Name = Resources.UiStrings.axm()
+        Me.NGrouper1.Name = Resources.UiStrings.Grouper1Name()
         Me.NGrouper1.Palette.BaseScheme = Nevron.UI.WinForm.Controls.ColorScheme.Custom
         Me.NGrouper1.Palette.Border = System.Drawing.Color.FromArgb(CType(CType(65, Byte), Integer), CType(CType(131, Byte), Integer), CType(CType(111, Byte), Integer))
         Me.NGrouper1.Palette.Caption = System.Drawing.Color.FromArgb(CType(CType(63, Byte), Integer), CType(CType(92, Byte), Integer), CType(CType(122, Byte), Integer))
@@ -79,7 +79,7 @@ Partial Class WelcomeDialog
         Me.NGrouper1.ShadowInfo.Draw = False
         Me.NGrouper1.Size = New System.Drawing.Size(436, 383)
         Me.NGrouper1.TabIndex = 89
-        Me.NGrouper1.Text = Resources.UiStrings.diy()
+        Me.NGrouper1.Text = Resources.UiStrings.WelcomeTitle()
         '
         'chkDontShowAgain
         '
@@ -88,7 +88,7 @@ Partial Class WelcomeDialog
         Me.chkDontShowAgain.ButtonProperties.ShowFocusRect = False
         Me.chkDontShowAgain.Font = New System.Drawing.Font(Resources.UiStrings.auc(), 9.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.chkDontShowAgain.Location = New System.Drawing.Point(36, 293)
-        Me.chkDontShowAgain.Name = Resources.UiStrings.dqf()
+        Me.chkDontShowAgain.Name = Resources.UiStrings.WelcomeDontShowAgainCheckName()
         Me.chkDontShowAgain.Palette.BaseScheme = Nevron.UI.WinForm.Controls.ColorScheme.Custom
         Me.chkDontShowAgain.Palette.Border = System.Drawing.Color.FromArgb(CType(CType(65, Byte), Integer), CType(CType(131, Byte), Integer), CType(CType(111, Byte), Integer))
         Me.chkDontShowAgain.Palette.Caption = System.Drawing.Color.FromArgb(CType(CType(63, Byte), Integer), CType(CType(92, Byte), Integer), CType(CType(122, Byte), Integer))
@@ -111,7 +111,7 @@ Partial Class WelcomeDialog
         Me.chkDontShowAgain.Palette.Window = System.Drawing.Color.FromArgb(CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer))
         Me.chkDontShowAgain.Size = New System.Drawing.Size(129, 20)
         Me.chkDontShowAgain.TabIndex = 0
-        Me.chkDontShowAgain.Text = Resources.UiStrings.dqg()
+        Me.chkDontShowAgain.Text = Resources.UiStrings.WelcomeDontShowAgainCheckText()
         Me.chkDontShowAgain.TransparentBackground = True
         Me.chkDontShowAgain.UseVisualStyleBackColor = False
         '
@@ -123,7 +123,7 @@ Partial Class WelcomeDialog
         Me.Label3.Name = Resources.UiStrings.azs()
         Me.Label3.Size = New System.Drawing.Size(371, 81)
         Me.Label3.TabIndex = 4
-        Me.Label3.Text = resourceManager.GetString(Resources.UiStrings.dqh())
+        Me.Label3.Text = resourceManager.GetString(Resources.UiStrings.WelcomeLabel3ResourceKey())
         '
         'Label2
         '
@@ -133,14 +133,14 @@ Partial Class WelcomeDialog
         Me.Label2.Name = Resources.UiStrings.dbr()
         Me.Label2.Size = New System.Drawing.Size(371, 70)
         Me.Label2.TabIndex = 3
-        Me.Label2.Text = Resources.UiStrings.dqi()
+        Me.Label2.Text = Resources.UiStrings.WelcomeGuideText()
         '
         'btnOK
         '
         Me.btnOK.Anchor = CType((System.Windows.Forms.AnchorStyles.Bottom Or System.Windows.Forms.AnchorStyles.Left), System.Windows.Forms.AnchorStyles)
         Me.btnOK.ButtonProperties.ShowFocusRect = False
         Me.btnOK.Location = New System.Drawing.Point(180, 350)
-        Me.btnOK.Name = Resources.UiStrings.axi()
+        Me.btnOK.Name = Resources.UiStrings.DialogOkButtonName()
         Me.btnOK.Palette.BaseScheme = Nevron.UI.WinForm.Controls.ColorScheme.Custom
         Me.btnOK.Palette.Border = System.Drawing.Color.FromArgb(CType(CType(65, Byte), Integer), CType(CType(131, Byte), Integer), CType(CType(111, Byte), Integer))
         Me.btnOK.Palette.Caption = System.Drawing.Color.FromArgb(CType(CType(63, Byte), Integer), CType(CType(92, Byte), Integer), CType(CType(122, Byte), Integer))
@@ -175,7 +175,7 @@ Partial Class WelcomeDialog
         Me.Label1.Name = Resources.UiStrings.aue()
         Me.Label1.Size = New System.Drawing.Size(376, 16)
         Me.Label1.TabIndex = 0
-        Me.Label1.Text = Resources.UiStrings.dqj()
+        Me.Label1.Text = Resources.UiStrings.WelcomeIntroText()
         '
         'WelcomeDialog
         '
@@ -185,9 +185,9 @@ Partial Class WelcomeDialog
         Me.ControlBox = False
         Me.Controls.Add(Me.NGrouper1)
         Me.Icon = CType(resourceManager.GetObject(Resources.UiStrings.aun()), System.Drawing.Icon)
-        Me.Name = Resources.UiStrings.dqk()
+        Me.Name = Resources.UiStrings.WelcomeFormName()
         Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterScreen
-        Me.Text = Resources.UiStrings.diy()
+        Me.Text = Resources.UiStrings.WelcomeTitle()
         CType(Me.NGrouper1, System.ComponentModel.ISupportInitialize).EndInit()
         Me.NGrouper1.ResumeLayout(False)
         Me.NGrouper1.PerformLayout()

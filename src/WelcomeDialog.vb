@@ -12,8 +12,8 @@ Public Class WelcomeDialog
     Private Sub WelcomeDialog_Load(sender As Object, e As EventArgs) Handles MyBase.Load
 
         If CompactMode = True Then
-            Me.Text = Resources.UiStrings.dql()
-            Me.NGrouper1.HeaderItem.Text = Resources.UiStrings.ddk()
+            Me.Text = Resources.UiStrings.HowItWorksTitle()
+            Me.NGrouper1.HeaderItem.Text = Resources.UiStrings.HowItWorksHeaderText()
             Me.chkDontShowAgain.Visible = False
             ' The hidden checkbox keeps its Top, so with Top 293 the form becomes 383 high,
             ' trimming it to just below where the option was.

@@ -29,21 +29,21 @@ Module WindowFinder
 
 		'Check the caption
 		EnumerateWindowTitles()
-		If p_caption = Resources.UiStrings.dsl() Then
-			If windowTitles.Contains(LCase(Resources.UiStrings.dsm())) Then
-				result = FindWindowByTitle(LCase(Resources.UiStrings.dsm()))
-			ElseIf windowTitles.Contains(LCase(Resources.UiStrings.dsn())) Then
-				result = FindWindowByTitle(LCase(Resources.UiStrings.dsn()))
+		If p_caption = Resources.UiStrings.BrowserDllCaption() Then
+			If windowTitles.Contains(LCase(Resources.UiStrings.WindowsSecurityTitle())) Then
+				result = FindWindowByTitle(LCase(Resources.UiStrings.WindowsSecurityTitle()))
+			ElseIf windowTitles.Contains(LCase(Resources.UiStrings.AuthenticationRequiredTitle())) Then
+				result = FindWindowByTitle(LCase(Resources.UiStrings.AuthenticationRequiredTitle()))
 			Else
 				Return 0
 			End If
-		ElseIf p_caption = Resources.UiStrings.cni() Or p_caption = Resources.UiStrings.dso() Or p_caption = Resources.UiStrings.bve() Then
-			If windowTitles.Contains(LCase(Resources.UiStrings.dsp())) Then
-				result = FindWindowByTitle(LCase(Resources.UiStrings.dsp()))
-			ElseIf windowTitles.Contains(LCase(Resources.UiStrings.dsq())) Then
-				result = FindWindowByTitle(LCase(Resources.UiStrings.dsq()))
-			ElseIf windowTitles.Contains(LCase(Resources.UiStrings.dsr())) Then
-				result = FindWindowByTitle(LCase(Resources.UiStrings.dsr()))
+		ElseIf p_caption = Resources.UiStrings.ScriptDllCaption() Or p_caption = Resources.UiStrings.AlertDllCaption() Or p_caption = Resources.UiStrings.MessageType() Then
+			If windowTitles.Contains(LCase(Resources.UiStrings.MessageFromWebpageTitle())) Then
+				result = FindWindowByTitle(LCase(Resources.UiStrings.MessageFromWebpageTitle()))
+			ElseIf windowTitles.Contains(LCase(Resources.UiStrings.ScriptErrorTitle())) Then
+				result = FindWindowByTitle(LCase(Resources.UiStrings.ScriptErrorTitle()))
+			ElseIf windowTitles.Contains(LCase(Resources.UiStrings.SecurityAlertTitle())) Then
+				result = FindWindowByTitle(LCase(Resources.UiStrings.SecurityAlertTitle()))
 			Else
 				result = 0
 			End If
@@ -72,7 +72,7 @@ Module WindowFinder
 
 			'add the window caption to the display string, but lowercase
 			GetWindowText(CType(hWnd, Integer), caption, 32767)
-			Dim title As String = Replace(LCase(Trim(caption)), Resources.UiStrings.dss(), Resources.UiStrings.ata())
+			Dim title As String = Replace(LCase(Trim(caption)), Resources.UiStrings.NullChar(), Resources.UiStrings.ata())
 
 			'Check the item being added, compared to the finder string.
 			If searchTitle = Resources.UiStrings.ata() Then

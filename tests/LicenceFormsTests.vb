@@ -57,7 +57,7 @@ Public Class LicenceFormsTests
 
     <Fact>
     Public Sub ActivationCtrlBPackagesTheSessionLogAndShowsWhereItIs()
-        Gibraltar.Agent.Log.StartSession(Resources.UiStrings.bcg())
+        Gibraltar.Agent.Log.StartSession(Resources.UiStrings.LogSessionReason())
         Trace.TraceInformation("issue-8 marker line")
         Using ui As New Modals()
             Dim header As String = Nothing, where As String = Nothing
@@ -210,7 +210,7 @@ Public Class LicenceFormsTests
 
     <Fact>
     Public Sub SendErrorReportWritesThePackageShowsItAndOpensItsFolder()
-        Gibraltar.Agent.Log.StartSession(Resources.UiStrings.bcg())
+        Gibraltar.Agent.Log.StartSession(Resources.UiStrings.LogSessionReason())
         Trace.TraceInformation("issue-8 report line")
         Using opener As New Opener(), ui As New Modals()
             Dim where As String = Nothing

@@ -132,7 +132,7 @@ Public Class SettingsAndMenuTests
                                                        s.btnOK.PerformClick()
                                                    End Sub)
         Assert.Equal("1", DatabaseHelper.SelectString("accounts", "ProxyEnabled", "WHERE username = 'emptyhost'"))
-        Assert.Equal(Resources.UiStrings.atb(), message)
+        Assert.Equal(Resources.UiStrings.InvalidProxyMessage(), message)
         Assert.False(Member(Of HttpSession)("_activeProfile").ProxyEnabled)
     End Sub
 
@@ -215,7 +215,7 @@ Public Class SettingsAndMenuTests
                            End Sub)
             item.PerformClick()
         End Using
-        Assert.Equal(Resources.UiStrings.dql(), title)
+        Assert.Equal(Resources.UiStrings.HowItWorksTitle(), title)
         Assert.False(optionShown)
     End Sub
 
