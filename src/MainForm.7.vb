@@ -42,7 +42,7 @@ Partial Public Class MainForm
             url = Resources.UiStrings.SiteBaseUrl & Resources.UiStrings.DashboardUrlPath()
         End If
 
-        ' Each page is read whole and filtered, so entries FilterList drops don't count toward the
+        ' Each page is read whole and filtered, so entries FilterList drops TrialNoticeText't count toward the
         ' limit. Stops at the limit, at the last page, or at a page that adds nothing new.
         Do
             Trace.TraceInformation("Gather page: " & url)

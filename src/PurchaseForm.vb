@@ -38,37 +38,37 @@ Public Class PurchaseForm
     ''' inside containers.
     ''' </summary>
     Private Sub ApplyTheme()
-        ' Any failing statement, such as a control with no property named by auv, is skipped and
+        ' Any failing statement, such as a control with no property named by PaletteProperty, is skipped and
         ' the next one runs, so one missing property never stops the rest of the theme.
         On Error Resume Next
         For Each ctl In Me.Controls
-            ' Each line reads the object behind auv from the control, then assigns one named
+            ' Each line reads the object behind PaletteProperty from the control, then assigns one named
             ' property on that object. The three-argument FromArgb makes every color fully opaque.
-            CallByName(CallByName(ctl, Resources.UiStrings.auv(), CallType.Get), Resources.UiStrings.ayf(), CallType.Let, CType(29, Nevron.UI.WinForm.Controls.ColorScheme))
-            CallByName(CallByName(ctl, Resources.UiStrings.auv(), CallType.Get), Resources.UiStrings.ayg(), CallType.Let, Color.FromArgb(65, 131, 111))
-            CallByName(CallByName(ctl, Resources.UiStrings.auv(), CallType.Get), Resources.UiStrings.ayh(), CallType.Let, Color.FromArgb(65, 131, 111))
-            CallByName(CallByName(ctl, Resources.UiStrings.auv(), CallType.Get), Resources.UiStrings.ayi(), CallType.Let, Color.FromArgb(255, 255, 255))
-            CallByName(CallByName(ctl, Resources.UiStrings.auv(), CallType.Get), Resources.UiStrings.ayj(), CallType.Let, Color.FromArgb(63, 92, 122))
-            CallByName(CallByName(ctl, Resources.UiStrings.auv(), CallType.Get), Resources.UiStrings.ayk(), CallType.Let, Color.FromArgb(63, 92, 122))
-            CallByName(CallByName(ctl, Resources.UiStrings.auv(), CallType.Get), Resources.UiStrings.ayl(), CallType.Let, Color.FromArgb(55, 80, 106))
-            CallByName(CallByName(ctl, Resources.UiStrings.auv(), CallType.Get), Resources.UiStrings.aym(), CallType.Let, Color.FromArgb(65, 131, 111))
-            CallByName(CallByName(ctl, Resources.UiStrings.auv(), CallType.Get), Resources.UiStrings.ayn(), CallType.Let, Color.FromArgb(55, 80, 106))
-            CallByName(CallByName(ctl, Resources.UiStrings.auv(), CallType.Get), Resources.UiStrings.ayo(), CallType.Let, Color.FromArgb(55, 80, 106))
-            CallByName(CallByName(ctl, Resources.UiStrings.auv(), CallType.Get), Resources.UiStrings.ayp(), CallType.Let, Color.FromArgb(193, 201, 209))
-            CallByName(CallByName(ctl, Resources.UiStrings.auv(), CallType.Get), Resources.UiStrings.ayq(), CallType.Let, Color.FromArgb(55, 80, 106))
-            CallByName(CallByName(ctl, Resources.UiStrings.auv(), CallType.Get), Resources.UiStrings.ayr(), CallType.Let, Color.FromArgb(55, 80, 106))
-            CallByName(CallByName(ctl, Resources.UiStrings.auv(), CallType.Get), Resources.UiStrings.ays(), CallType.Let, Color.FromArgb(55, 80, 106))
-            CallByName(CallByName(ctl, Resources.UiStrings.auv(), CallType.Get), Resources.UiStrings.ayt(), CallType.Let, Color.FromArgb(105, 124, 142))
-            CallByName(CallByName(ctl, Resources.UiStrings.auv(), CallType.Get), Resources.UiStrings.ayu(), CallType.Let, Color.FromArgb(119, 191, 167))
-            CallByName(CallByName(ctl, Resources.UiStrings.auv(), CallType.Get), Resources.UiStrings.ayv(), CallType.Let, Color.FromArgb(0, 0, 0))
-            CallByName(CallByName(ctl, Resources.UiStrings.auv(), CallType.Get), Resources.UiStrings.ayw(), CallType.Let, Color.FromArgb(63, 92, 122))
-            CallByName(CallByName(ctl, Resources.UiStrings.auv(), CallType.Get), Resources.UiStrings.ayx(), CallType.Let, Color.FromArgb(63, 92, 122))
-            CallByName(CallByName(ctl, Resources.UiStrings.auv(), CallType.Get), Resources.UiStrings.ayy(), CallType.Let, Color.FromArgb(107, 182, 159))
-            CallByName(CallByName(ctl, Resources.UiStrings.auv(), CallType.Get), Resources.UiStrings.ayz(), CallType.Let, Color.FromArgb(255, 255, 255))
-            CallByName(CallByName(ctl, Resources.UiStrings.auv(), CallType.Get), Resources.UiStrings.aza(), CallType.Let, Color.FromArgb(0, 0, 0))
-            ' Labels also get azb set directly on the control itself, not on the auv object.
+            CallByName(CallByName(ctl, Resources.UiStrings.PaletteProperty(), CallType.Get), Resources.UiStrings.PaletteBaseSchemeMember(), CallType.Let, CType(29, Nevron.UI.WinForm.Controls.ColorScheme))
+            CallByName(CallByName(ctl, Resources.UiStrings.PaletteProperty(), CallType.Get), Resources.UiStrings.PaletteBorderMember(), CallType.Let, Color.FromArgb(65, 131, 111))
+            CallByName(CallByName(ctl, Resources.UiStrings.PaletteProperty(), CallType.Get), Resources.UiStrings.PaletteCaptionMember(), CallType.Let, Color.FromArgb(65, 131, 111))
+            CallByName(CallByName(ctl, Resources.UiStrings.PaletteProperty(), CallType.Get), Resources.UiStrings.PaletteCaptionTextMember(), CallType.Let, Color.FromArgb(255, 255, 255))
+            CallByName(CallByName(ctl, Resources.UiStrings.PaletteProperty(), CallType.Get), Resources.UiStrings.PaletteCheckedDarkMember(), CallType.Let, Color.FromArgb(63, 92, 122))
+            CallByName(CallByName(ctl, Resources.UiStrings.PaletteProperty(), CallType.Get), Resources.UiStrings.PaletteCheckedLightMember(), CallType.Let, Color.FromArgb(63, 92, 122))
+            CallByName(CallByName(ctl, Resources.UiStrings.PaletteProperty(), CallType.Get), Resources.UiStrings.PaletteControlMember(), CallType.Let, Color.FromArgb(55, 80, 106))
+            CallByName(CallByName(ctl, Resources.UiStrings.PaletteProperty(), CallType.Get), Resources.UiStrings.PaletteControlBorderMember(), CallType.Let, Color.FromArgb(65, 131, 111))
+            CallByName(CallByName(ctl, Resources.UiStrings.PaletteProperty(), CallType.Get), Resources.UiStrings.PaletteControlDarkMember(), CallType.Let, Color.FromArgb(55, 80, 106))
+            CallByName(CallByName(ctl, Resources.UiStrings.PaletteProperty(), CallType.Get), Resources.UiStrings.PaletteControlLightMember(), CallType.Let, Color.FromArgb(55, 80, 106))
+            CallByName(CallByName(ctl, Resources.UiStrings.PaletteProperty(), CallType.Get), Resources.UiStrings.PaletteControlTextMember(), CallType.Let, Color.FromArgb(193, 201, 209))
+            CallByName(CallByName(ctl, Resources.UiStrings.PaletteProperty(), CallType.Get), Resources.UiStrings.PaletteHighlightMember(), CallType.Let, Color.FromArgb(55, 80, 106))
+            CallByName(CallByName(ctl, Resources.UiStrings.PaletteProperty(), CallType.Get), Resources.UiStrings.PaletteHighlightDarkMember(), CallType.Let, Color.FromArgb(55, 80, 106))
+            CallByName(CallByName(ctl, Resources.UiStrings.PaletteProperty(), CallType.Get), Resources.UiStrings.PaletteHighlightLightMember(), CallType.Let, Color.FromArgb(55, 80, 106))
+            CallByName(CallByName(ctl, Resources.UiStrings.PaletteProperty(), CallType.Get), Resources.UiStrings.PaletteHighlightTextMember(), CallType.Let, Color.FromArgb(105, 124, 142))
+            CallByName(CallByName(ctl, Resources.UiStrings.PaletteProperty(), CallType.Get), Resources.UiStrings.PaletteMenuMember(), CallType.Let, Color.FromArgb(119, 191, 167))
+            CallByName(CallByName(ctl, Resources.UiStrings.PaletteProperty(), CallType.Get), Resources.UiStrings.PaletteMenuTextMember(), CallType.Let, Color.FromArgb(0, 0, 0))
+            CallByName(CallByName(ctl, Resources.UiStrings.PaletteProperty(), CallType.Get), Resources.UiStrings.PalettePressedDarkMember(), CallType.Let, Color.FromArgb(63, 92, 122))
+            CallByName(CallByName(ctl, Resources.UiStrings.PaletteProperty(), CallType.Get), Resources.UiStrings.PalettePressedLightMember(), CallType.Let, Color.FromArgb(63, 92, 122))
+            CallByName(CallByName(ctl, Resources.UiStrings.PaletteProperty(), CallType.Get), Resources.UiStrings.PaletteSelectedBorderMember(), CallType.Let, Color.FromArgb(107, 182, 159))
+            CallByName(CallByName(ctl, Resources.UiStrings.PaletteProperty(), CallType.Get), Resources.UiStrings.PaletteWindowMember(), CallType.Let, Color.FromArgb(255, 255, 255))
+            CallByName(CallByName(ctl, Resources.UiStrings.PaletteProperty(), CallType.Get), Resources.UiStrings.PaletteWindowTextMember(), CallType.Let, Color.FromArgb(0, 0, 0))
+            ' Labels also get ForeColorProperty set directly on the control itself, not on the PaletteProperty object.
             If (TypeOf ctl Is Label) Then
-                CallByName(ctl, Resources.UiStrings.azb(), CallType.Let, Color.WhiteSmoke)
+                CallByName(ctl, Resources.UiStrings.ForeColorProperty(), CallType.Let, Color.WhiteSmoke)
             End If
         Next
         ' This runs after the loop, so the form's own background is set even when every control

@@ -75,7 +75,7 @@ Partial Class SettingsForm
         Me.chkEnableProxy.ButtonProperties.BorderOffset = 2
         Me.chkEnableProxy.ButtonProperties.ShowFocusRect = False
         Me.chkEnableProxy.AutoSize = True
-        Me.chkEnableProxy.Font = New System.Drawing.Font(Global.Resources.UiStrings.auc(), 9.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.chkEnableProxy.Font = New System.Drawing.Font(Global.Resources.UiStrings.DialogFontName(), 9.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.chkEnableProxy.Location = New System.Drawing.Point(32, 61)
         Me.chkEnableProxy.Name = Global.Resources.UiStrings.SettingsEnableProxyCheckName()
         Me.chkEnableProxy.Palette.BaseScheme = CType(29, Nevron.UI.WinForm.Controls.ColorScheme)
@@ -188,7 +188,7 @@ Partial Class SettingsForm
         Me.NTabControl1.Controls.Add(Me.tabTimeDelay)
         Me.NTabControl1.Controls.Add(Me.tabProxies)
         Me.NTabControl1.Dock = System.Windows.Forms.DockStyle.Fill
-        Me.NTabControl1.Font = New System.Drawing.Font(Global.Resources.UiStrings.auc(), 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.NTabControl1.Font = New System.Drawing.Font(Global.Resources.UiStrings.DialogFontName(), 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.NTabControl1.Location = New System.Drawing.Point(1, 61)
         Me.NTabControl1.Name = Global.Resources.UiStrings.SettingsTabControlName()
         Me.NTabControl1.Padding = New System.Windows.Forms.Padding(4, 29, 4, 4)
@@ -239,7 +239,7 @@ Partial Class SettingsForm
         Me.chkPlaySound.ButtonProperties.BorderOffset = 2
         Me.chkPlaySound.ButtonProperties.ShowFocusRect = False
         Me.chkPlaySound.AutoSize = True
-        Me.chkPlaySound.Font = New System.Drawing.Font(Global.Resources.UiStrings.auc(), 9.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.chkPlaySound.Font = New System.Drawing.Font(Global.Resources.UiStrings.DialogFontName(), 9.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.chkPlaySound.Location = New System.Drawing.Point(33, 210)
         Me.chkPlaySound.Name = Global.Resources.UiStrings.SettingsPlaySoundCheckName()
         Me.chkPlaySound.Palette.BaseScheme = CType(29, Nevron.UI.WinForm.Controls.ColorScheme)
@@ -273,7 +273,7 @@ Partial Class SettingsForm
         Me.chkWindowsStartup.ButtonProperties.BorderOffset = 2
         Me.chkWindowsStartup.ButtonProperties.ShowFocusRect = False
         Me.chkWindowsStartup.AutoSize = True
-        Me.chkWindowsStartup.Font = New System.Drawing.Font(Global.Resources.UiStrings.auc(), 9.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.chkWindowsStartup.Font = New System.Drawing.Font(Global.Resources.UiStrings.DialogFontName(), 9.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.chkWindowsStartup.Location = New System.Drawing.Point(33, 173)
         Me.chkWindowsStartup.Name = Global.Resources.UiStrings.SettingsWindowsStartupCheckName()
         Me.chkWindowsStartup.Palette.BaseScheme = CType(29, Nevron.UI.WinForm.Controls.ColorScheme)
@@ -307,7 +307,7 @@ Partial Class SettingsForm
         Me.chkSkipCommentedBefore.ButtonProperties.BorderOffset = 2
         Me.chkSkipCommentedBefore.ButtonProperties.ShowFocusRect = False
         Me.chkSkipCommentedBefore.AutoSize = True
-        Me.chkSkipCommentedBefore.Font = New System.Drawing.Font(Global.Resources.UiStrings.auc(), 9.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.chkSkipCommentedBefore.Font = New System.Drawing.Font(Global.Resources.UiStrings.DialogFontName(), 9.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.chkSkipCommentedBefore.Location = New System.Drawing.Point(33, 136)
         Me.chkSkipCommentedBefore.Name = Global.Resources.UiStrings.SettingsSkipCommentedCheckName()
         Me.chkSkipCommentedBefore.Palette.BaseScheme = CType(29, Nevron.UI.WinForm.Controls.ColorScheme)
@@ -341,7 +341,7 @@ Partial Class SettingsForm
         Me.chkSkipLikedBefore.ButtonProperties.BorderOffset = 2
         Me.chkSkipLikedBefore.ButtonProperties.ShowFocusRect = False
         Me.chkSkipLikedBefore.AutoSize = True
-        Me.chkSkipLikedBefore.Font = New System.Drawing.Font(Global.Resources.UiStrings.auc(), 9.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.chkSkipLikedBefore.Font = New System.Drawing.Font(Global.Resources.UiStrings.DialogFontName(), 9.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.chkSkipLikedBefore.Location = New System.Drawing.Point(33, 99)
         Me.chkSkipLikedBefore.Name = Global.Resources.UiStrings.SettingsSkipLikedCheckName()
         Me.chkSkipLikedBefore.Palette.BaseScheme = CType(29, Nevron.UI.WinForm.Controls.ColorScheme)
@@ -375,7 +375,7 @@ Partial Class SettingsForm
         Me.chkSkipFollowedBefore.ButtonProperties.BorderOffset = 2
         Me.chkSkipFollowedBefore.ButtonProperties.ShowFocusRect = False
         Me.chkSkipFollowedBefore.AutoSize = True
-        Me.chkSkipFollowedBefore.Font = New System.Drawing.Font(Global.Resources.UiStrings.auc(), 9.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.chkSkipFollowedBefore.Font = New System.Drawing.Font(Global.Resources.UiStrings.DialogFontName(), 9.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.chkSkipFollowedBefore.Location = New System.Drawing.Point(33, 62)
         Me.chkSkipFollowedBefore.Name = Global.Resources.UiStrings.SettingsSkipFollowedCheckName()
         Me.chkSkipFollowedBefore.Palette.BaseScheme = CType(29, Nevron.UI.WinForm.Controls.ColorScheme)
@@ -409,7 +409,7 @@ Partial Class SettingsForm
         Me.chkDisablePreview.ButtonProperties.BorderOffset = 2
         Me.chkDisablePreview.ButtonProperties.ShowFocusRect = False
         Me.chkDisablePreview.AutoSize = True
-        Me.chkDisablePreview.Font = New System.Drawing.Font(Global.Resources.UiStrings.auc(), 9.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.chkDisablePreview.Font = New System.Drawing.Font(Global.Resources.UiStrings.DialogFontName(), 9.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.chkDisablePreview.Location = New System.Drawing.Point(279, 56)
         Me.chkDisablePreview.Name = Global.Resources.UiStrings.SettingsDisablePreviewCheckName()
         Me.chkDisablePreview.Palette.BaseScheme = CType(29, Nevron.UI.WinForm.Controls.ColorScheme)
@@ -464,7 +464,7 @@ Partial Class SettingsForm
         Me.chkTakeBreaks.ButtonProperties.BorderOffset = 2
         Me.chkTakeBreaks.ButtonProperties.ShowFocusRect = False
         Me.chkTakeBreaks.AutoSize = True
-        Me.chkTakeBreaks.Font = New System.Drawing.Font(Global.Resources.UiStrings.auc(), 9.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.chkTakeBreaks.Font = New System.Drawing.Font(Global.Resources.UiStrings.DialogFontName(), 9.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.chkTakeBreaks.Location = New System.Drawing.Point(22, 181)
         Me.chkTakeBreaks.Name = Global.Resources.UiStrings.SettingsTakeBreaksCheckName()
         Me.chkTakeBreaks.Palette.BaseScheme = CType(29, Nevron.UI.WinForm.Controls.ColorScheme)
@@ -496,7 +496,7 @@ Partial Class SettingsForm
         'Label16
         '
         Me.Label16.AutoSize = True
-        Me.Label16.Font = New System.Drawing.Font(Global.Resources.UiStrings.auc(), 9.75!)
+        Me.Label16.Font = New System.Drawing.Font(Global.Resources.UiStrings.DialogFontName(), 9.75!)
         Me.Label16.Location = New System.Drawing.Point(221, 218)
         Me.Label16.Name = Global.Resources.UiStrings.SettingsLabel16Name()
         Me.Label16.Size = New System.Drawing.Size(69, 16)
@@ -505,7 +505,7 @@ Partial Class SettingsForm
         '
         'txtBreakMinutes
         '
-        Me.txtBreakMinutes.Font = New System.Drawing.Font(Global.Resources.UiStrings.auc(), 9.75!)
+        Me.txtBreakMinutes.Font = New System.Drawing.Font(Global.Resources.UiStrings.DialogFontName(), 9.75!)
         Me.txtBreakMinutes.Location = New System.Drawing.Point(298, 217)
         Me.txtBreakMinutes.Name = Global.Resources.UiStrings.SettingsBreakMinutesBoxName()
         Me.txtBreakMinutes.Palette.BaseScheme = CType(29, Nevron.UI.WinForm.Controls.ColorScheme)
@@ -535,7 +535,7 @@ Partial Class SettingsForm
         'Label17
         '
         Me.Label17.AutoSize = True
-        Me.Label17.Font = New System.Drawing.Font(Global.Resources.UiStrings.auc(), 9.75!)
+        Me.Label17.Font = New System.Drawing.Font(Global.Resources.UiStrings.DialogFontName(), 9.75!)
         Me.Label17.Location = New System.Drawing.Point(339, 218)
         Me.Label17.Name = Global.Resources.UiStrings.SettingsLabel17Name()
         Me.Label17.Size = New System.Drawing.Size(54, 16)
@@ -544,7 +544,7 @@ Partial Class SettingsForm
         '
         'txtBreakActions
         '
-        Me.txtBreakActions.Font = New System.Drawing.Font(Global.Resources.UiStrings.auc(), 9.75!)
+        Me.txtBreakActions.Font = New System.Drawing.Font(Global.Resources.UiStrings.DialogFontName(), 9.75!)
         Me.txtBreakActions.Location = New System.Drawing.Point(180, 217)
         Me.txtBreakActions.Name = Global.Resources.UiStrings.SettingsBreakActionsBoxName()
         Me.txtBreakActions.Palette.BaseScheme = CType(29, Nevron.UI.WinForm.Controls.ColorScheme)
@@ -574,7 +574,7 @@ Partial Class SettingsForm
         'Label15
         '
         Me.Label15.AutoSize = True
-        Me.Label15.Font = New System.Drawing.Font(Global.Resources.UiStrings.auc(), 9.75!)
+        Me.Label15.Font = New System.Drawing.Font(Global.Resources.UiStrings.DialogFontName(), 9.75!)
         Me.Label15.Location = New System.Drawing.Point(19, 218)
         Me.Label15.Name = Global.Resources.UiStrings.SettingsLabel15Name()
         Me.Label15.Size = New System.Drawing.Size(155, 16)
@@ -584,16 +584,16 @@ Partial Class SettingsForm
         'Label3
         '
         Me.Label3.AutoSize = True
-        Me.Label3.Font = New System.Drawing.Font(Global.Resources.UiStrings.auc(), 9.75!)
+        Me.Label3.Font = New System.Drawing.Font(Global.Resources.UiStrings.DialogFontName(), 9.75!)
         Me.Label3.Location = New System.Drawing.Point(276, 133)
-        Me.Label3.Name = Global.Resources.UiStrings.azs()
+        Me.Label3.Name = Global.Resources.UiStrings.Label3Name()
         Me.Label3.Size = New System.Drawing.Size(19, 16)
         Me.Label3.TabIndex = 12
         Me.Label3.Text = Global.Resources.UiStrings.SettingsIntervalToText()
         '
         'txtInterval2
         '
-        Me.txtInterval2.Font = New System.Drawing.Font(Global.Resources.UiStrings.auc(), 9.75!)
+        Me.txtInterval2.Font = New System.Drawing.Font(Global.Resources.UiStrings.DialogFontName(), 9.75!)
         Me.txtInterval2.Location = New System.Drawing.Point(297, 131)
         Me.txtInterval2.Name = Global.Resources.UiStrings.SettingsInterval2BoxName()
         Me.txtInterval2.Palette.BaseScheme = CType(29, Nevron.UI.WinForm.Controls.ColorScheme)
@@ -623,7 +623,7 @@ Partial Class SettingsForm
         'Label4
         '
         Me.Label4.AutoSize = True
-        Me.Label4.Font = New System.Drawing.Font(Global.Resources.UiStrings.auc(), 8.25!, CType((System.Drawing.FontStyle.Bold Or System.Drawing.FontStyle.Underline), System.Drawing.FontStyle), System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.Label4.Font = New System.Drawing.Font(Global.Resources.UiStrings.DialogFontName(), 8.25!, CType((System.Drawing.FontStyle.Bold Or System.Drawing.FontStyle.Underline), System.Drawing.FontStyle), System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.Label4.Location = New System.Drawing.Point(19, 87)
         Me.Label4.Name = Global.Resources.UiStrings.SettingsLabel4Name()
         Me.Label4.Size = New System.Drawing.Size(351, 13)
@@ -633,7 +633,7 @@ Partial Class SettingsForm
         'Label5
         '
         Me.Label5.AutoSize = True
-        Me.Label5.Font = New System.Drawing.Font(Global.Resources.UiStrings.auc(), 9.75!)
+        Me.Label5.Font = New System.Drawing.Font(Global.Resources.UiStrings.DialogFontName(), 9.75!)
         Me.Label5.Location = New System.Drawing.Point(337, 133)
         Me.Label5.Name = Global.Resources.UiStrings.SettingsLabel5Name()
         Me.Label5.Size = New System.Drawing.Size(60, 16)
@@ -642,7 +642,7 @@ Partial Class SettingsForm
         '
         'txtInterval
         '
-        Me.txtInterval.Font = New System.Drawing.Font(Global.Resources.UiStrings.auc(), 9.75!)
+        Me.txtInterval.Font = New System.Drawing.Font(Global.Resources.UiStrings.DialogFontName(), 9.75!)
         Me.txtInterval.Location = New System.Drawing.Point(235, 131)
         Me.txtInterval.Name = Global.Resources.UiStrings.SettingsIntervalBoxName()
         Me.txtInterval.Palette.BaseScheme = CType(29, Nevron.UI.WinForm.Controls.ColorScheme)
@@ -672,7 +672,7 @@ Partial Class SettingsForm
         'Label6
         '
         Me.Label6.AutoSize = True
-        Me.Label6.Font = New System.Drawing.Font(Global.Resources.UiStrings.auc(), 9.75!)
+        Me.Label6.Font = New System.Drawing.Font(Global.Resources.UiStrings.DialogFontName(), 9.75!)
         Me.Label6.Location = New System.Drawing.Point(19, 133)
         Me.Label6.Name = Global.Resources.UiStrings.SettingsLabel6Name()
         Me.Label6.Size = New System.Drawing.Size(210, 16)
@@ -702,7 +702,7 @@ Partial Class SettingsForm
         '
         'lblProxyInfo
         '
-        Me.lblProxyInfo.Font = New System.Drawing.Font(Global.Resources.UiStrings.auc(), 9.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.lblProxyInfo.Font = New System.Drawing.Font(Global.Resources.UiStrings.DialogFontName(), 9.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.lblProxyInfo.ForeColor = System.Drawing.Color.FromArgb(CType(CType(193, Byte), Integer), CType(CType(201, Byte), Integer), CType(CType(209, Byte), Integer))
         Me.lblProxyInfo.Location = New System.Drawing.Point(32, 229)
         Me.lblProxyInfo.Name = Global.Resources.UiStrings.SettingsProxyInfoLabelName()
@@ -714,7 +714,7 @@ Partial Class SettingsForm
         'lblProxies
         '
         Me.lblProxies.AutoSize = True
-        Me.lblProxies.Font = New System.Drawing.Font(Global.Resources.UiStrings.auc(), 9.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.lblProxies.Font = New System.Drawing.Font(Global.Resources.UiStrings.DialogFontName(), 9.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.lblProxies.ForeColor = System.Drawing.Color.FromArgb(CType(CType(193, Byte), Integer), CType(CType(201, Byte), Integer), CType(CType(209, Byte), Integer))
         Me.lblProxies.Location = New System.Drawing.Point(32, 197)
         Me.lblProxies.Name = Global.Resources.UiStrings.SettingsProxiesLabelName()
@@ -728,7 +728,7 @@ Partial Class SettingsForm
         Me.chkUseProxyForAllAccounts.ButtonProperties.BorderOffset = 2
         Me.chkUseProxyForAllAccounts.ButtonProperties.ShowFocusRect = False
         Me.chkUseProxyForAllAccounts.AutoSize = True
-        Me.chkUseProxyForAllAccounts.Font = New System.Drawing.Font(Global.Resources.UiStrings.auc(), 9.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.chkUseProxyForAllAccounts.Font = New System.Drawing.Font(Global.Resources.UiStrings.DialogFontName(), 9.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.chkUseProxyForAllAccounts.Location = New System.Drawing.Point(32, 127)
         Me.chkUseProxyForAllAccounts.Name = Global.Resources.UiStrings.SettingsUseProxyForAllCheckName()
         Me.chkUseProxyForAllAccounts.Palette.BaseScheme = CType(29, Nevron.UI.WinForm.Controls.ColorScheme)
@@ -759,7 +759,7 @@ Partial Class SettingsForm
         '
         'txtProxyPassword
         '
-        Me.txtProxyPassword.Font = New System.Drawing.Font(Global.Resources.UiStrings.auc(), 9.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.txtProxyPassword.Font = New System.Drawing.Font(Global.Resources.UiStrings.DialogFontName(), 9.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.txtProxyPassword.Location = New System.Drawing.Point(332, 161)
         Me.txtProxyPassword.Name = Global.Resources.UiStrings.SettingsProxyPasswordBoxName()
         Me.txtProxyPassword.Palette.BaseScheme = CType(29, Nevron.UI.WinForm.Controls.ColorScheme)
@@ -790,9 +790,9 @@ Partial Class SettingsForm
         'Label1
         '
         Me.Label1.AutoSize = True
-        Me.Label1.Font = New System.Drawing.Font(Global.Resources.UiStrings.auc(), 9.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.Label1.Font = New System.Drawing.Font(Global.Resources.UiStrings.DialogFontName(), 9.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.Label1.Location = New System.Drawing.Point(252, 163)
-        Me.Label1.Name = Global.Resources.UiStrings.aue()
+        Me.Label1.Name = Global.Resources.UiStrings.Label1Name()
         Me.Label1.Size = New System.Drawing.Size(71, 16)
         Me.Label1.TabIndex = 15
         Me.Label1.Text = Global.Resources.UiStrings.SettingsProxyPasswordLabelText()
@@ -800,7 +800,7 @@ Partial Class SettingsForm
         '
         'txtProxyUsername
         '
-        Me.txtProxyUsername.Font = New System.Drawing.Font(Global.Resources.UiStrings.auc(), 9.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.txtProxyUsername.Font = New System.Drawing.Font(Global.Resources.UiStrings.DialogFontName(), 9.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.txtProxyUsername.Location = New System.Drawing.Point(332, 135)
         Me.txtProxyUsername.Name = Global.Resources.UiStrings.SettingsProxyUsernameBoxName()
         Me.txtProxyUsername.Palette.BaseScheme = CType(29, Nevron.UI.WinForm.Controls.ColorScheme)
@@ -831,9 +831,9 @@ Partial Class SettingsForm
         'Label2
         '
         Me.Label2.AutoSize = True
-        Me.Label2.Font = New System.Drawing.Font(Global.Resources.UiStrings.auc(), 9.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.Label2.Font = New System.Drawing.Font(Global.Resources.UiStrings.DialogFontName(), 9.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.Label2.Location = New System.Drawing.Point(252, 137)
-        Me.Label2.Name = Global.Resources.UiStrings.dbr()
+        Me.Label2.Name = Global.Resources.UiStrings.Label2Name()
         Me.Label2.Size = New System.Drawing.Size(74, 16)
         Me.Label2.TabIndex = 13
         Me.Label2.Text = Global.Resources.UiStrings.SettingsProxyUsernameLabelText()
@@ -841,7 +841,7 @@ Partial Class SettingsForm
         '
         'txtPort
         '
-        Me.txtPort.Font = New System.Drawing.Font(Global.Resources.UiStrings.auc(), 9.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.txtPort.Font = New System.Drawing.Font(Global.Resources.UiStrings.DialogFontName(), 9.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.txtPort.Location = New System.Drawing.Point(235, 93)
         Me.txtPort.Name = Global.Resources.UiStrings.SettingsPortBoxName()
         Me.txtPort.Palette.BaseScheme = CType(29, Nevron.UI.WinForm.Controls.ColorScheme)
@@ -871,7 +871,7 @@ Partial Class SettingsForm
         'Label8
         '
         Me.Label8.AutoSize = True
-        Me.Label8.Font = New System.Drawing.Font(Global.Resources.UiStrings.auc(), 9.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.Label8.Font = New System.Drawing.Font(Global.Resources.UiStrings.DialogFontName(), 9.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.Label8.Location = New System.Drawing.Point(198, 95)
         Me.Label8.Name = Global.Resources.UiStrings.SettingsLabel8Name()
         Me.Label8.Size = New System.Drawing.Size(35, 16)
@@ -880,7 +880,7 @@ Partial Class SettingsForm
         '
         'txtProxy
         '
-        Me.txtProxy.Font = New System.Drawing.Font(Global.Resources.UiStrings.auc(), 9.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.txtProxy.Font = New System.Drawing.Font(Global.Resources.UiStrings.DialogFontName(), 9.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.txtProxy.Location = New System.Drawing.Point(78, 93)
         Me.txtProxy.Name = Global.Resources.UiStrings.SettingsProxyBoxName()
         Me.txtProxy.Palette.BaseScheme = CType(29, Nevron.UI.WinForm.Controls.ColorScheme)
@@ -910,7 +910,7 @@ Partial Class SettingsForm
         'Label9
         '
         Me.Label9.AutoSize = True
-        Me.Label9.Font = New System.Drawing.Font(Global.Resources.UiStrings.auc(), 9.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.Label9.Font = New System.Drawing.Font(Global.Resources.UiStrings.DialogFontName(), 9.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.Label9.Location = New System.Drawing.Point(29, 95)
         Me.Label9.Name = Global.Resources.UiStrings.SettingsLabel9Name()
         Me.Label9.Size = New System.Drawing.Size(45, 16)
@@ -920,7 +920,7 @@ Partial Class SettingsForm
         'Label7
         '
         Me.Label7.AutoSize = True
-        Me.Label7.Font = New System.Drawing.Font(Global.Resources.UiStrings.auc(), 9.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.Label7.Font = New System.Drawing.Font(Global.Resources.UiStrings.DialogFontName(), 9.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.Label7.Location = New System.Drawing.Point(29, 26)
         Me.Label7.Name = Global.Resources.UiStrings.SettingsLabel7Name()
         Me.Label7.Size = New System.Drawing.Size(177, 16)
@@ -963,7 +963,7 @@ Partial Class SettingsForm
         Me.chkDisableBrowserImages.ButtonProperties.BorderOffset = 2
         Me.chkDisableBrowserImages.ButtonProperties.ShowFocusRect = False
         Me.chkDisableBrowserImages.AutoSize = True
-        Me.chkDisableBrowserImages.Font = New System.Drawing.Font(Global.Resources.UiStrings.auc(), 9.75!)
+        Me.chkDisableBrowserImages.Font = New System.Drawing.Font(Global.Resources.UiStrings.DialogFontName(), 9.75!)
         Me.chkDisableBrowserImages.ImeMode = System.Windows.Forms.ImeMode.NoControl
         Me.chkDisableBrowserImages.Location = New System.Drawing.Point(33, 246)
         Me.chkDisableBrowserImages.Name = Global.Resources.UiStrings.SettingsDisableImagesCheckName()
@@ -1001,7 +1001,7 @@ Partial Class SettingsForm
         Me.ClientSize = New System.Drawing.Size(425, 459)
         Me.ControlBox = False
         Me.Controls.Add(Me.NGrouper1)
-        Me.Icon = CType(resources.GetObject(Global.Resources.UiStrings.aun()), System.Drawing.Icon)
+        Me.Icon = CType(resources.GetObject(Global.Resources.UiStrings.FormIconResourceKey()), System.Drawing.Icon)
         Me.Name = Global.Resources.UiStrings.SettingsFormName()
         Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterScreen
         Me.Text = Global.Resources.UiStrings.SettingsTitle()

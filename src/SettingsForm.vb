@@ -185,34 +185,34 @@ Public Class SettingsForm
         ' so the controls nested in the tabs keep their designer colours.
         For Each aControl In Me.Controls
 
-            ' Each line reads the auv() property of the control and late-binds a scheme or colour
+            ' Each line reads the PaletteProperty() property of the control and late-binds a scheme or colour
             ' onto the object it returns.
-            CallByName(CallByName(aControl, Global.Resources.UiStrings.auv(), CallType.Get), Global.Resources.UiStrings.ayf(), CallType.Let, CType(29, Nevron.UI.WinForm.Controls.ColorScheme))
-            CallByName(CallByName(aControl, Global.Resources.UiStrings.auv(), CallType.Get), Global.Resources.UiStrings.ayg(), CallType.Let, Color.FromArgb(65, 131, 111))
-            CallByName(CallByName(aControl, Global.Resources.UiStrings.auv(), CallType.Get), Global.Resources.UiStrings.SettingsPaletteCaptionMember(), CallType.Let, Color.FromArgb(63, 92, 122))
-            CallByName(CallByName(aControl, Global.Resources.UiStrings.auv(), CallType.Get), Global.Resources.UiStrings.ayi(), CallType.Let, Color.FromArgb(255, 255, 255))
-            CallByName(CallByName(aControl, Global.Resources.UiStrings.auv(), CallType.Get), Global.Resources.UiStrings.ayj(), CallType.Let, Color.FromArgb(63, 92, 122))
-            CallByName(CallByName(aControl, Global.Resources.UiStrings.auv(), CallType.Get), Global.Resources.UiStrings.ayk(), CallType.Let, Color.FromArgb(63, 92, 122))
-            CallByName(CallByName(aControl, Global.Resources.UiStrings.auv(), CallType.Get), Global.Resources.UiStrings.ayl(), CallType.Let, Color.FromArgb(55, 80, 106))
-            CallByName(CallByName(aControl, Global.Resources.UiStrings.auv(), CallType.Get), Global.Resources.UiStrings.aym(), CallType.Let, Color.FromArgb(65, 131, 111))
-            CallByName(CallByName(aControl, Global.Resources.UiStrings.auv(), CallType.Get), Global.Resources.UiStrings.ayn(), CallType.Let, Color.FromArgb(55, 80, 106))
-            CallByName(CallByName(aControl, Global.Resources.UiStrings.auv(), CallType.Get), Global.Resources.UiStrings.ayo(), CallType.Let, Color.FromArgb(55, 80, 106))
-            CallByName(CallByName(aControl, Global.Resources.UiStrings.auv(), CallType.Get), Global.Resources.UiStrings.ayp(), CallType.Let, Color.FromArgb(193, 201, 209))
-            CallByName(CallByName(aControl, Global.Resources.UiStrings.auv(), CallType.Get), Global.Resources.UiStrings.ayq(), CallType.Let, Color.FromArgb(55, 80, 106))
-            CallByName(CallByName(aControl, Global.Resources.UiStrings.auv(), CallType.Get), Global.Resources.UiStrings.ayr(), CallType.Let, Color.FromArgb(55, 80, 106))
-            CallByName(CallByName(aControl, Global.Resources.UiStrings.auv(), CallType.Get), Global.Resources.UiStrings.ays(), CallType.Let, Color.FromArgb(55, 80, 106))
-            CallByName(CallByName(aControl, Global.Resources.UiStrings.auv(), CallType.Get), Global.Resources.UiStrings.ayt(), CallType.Let, Color.FromArgb(105, 124, 142))
-            CallByName(CallByName(aControl, Global.Resources.UiStrings.auv(), CallType.Get), Global.Resources.UiStrings.ayu(), CallType.Let, Color.FromArgb(119, 191, 167))
-            CallByName(CallByName(aControl, Global.Resources.UiStrings.auv(), CallType.Get), Global.Resources.UiStrings.ayv(), CallType.Let, Color.FromArgb(0, 0, 0))
-            CallByName(CallByName(aControl, Global.Resources.UiStrings.auv(), CallType.Get), Global.Resources.UiStrings.ayw(), CallType.Let, Color.FromArgb(63, 92, 122))
-            CallByName(CallByName(aControl, Global.Resources.UiStrings.auv(), CallType.Get), Global.Resources.UiStrings.ayx(), CallType.Let, Color.FromArgb(63, 92, 122))
-            CallByName(CallByName(aControl, Global.Resources.UiStrings.auv(), CallType.Get), Global.Resources.UiStrings.ayy(), CallType.Let, Color.FromArgb(107, 182, 159))
-            CallByName(CallByName(aControl, Global.Resources.UiStrings.auv(), CallType.Get), Global.Resources.UiStrings.ayz(), CallType.Let, Color.FromArgb(255, 255, 255))
-            CallByName(CallByName(aControl, Global.Resources.UiStrings.auv(), CallType.Get), Global.Resources.UiStrings.aza(), CallType.Let, Color.FromArgb(0, 0, 0))
+            CallByName(CallByName(aControl, Global.Resources.UiStrings.PaletteProperty(), CallType.Get), Global.Resources.UiStrings.PaletteBaseSchemeMember(), CallType.Let, CType(29, Nevron.UI.WinForm.Controls.ColorScheme))
+            CallByName(CallByName(aControl, Global.Resources.UiStrings.PaletteProperty(), CallType.Get), Global.Resources.UiStrings.PaletteBorderMember(), CallType.Let, Color.FromArgb(65, 131, 111))
+            CallByName(CallByName(aControl, Global.Resources.UiStrings.PaletteProperty(), CallType.Get), Global.Resources.UiStrings.SettingsPaletteCaptionMember(), CallType.Let, Color.FromArgb(63, 92, 122))
+            CallByName(CallByName(aControl, Global.Resources.UiStrings.PaletteProperty(), CallType.Get), Global.Resources.UiStrings.PaletteCaptionTextMember(), CallType.Let, Color.FromArgb(255, 255, 255))
+            CallByName(CallByName(aControl, Global.Resources.UiStrings.PaletteProperty(), CallType.Get), Global.Resources.UiStrings.PaletteCheckedDarkMember(), CallType.Let, Color.FromArgb(63, 92, 122))
+            CallByName(CallByName(aControl, Global.Resources.UiStrings.PaletteProperty(), CallType.Get), Global.Resources.UiStrings.PaletteCheckedLightMember(), CallType.Let, Color.FromArgb(63, 92, 122))
+            CallByName(CallByName(aControl, Global.Resources.UiStrings.PaletteProperty(), CallType.Get), Global.Resources.UiStrings.PaletteControlMember(), CallType.Let, Color.FromArgb(55, 80, 106))
+            CallByName(CallByName(aControl, Global.Resources.UiStrings.PaletteProperty(), CallType.Get), Global.Resources.UiStrings.PaletteControlBorderMember(), CallType.Let, Color.FromArgb(65, 131, 111))
+            CallByName(CallByName(aControl, Global.Resources.UiStrings.PaletteProperty(), CallType.Get), Global.Resources.UiStrings.PaletteControlDarkMember(), CallType.Let, Color.FromArgb(55, 80, 106))
+            CallByName(CallByName(aControl, Global.Resources.UiStrings.PaletteProperty(), CallType.Get), Global.Resources.UiStrings.PaletteControlLightMember(), CallType.Let, Color.FromArgb(55, 80, 106))
+            CallByName(CallByName(aControl, Global.Resources.UiStrings.PaletteProperty(), CallType.Get), Global.Resources.UiStrings.PaletteControlTextMember(), CallType.Let, Color.FromArgb(193, 201, 209))
+            CallByName(CallByName(aControl, Global.Resources.UiStrings.PaletteProperty(), CallType.Get), Global.Resources.UiStrings.PaletteHighlightMember(), CallType.Let, Color.FromArgb(55, 80, 106))
+            CallByName(CallByName(aControl, Global.Resources.UiStrings.PaletteProperty(), CallType.Get), Global.Resources.UiStrings.PaletteHighlightDarkMember(), CallType.Let, Color.FromArgb(55, 80, 106))
+            CallByName(CallByName(aControl, Global.Resources.UiStrings.PaletteProperty(), CallType.Get), Global.Resources.UiStrings.PaletteHighlightLightMember(), CallType.Let, Color.FromArgb(55, 80, 106))
+            CallByName(CallByName(aControl, Global.Resources.UiStrings.PaletteProperty(), CallType.Get), Global.Resources.UiStrings.PaletteHighlightTextMember(), CallType.Let, Color.FromArgb(105, 124, 142))
+            CallByName(CallByName(aControl, Global.Resources.UiStrings.PaletteProperty(), CallType.Get), Global.Resources.UiStrings.PaletteMenuMember(), CallType.Let, Color.FromArgb(119, 191, 167))
+            CallByName(CallByName(aControl, Global.Resources.UiStrings.PaletteProperty(), CallType.Get), Global.Resources.UiStrings.PaletteMenuTextMember(), CallType.Let, Color.FromArgb(0, 0, 0))
+            CallByName(CallByName(aControl, Global.Resources.UiStrings.PaletteProperty(), CallType.Get), Global.Resources.UiStrings.PalettePressedDarkMember(), CallType.Let, Color.FromArgb(63, 92, 122))
+            CallByName(CallByName(aControl, Global.Resources.UiStrings.PaletteProperty(), CallType.Get), Global.Resources.UiStrings.PalettePressedLightMember(), CallType.Let, Color.FromArgb(63, 92, 122))
+            CallByName(CallByName(aControl, Global.Resources.UiStrings.PaletteProperty(), CallType.Get), Global.Resources.UiStrings.PaletteSelectedBorderMember(), CallType.Let, Color.FromArgb(107, 182, 159))
+            CallByName(CallByName(aControl, Global.Resources.UiStrings.PaletteProperty(), CallType.Get), Global.Resources.UiStrings.PaletteWindowMember(), CallType.Let, Color.FromArgb(255, 255, 255))
+            CallByName(CallByName(aControl, Global.Resources.UiStrings.PaletteProperty(), CallType.Get), Global.Resources.UiStrings.PaletteWindowTextMember(), CallType.Let, Color.FromArgb(0, 0, 0))
 
             ' Only direct children that are Labels get the extra WhiteSmoke assignment.
             If TypeOf aControl Is Label Then
-                CallByName(aControl, Global.Resources.UiStrings.azb(), CallType.Let, Color.WhiteSmoke)
+                CallByName(aControl, Global.Resources.UiStrings.ForeColorProperty(), CallType.Let, Color.WhiteSmoke)
             End If
 
         Next

@@ -38,27 +38,27 @@ Partial Class TrialExpiredForm
         '
         'lblLine1
         '
-        Me.lblLine1.Font = New System.Drawing.Font(UiStrings.auc(), 9.75!)
+        Me.lblLine1.Font = New System.Drawing.Font(UiStrings.DialogFontName(), 9.75!)
         Me.lblLine1.Location = New System.Drawing.Point(24, 29)
-        Me.lblLine1.Name = UiStrings.dfx()
+        Me.lblLine1.Name = UiStrings.Line1LabelName()
         Me.lblLine1.Size = New System.Drawing.Size(268, 23)
         Me.lblLine1.TabIndex = 17
-        Me.lblLine1.Text = UiStrings.dol()
+        Me.lblLine1.Text = UiStrings.TrialThanksText()
         '
         'lblLine2
         '
-        Me.lblLine2.Font = New System.Drawing.Font(UiStrings.auc(), 9.75!)
+        Me.lblLine2.Font = New System.Drawing.Font(UiStrings.DialogFontName(), 9.75!)
         Me.lblLine2.Location = New System.Drawing.Point(24, 71)
-        Me.lblLine2.Name = UiStrings.dom()
+        Me.lblLine2.Name = UiStrings.Line2LabelName()
         Me.lblLine2.Size = New System.Drawing.Size(438, 36)
         Me.lblLine2.TabIndex = 16
-        Me.lblLine2.Text = UiStrings.don()
+        Me.lblLine2.Text = UiStrings.TrialNoticeText()
         '
         'btnBuyNow
         '
-        Me.btnBuyNow.Font = New System.Drawing.Font(UiStrings.auc(), 9.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.btnBuyNow.Font = New System.Drawing.Font(UiStrings.DialogFontName(), 9.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.btnBuyNow.Location = New System.Drawing.Point(23, 138)
-        Me.btnBuyNow.Name = UiStrings.doo()
+        Me.btnBuyNow.Name = UiStrings.BuyNowButtonName()
         Me.btnBuyNow.Palette.BaseScheme = Nevron.UI.WinForm.Controls.ColorScheme.Custom
         Me.btnBuyNow.Palette.Border = System.Drawing.Color.FromArgb(CType(CType(65, Byte), Integer), CType(CType(131, Byte), Integer), CType(CType(111, Byte), Integer))
         Me.btnBuyNow.Palette.Caption = System.Drawing.Color.FromArgb(CType(CType(65, Byte), Integer), CType(CType(131, Byte), Integer), CType(CType(111, Byte), Integer))
@@ -81,14 +81,14 @@ Partial Class TrialExpiredForm
         Me.btnBuyNow.Palette.Window = System.Drawing.Color.FromArgb(CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer))
         Me.btnBuyNow.Size = New System.Drawing.Size(131, 45)
         Me.btnBuyNow.TabIndex = 209
-        Me.btnBuyNow.Text = UiStrings.dop()
+        Me.btnBuyNow.Text = UiStrings.BuyNowButtonText()
         Me.btnBuyNow.UseVisualStyleBackColor = False
         '
         'btnContinueTrial
         '
-        Me.btnContinueTrial.Font = New System.Drawing.Font(UiStrings.auc(), 9.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.btnContinueTrial.Font = New System.Drawing.Font(UiStrings.DialogFontName(), 9.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.btnContinueTrial.Location = New System.Drawing.Point(331, 138)
-        Me.btnContinueTrial.Name = UiStrings.doq()
+        Me.btnContinueTrial.Name = UiStrings.ContinueTrialButtonName()
         Me.btnContinueTrial.Palette.BaseScheme = Nevron.UI.WinForm.Controls.ColorScheme.Custom
         Me.btnContinueTrial.Palette.Border = System.Drawing.Color.FromArgb(CType(CType(65, Byte), Integer), CType(CType(131, Byte), Integer), CType(CType(111, Byte), Integer))
         Me.btnContinueTrial.Palette.Caption = System.Drawing.Color.FromArgb(CType(CType(65, Byte), Integer), CType(CType(131, Byte), Integer), CType(CType(111, Byte), Integer))
@@ -111,14 +111,14 @@ Partial Class TrialExpiredForm
         Me.btnContinueTrial.Palette.Window = System.Drawing.Color.FromArgb(CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer))
         Me.btnContinueTrial.Size = New System.Drawing.Size(131, 45)
         Me.btnContinueTrial.TabIndex = 211
-        Me.btnContinueTrial.Text = UiStrings.dor()
+        Me.btnContinueTrial.Text = UiStrings.ContinueTrialButtonText()
         Me.btnContinueTrial.UseVisualStyleBackColor = False
         '
         'btnActivate
         '
-        Me.btnActivate.Font = New System.Drawing.Font(UiStrings.auc(), 9.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.btnActivate.Font = New System.Drawing.Font(UiStrings.DialogFontName(), 9.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.btnActivate.Location = New System.Drawing.Point(177, 138)
-        Me.btnActivate.Name = UiStrings.aug()
+        Me.btnActivate.Name = UiStrings.ActivateButtonName()
         Me.btnActivate.Palette.BaseScheme = Nevron.UI.WinForm.Controls.ColorScheme.Custom
         Me.btnActivate.Palette.Border = System.Drawing.Color.FromArgb(CType(CType(65, Byte), Integer), CType(CType(131, Byte), Integer), CType(CType(111, Byte), Integer))
         Me.btnActivate.Palette.Caption = System.Drawing.Color.FromArgb(CType(CType(65, Byte), Integer), CType(CType(131, Byte), Integer), CType(CType(111, Byte), Integer))
@@ -141,39 +141,39 @@ Partial Class TrialExpiredForm
         Me.btnActivate.Palette.Window = System.Drawing.Color.FromArgb(CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer))
         Me.btnActivate.Size = New System.Drawing.Size(131, 45)
         Me.btnActivate.TabIndex = 210
-        Me.btnActivate.Text = UiStrings.dos()
+        Me.btnActivate.Text = UiStrings.ActivateButtonText()
         Me.btnActivate.UseVisualStyleBackColor = False
         '
         'Label3
         '
-        Me.Label3.Font = New System.Drawing.Font(UiStrings.bbt(), 11.25!, CType((System.Drawing.FontStyle.Bold Or System.Drawing.FontStyle.Italic), System.Drawing.FontStyle), System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.Label3.Font = New System.Drawing.Font(UiStrings.TrialLabelFontName(), 11.25!, CType((System.Drawing.FontStyle.Bold Or System.Drawing.FontStyle.Italic), System.Drawing.FontStyle), System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.Label3.ForeColor = System.Drawing.Color.Blue
         Me.Label3.Location = New System.Drawing.Point(23, 284)
-        Me.Label3.Name = UiStrings.azs()
+        Me.Label3.Name = UiStrings.Label3Name()
         Me.Label3.Size = New System.Drawing.Size(439, 23)
         Me.Label3.TabIndex = 214
-        Me.Label3.Text = UiStrings.dot()
+        Me.Label3.Text = UiStrings.FaqLinkText()
         Me.Label3.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
         '
         'Label2
         '
-        Me.Label2.Font = New System.Drawing.Font(UiStrings.bbt(), 11.25!, CType((System.Drawing.FontStyle.Bold Or System.Drawing.FontStyle.Italic), System.Drawing.FontStyle), System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.Label2.Font = New System.Drawing.Font(UiStrings.TrialLabelFontName(), 11.25!, CType((System.Drawing.FontStyle.Bold Or System.Drawing.FontStyle.Italic), System.Drawing.FontStyle), System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.Label2.ForeColor = System.Drawing.Color.Blue
         Me.Label2.Location = New System.Drawing.Point(23, 249)
-        Me.Label2.Name = UiStrings.dbr()
+        Me.Label2.Name = UiStrings.Label2Name()
         Me.Label2.Size = New System.Drawing.Size(439, 23)
         Me.Label2.TabIndex = 213
-        Me.Label2.Text = UiStrings.dou()
+        Me.Label2.Text = UiStrings.TutorialsLinkText()
         Me.Label2.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
         '
         'Label1
         '
-        Me.Label1.Font = New System.Drawing.Font(UiStrings.bbt(), 11.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.Label1.Font = New System.Drawing.Font(UiStrings.TrialLabelFontName(), 11.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.Label1.Location = New System.Drawing.Point(23, 212)
-        Me.Label1.Name = UiStrings.aue()
+        Me.Label1.Name = UiStrings.Label1Name()
         Me.Label1.Size = New System.Drawing.Size(439, 23)
         Me.Label1.TabIndex = 212
-        Me.Label1.Text = UiStrings.dov()
+        Me.Label1.Text = UiStrings.HelpHeaderText()
         Me.Label1.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
         '
         'bwERROR
@@ -195,11 +195,11 @@ Partial Class TrialExpiredForm
         Me.Controls.Add(Me.lblLine1)
         Me.Controls.Add(Me.lblLine2)
         Me.FormBorderStyle = System.Windows.Forms.FormBorderStyle.FixedDialog
-        Me.Icon = CType(resourceManager.GetObject(UiStrings.aun()), System.Drawing.Icon)
+        Me.Icon = CType(resourceManager.GetObject(UiStrings.FormIconResourceKey()), System.Drawing.Icon)
         Me.KeyPreview = True
-        Me.Name = UiStrings.dow()
+        Me.Name = UiStrings.TrialExpiredFormName()
         Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterScreen
-        Me.Text = UiStrings.dox()
+        Me.Text = UiStrings.TrialTitle()
         Me.ResumeLayout(False)
 
     End Sub

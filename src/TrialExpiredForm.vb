@@ -55,7 +55,7 @@ Partial Public Class TrialExpiredForm
 
         For Each item As Object In Me.Controls
             If Not TypeOf item Is DateTimePicker Then
-                CallByName(CallByName(item, UiStrings.auv(), CallType.Get), UiStrings.auw(), CallType.Let, value)
+                CallByName(CallByName(item, UiStrings.PaletteProperty(), CallType.Get), UiStrings.ControlSchemeMember(), CallType.Let, value)
             End If
         Next
 

@@ -86,7 +86,7 @@ Partial Class WelcomeDialog
         Me.chkDontShowAgain.AutoSize = True
         Me.chkDontShowAgain.ButtonProperties.BorderOffset = 2
         Me.chkDontShowAgain.ButtonProperties.ShowFocusRect = False
-        Me.chkDontShowAgain.Font = New System.Drawing.Font(Resources.UiStrings.auc(), 9.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.chkDontShowAgain.Font = New System.Drawing.Font(Resources.UiStrings.DialogFontName(), 9.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.chkDontShowAgain.Location = New System.Drawing.Point(36, 293)
         Me.chkDontShowAgain.Name = Resources.UiStrings.WelcomeDontShowAgainCheckName()
         Me.chkDontShowAgain.Palette.BaseScheme = Nevron.UI.WinForm.Controls.ColorScheme.Custom
@@ -118,9 +118,9 @@ Partial Class WelcomeDialog
         'Label3
         '
         Me.Label3.BackColor = System.Drawing.Color.Transparent
-        Me.Label3.Font = New System.Drawing.Font(Resources.UiStrings.auc(), 9.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.Label3.Font = New System.Drawing.Font(Resources.UiStrings.DialogFontName(), 9.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.Label3.Location = New System.Drawing.Point(33, 197)
-        Me.Label3.Name = Resources.UiStrings.azs()
+        Me.Label3.Name = Resources.UiStrings.Label3Name()
         Me.Label3.Size = New System.Drawing.Size(371, 81)
         Me.Label3.TabIndex = 4
         Me.Label3.Text = resourceManager.GetString(Resources.UiStrings.WelcomeLabel3ResourceKey())
@@ -128,9 +128,9 @@ Partial Class WelcomeDialog
         'Label2
         '
         Me.Label2.BackColor = System.Drawing.Color.Transparent
-        Me.Label2.Font = New System.Drawing.Font(Resources.UiStrings.auc(), 9.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.Label2.Font = New System.Drawing.Font(Resources.UiStrings.DialogFontName(), 9.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.Label2.Location = New System.Drawing.Point(33, 127)
-        Me.Label2.Name = Resources.UiStrings.dbr()
+        Me.Label2.Name = Resources.UiStrings.Label2Name()
         Me.Label2.Size = New System.Drawing.Size(371, 70)
         Me.Label2.TabIndex = 3
         Me.Label2.Text = Resources.UiStrings.WelcomeGuideText()
@@ -163,16 +163,16 @@ Partial Class WelcomeDialog
         Me.btnOK.Palette.Window = System.Drawing.Color.FromArgb(CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer))
         Me.btnOK.Size = New System.Drawing.Size(77, 26)
         Me.btnOK.TabIndex = 1
-        Me.btnOK.Text = Resources.UiStrings.biu()
+        Me.btnOK.Text = Resources.UiStrings.DialogOkButtonText()
         Me.btnOK.UseVisualStyleBackColor = False
         '
         'Label1
         '
         Me.Label1.AutoSize = True
         Me.Label1.BackColor = System.Drawing.Color.Transparent
-        Me.Label1.Font = New System.Drawing.Font(Resources.UiStrings.auc(), 9.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.Label1.Font = New System.Drawing.Font(Resources.UiStrings.DialogFontName(), 9.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.Label1.Location = New System.Drawing.Point(33, 94)
-        Me.Label1.Name = Resources.UiStrings.aue()
+        Me.Label1.Name = Resources.UiStrings.Label1Name()
         Me.Label1.Size = New System.Drawing.Size(376, 16)
         Me.Label1.TabIndex = 0
         Me.Label1.Text = Resources.UiStrings.WelcomeIntroText()
@@ -184,7 +184,7 @@ Partial Class WelcomeDialog
         Me.ClientSize = New System.Drawing.Size(436, 383)
         Me.ControlBox = False
         Me.Controls.Add(Me.NGrouper1)
-        Me.Icon = CType(resourceManager.GetObject(Resources.UiStrings.aun()), System.Drawing.Icon)
+        Me.Icon = CType(resourceManager.GetObject(Resources.UiStrings.FormIconResourceKey()), System.Drawing.Icon)
         Me.Name = Resources.UiStrings.WelcomeFormName()
         Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterScreen
         Me.Text = Resources.UiStrings.WelcomeTitle()
