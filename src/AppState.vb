@@ -20,8 +20,8 @@ Module AppState
     Public StatusText As String = String.Empty
     Public ErrorURL As String = String.Empty
     Public g_sLastSentEmailFile As String = String.Empty
-    Public aiu As String = String.Empty
-    Public aiz As String = "https://www.tumblr.com"
+    Public LoggedInAccount As String = String.Empty
+    Public OriginUrl As String = "https://www.tumblr.com"
     Public YES As String = "Yes"
 
     Public StartupStage As Integer
@@ -31,8 +31,8 @@ Module AppState
     Public StopThread As Boolean
     Public AlarmCancelled As Boolean
     Public isKilled As Boolean
-    Public aiv As Boolean
-    Public aje As Boolean
+    Public StopScraping As Boolean
+    Public CleanExit As Boolean
 
     Public GibraltarDir As String = "/Gibraltar/Logs"
     Public strErrorLatest As String = "/ErrorReport.glp"
@@ -136,12 +136,12 @@ Module AppState
         Return New With {.LatestVersion = GetBetween(text, startText, endText, includeDelimiters)}
     End Function
 
-    Public Function ajg(ByVal text As String, ByVal marker As String) As Integer
+    Public Function CountOccurrences(ByVal text As String, ByVal marker As String) As Integer
         If String.IsNullOrEmpty(text) Or String.IsNullOrEmpty(marker) Then Return 0
         Return (text.Length - text.Replace(marker, String.Empty).Length) \ marker.Length
     End Function
 
-    Public Sub ajg(Optional ByVal busy As Boolean = True)
+    Public Sub SetWaitCursor(Optional ByVal busy As Boolean = True)
         Application.UseWaitCursor = busy
     End Sub
 

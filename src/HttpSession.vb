@@ -87,7 +87,7 @@ Public Class HttpSession
             Me.httpRequest.Headers.Add(UiStrings.UpgradeInsecureRequestsHeader(), UiStrings.UpgradeInsecureRequestsValue())
             Me.httpRequest.KeepAlive = True
             Me.httpRequest.Headers.Add(UiStrings.CacheControlHeader(), UiStrings.CacheControlValue())
-            Me.httpRequest.Headers.Add(UiStrings.OriginHeader(), AppState.aiz)
+            Me.httpRequest.Headers.Add(UiStrings.OriginHeader(), AppState.OriginUrl)
             Me.httpRequest.Headers.Add(UiStrings.RequestedWithHeader(), UiStrings.RequestedWithValue())
             ' Sharing the container lets cookies from earlier calls go out with this request.
             Me.httpRequest.CookieContainer = Me.Cookies

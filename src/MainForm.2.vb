@@ -17,12 +17,12 @@ Partial Public Class MainForm
 
 
     ''' <summary>
-    ''' Runs after the form has closed. When AppState.aje is False, it ends the current process at
+    ''' Runs after the form has closed. When AppState.CleanExit is False, it ends the current process at
     ''' once with Process.Kill instead of going through the normal application exit.
     ''' </summary>
     Private Sub OnFormClosed(ByVal sender As Object, ByVal e As FormClosedEventArgs) Handles Me.FormClosed
         AppState.WriteLog(AppState.AppDirectory & UiStrings.StartupLogFile(), True, UiStrings.FormClosedLog())
-        If AppState.aje = False Then
+        If AppState.CleanExit = False Then
             AppState.WriteLog(AppState.AppDirectory & UiStrings.StartupLogFile(), True, UiStrings.EndingProcessLog())
             System.Diagnostics.Process.GetCurrentProcess.Kill()
             AppState.WriteLog(AppState.AppDirectory & UiStrings.StartupLogFile(), True, UiStrings.ProcessEndRequestedLog())
@@ -42,7 +42,7 @@ Partial Public Class MainForm
 
         AppState.WriteLog(AppState.AppDirectory & UiStrings.StartupLogFile(), True, UiStrings.SettingsSavedLog())
 
-        If AppState.aje = False Then
+        If AppState.CleanExit = False Then
             AppState.WriteLog(AppState.AppDirectory & UiStrings.StartupLogFile(), True, UiStrings.UncleanExitLog())
             AppState.WriteLog(AppState.AppDirectory & UiStrings.StartupLogFile(), True, UiStrings.ProcessEndPendingLog())
         End If
@@ -131,12 +131,12 @@ Partial Public Class MainForm
 
             AppState.StartupStage = 4
             Trace.TraceInformation(UiStrings.StartupRoutinesTrace())
-            AppState.ajg()
+            AppState.SetWaitCursor()
             AppState.WriteLog(AppState.AppDirectory & UiStrings.StartupLogFile(), True, UiStrings.StartupRoutinesDoneLog())
             AppState.WriteLog(AppState.AppDirectory & UiStrings.StartupLogFile(), True, UiStrings.UpgradingDatabaseLog())
 
             AppState.StartupStage = 5
-            ' Runs after the connection is open and after the parameterless AppState.ajg() call,
+            ' Runs after the connection is open and after the AppState.SetWaitCursor() call,
             ' so any upgrade works on the open connection.
             DatabaseHelper.UpgradeDatabase()
 
@@ -173,7 +173,7 @@ Partial Public Class MainForm
             AppState.WriteLog(AppState.AppDirectory & UiStrings.StartupLogFile(), True, UiStrings.UpdateCheck2DoneLog())
 
             AppState.StartupStage = 8
-            AppState.ajg(False)
+            AppState.SetWaitCursor(False)
             AppState.StartupStage = 9
             Trace.TraceInformation(UiStrings.StartupChecksCompleteTrace())
 
@@ -184,12 +184,12 @@ Partial Public Class MainForm
             ' passed.
             ShowLoginDialog(False)
             AppState.StartupStage = 10
-            Trace.TraceInformation(UiStrings.LoggedInTrace() & AppState.aiu)
+            Trace.TraceInformation(UiStrings.LoggedInTrace() & AppState.LoggedInAccount)
 
             AppState.WriteLog(AppState.AppDirectory & UiStrings.StartupLogFile(), True, UiStrings.LoginDialogClosedLog())
 
             AppState.StartupStage = 11
-            Trace.TraceInformation(UiStrings.FormLoadFinishedTrace() & AppState.aiu)
+            Trace.TraceInformation(UiStrings.FormLoadFinishedTrace() & AppState.LoggedInAccount)
 
             ' The timer is enabled last, so its ticks never run against a half-loaded form.
             tmrCheckReg.Enabled = True

@@ -381,7 +381,7 @@ Partial Public Class MainForm
         node = doc.DocumentNode.SelectSingleNode("//a[@class='posts']")
         If node IsNot Nothing Then AppState.CurrentBlog = node.GetAttributeValue("data-blog", UiStrings.EmptyText())
         ParseBlogStats()
-        AppState.aiu = AppState.CurrentAccount
+        AppState.LoggedInAccount = AppState.CurrentAccount
         _isLoggedIn = True
         Return True
     End Function

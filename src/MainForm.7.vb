@@ -269,11 +269,11 @@ Partial Public Class MainForm
                     End If
                 ElseIf source = Resources.UiStrings.SearchSource Then
 
-                    ' The loop bound comes from the two-argument ajg call on _lastStatus. For … To
+                    ' The loop bound comes from the AppState.CountOccurrences call on _lastStatus. For … To
                     ' includes the bound, so a result of 4 gives five passes.
-                    Trace.TraceInformation(Resources.UiStrings.SearchResultsTrace & AppState.ajg(_lastStatus, Resources.UiStrings.BlogNameMarker))
+                    Trace.TraceInformation(Resources.UiStrings.SearchResultsTrace & AppState.CountOccurrences(_lastStatus, Resources.UiStrings.BlogNameMarker))
 
-                    For loopvar As Integer = 0 To AppState.ajg(_lastStatus, Resources.UiStrings.BlogNameMarker)
+                    For loopvar As Integer = 0 To AppState.CountOccurrences(_lastStatus, Resources.UiStrings.BlogNameMarker)
                         ' Each pass asks GetBetween for a fragment of the current _lastStatus. That
                         ' fragment is removed below, which changes what the next pass gets back.
                         sNewFeed = CStr(AppState.GetBetween(_lastStatus, Resources.UiStrings.BlogNameMarker, Resources.UiStrings.CommaText, True))
@@ -618,9 +618,9 @@ Partial Public Class MainForm
                         Next
                     ElseIf doc.DocumentNode.SelectSingleNode(Resources.UiStrings.PostLinkXPathPrefix + baseUrl.TrimEnd(New Char() {"/"c}) + Resources.UiStrings.PostLinkXPathSuffix) IsNot Nothing Then
                         For Each node As HtmlAgilityPack.HtmlNode In doc.DocumentNode.SelectNodes(Resources.UiStrings.PostLinkXPathPrefix + baseUrl.TrimEnd(New Char() {"/"c}) + Resources.UiStrings.PostLinkXPathSuffix) ':last() marks the last post address in feed
-                            ' AppState.aiv is checked on every node, so setting it stops this loop
+                            ' AppState.StopScraping is checked on every node, so setting it stops this loop
                             ' early. It also suppresses the next-page step below.
-                            If AppState.aiv Then Exit For
+                            If AppState.StopScraping Then Exit For
                             ' A node whose address contains the previous node's address is
                             ' skipped. The first node is never skipped because sNewFeedTerminator
                             ' still equals ata then.
@@ -684,10 +684,10 @@ Partial Public Class MainForm
                 End If
                 Trace.TraceInformation(Resources.UiStrings.UsersCollectedTrace)
             End If
-            ' The next-page value is derived only when no limit was reached and aiv is not set.
+            ' The next-page value is derived only when no limit was reached and StopScraping is not set.
             ' For LikedBySource sources nothing is assigned, so _captchaText keeps whatever it held before
             ' this call.
-            If Not IsMatching And Not AppState.aiv Then
+            If Not IsMatching And Not AppState.StopScraping Then
 
                 Trace.TraceInformation(Resources.UiStrings.LookingForNextPageTrace)
 
@@ -725,7 +725,7 @@ Partial Public Class MainForm
                 End If
             Else
 
-                ' Once a limit was reached or aiv was set, the return value is ata, so the caller
+                ' Once a limit was reached or StopScraping was set, the return value is ata, so the caller
                 ' gets no next page.
                 _captchaText = Resources.UiStrings.ata
 

@@ -41,7 +41,7 @@ Public Class SettingsAndMenuTests
         Assert.Equal(1, OpenSettings(Form.TimeDelayToolStripMenuItem2, close))
         Assert.Equal(2, OpenSettings(Form.ProxyToolStripMenuItem2, close))
 
-        AppState.aje = True
+        AppState.CleanExit = True
         Dim failureTab As Integer = -1
         Using OnNextDialog(Sub(box) box.Close(),
                            Sub(f)
@@ -51,7 +51,7 @@ Public Class SettingsAndMenuTests
                            Sub(box) box.Close())
             Run("OnLoadFailed", Nothing, New EO.WebBrowser.LoadFailedEventArgs("http://127.0.0.1/", 130, "ERR_PROXY_CONNECTION_FAILED"))
         End Using
-        AppState.aje = False
+        AppState.CleanExit = False
         Assert.Equal(2, failureTab)
         Assert.False(Form.Visible)
     End Sub
@@ -180,9 +180,9 @@ Public Class SettingsAndMenuTests
         SignedIn("closing")
         Form.txtFollowSendAmount.Text = "42"
         Form.cboScrapeGatherFrom.SelectedIndex = 1
-        AppState.aje = True
+        AppState.CleanExit = True
         Form.ExitToolStripMenuItem.PerformClick()
-        AppState.aje = False
+        AppState.CleanExit = False
         Assert.True(Form.IsDisposed)
         Assert.Equal("42", AppSettingsModule.Settings.txtFollowSendAmount)
         Assert.Equal(CStr(Form.cboScrapeGatherFrom.Items(1)), AppSettingsModule.Settings.cboScrapeGatherFrom)
