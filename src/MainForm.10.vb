@@ -14,7 +14,7 @@ Partial Public Class MainForm
     ''' </summary>
     ''' <param name="sender">The sender of the method invocation.</param>
     ''' <param name="e">The <see cref="EventArgs" /> that contains the event data.</param>
-    Private Sub ExportLog(sender As Object, e As EventArgs) Handles ToolStripMenuItem11.Click
+    Private Sub ExportReblogSchedule(sender As Object, e As EventArgs) Handles ToolStripMenuItem11.Click
         ' Sets the dialog to suggest a .txt name. The chosen file is overwritten because the
         ' StreamWriter is opened with append set to False.
         SaveFileDialog1.DefaultExt = "txt"
@@ -326,7 +326,7 @@ Partial Public Class MainForm
 
                     ' Cleared for each entry; it becomes True only when the page load times out
                     ' or gives no marked value below.
-                    _commentPosted = False
+                    _itemSkipped = False
 
                     ' Takes the text after the first "|" as the permalink, so an entry without "|"
                     ' throws here.
@@ -346,10 +346,10 @@ Partial Public Class MainForm
                         ReblogKey = Mid(ReblogKey, 1, InStr(ReblogKey, " of ") - 1)
                     End If
 
-                    ' A non-numeric key only produces a message, and only when _isAvailable is
+                    ' A non-numeric key only produces a message, and only when _isDebugMode is
                     ' True; processing of the entry continues either way.
                     If IsNumeric(ReblogKey) = False Then
-                        If _isAvailable = True Then
+                        If _isDebugMode = True Then
                             MsgBox("Could not find the reblog key for this post.", MsgBoxStyle.OkOnly)
                         End If
                     End If
@@ -408,7 +408,7 @@ Partial Public Class MainForm
                             Trace.TraceInformation("Waited to reblog for a long time but nothing happened, skip this post and get another one")
                             ' Marking the entry as handled makes the code at NextPost skip
                             ' counting it, and end the pass on a cancel raised with it.
-                            _commentPosted = True
+                            _itemSkipped = True
                             GoTo NextPost
                         End If
 
@@ -419,7 +419,7 @@ Partial Public Class MainForm
                     ' A value without "/till" (the loop left at an iframe or a cancel) is skipped
                     ' like a timed-out entry.
                     If LoadMessage.IndexOf("/till") < 0 Then
-                        _commentPosted = True
+                        _itemSkipped = True
                         GoTo NextPost
                     End If
 
@@ -559,7 +559,7 @@ Partial Public Class MainForm
 NextPost:
                     ' A cancel raised together with a timed-out entry ends the pass, as at the top
                     ' of the loop.
-                    If AppState.AlarmCancelled And _commentPosted Then
+                    If AppState.AlarmCancelled And _itemSkipped Then
                         Trace.TraceInformation("No more reblogs")
                         Exit For
                     End If
@@ -569,7 +569,7 @@ NextPost:
 
                     ' Only entries that were neither cancelled nor timed out are counted, added to
                     ' the all-time total and written to history.
-                    If Not AppState.AlarmCancelled And Not _commentPosted Then
+                    If Not AppState.AlarmCancelled And Not _itemSkipped Then
                         reblogcount += 1
                         Try
                             NProgressBar1.Properties.Value = CInt(reblogcount)

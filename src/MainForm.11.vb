@@ -63,7 +63,7 @@ Partial Public Class MainForm
                     dteBlog = CDate(dteBlog).AddDays(CDbl(AppSettingsModule.Settings.txtBlogInterval))
                 End If
 
-                If AppState.isKilled = False And _commentPosted = False Then
+                If AppState.isKilled = False And _itemSkipped = False Then
                     NUM_COMPLETE += 1
                     Try
                         NProgressBar1.Properties.Value = NUM_COMPLETE
@@ -150,7 +150,7 @@ Partial Public Class MainForm
         Trace.TraceInformation(UiStrings.TracePostDate() & dteDate)
 
         If strType = UiStrings.TextPostType() Then
-            _lastStatus = UiStrings.EmptyText()
+            _lastResponse = UiStrings.EmptyText()
             strQueueReblog(0) = UiStrings.PostEndpoint()
             strQueueReblog(1) = UiStrings.PostMode()
             If dteDate = UiStrings.NowKeyword() Then
@@ -187,7 +187,7 @@ Partial Public Class MainForm
                         response = CStr(AppState.GetBetween(response, UiStrings.UploadUrlStart(), UiStrings.UploadUrlEnd(), False))
                         response = Mid(response, InStr(response, UiStrings.HttpPrefix(), CompareMethod.Binary))
                         response = Replace(Replace(response, UiStrings.ResponseNoise(), UiStrings.EmptyText()), UiStrings.EscapedSeparator(), UiStrings.CountSeparator())
-                        _lastStatus = UiStrings.EmptyText()
+                        _lastResponse = UiStrings.EmptyText()
                         strQueueReblog(0) = UiStrings.PostEndpoint()
                         strQueueReblog(1) = UiStrings.PostMode()
                         If dteDate = UiStrings.NowKeyword() Then
@@ -203,7 +203,7 @@ Partial Public Class MainForm
                 End If
                 DownloadFile(strQUEUE_URL, AppState.settingLogDirectory & UiStrings.TempImageFileName())
                 Dim strNumberPhotos As String = My.Computer.FileSystem.GetFileInfo(AppState.settingLogDirectory & UiStrings.TempImageFileName()).Length.ToString
-                _lastStatus = UiStrings.EmptyText()
+                _lastResponse = UiStrings.EmptyText()
                 strQueueReblog(0) = UiStrings.PostEndpoint()
                 strQueueReblog(1) = UiStrings.PostMode()
                 If dteDate = UiStrings.NowKeyword() Then
@@ -220,14 +220,14 @@ Partial Public Class MainForm
             Thread.Sleep(10)
         End While
 
-        If InStr(_lastStatus, UiStrings.BlogSuccessMarker(), CompareMethod.Binary) > 0 Then
+        If InStr(_lastResponse, UiStrings.BlogSuccessMarker(), CompareMethod.Binary) > 0 Then
             Trace.TraceInformation(UiStrings.TraceBlogSuccess())
-        ElseIf InStr(_lastStatus, UiStrings.BlockedMarker(), CompareMethod.Text) > 0 Then
+        ElseIf InStr(_lastResponse, UiStrings.BlockedMarker(), CompareMethod.Text) > 0 Then
             Trace.TraceInformation(UiStrings.TraceBlocked())
             MsgBox(UiStrings.BlockedMessage())
             AppState.isKilled = True
         Else
-            Trace.TraceInformation(UiStrings.TraceUnknownError() & _lastStatus)
+            Trace.TraceInformation(UiStrings.TraceUnknownError() & _lastResponse)
         End If
 
 
@@ -435,7 +435,7 @@ Partial Public Class MainForm
     End Sub
 
 
-    Private Sub ShowPopupAndProcess(ByVal sender As Object, ByVal e As EventArgs) Handles SyncFollowersToolStripMenuItem.Click
+    Private Sub SyncFollowers(ByVal sender As Object, ByVal e As EventArgs) Handles SyncFollowersToolStripMenuItem.Click
 
         EnablePanel(False, UiStrings.SyncFollowersTitle())
 
@@ -497,7 +497,7 @@ Partial Public Class MainForm
         frmAbout.ShowDialog()
     End Sub
 
-    Private Sub OpenSettingsDialog(ByVal sender As Object, ByVal e As EventArgs) Handles _
+    Private Sub OpenPostingScheduleDialog(ByVal sender As Object, ByVal e As EventArgs) Handles _
         btnEditPostingSchedule.Click
 
         Dim frmMaxReblog As New SchedulingDialog()

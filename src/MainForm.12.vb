@@ -23,7 +23,7 @@ Partial Public Class MainForm
     ''' Holds the integer that RegisterUserCommand returns for the configured command name, obtained
     ''' once when the form is constructed.
     ''' </summary>
-    Private _flashCount As Integer = CommandIds.RegisterUserCommand(UiStrings.ContextCommandName())
+    Private _copyLinkCommandId As Integer = CommandIds.RegisterUserCommand(UiStrings.ContextCommandName())
 
 
     ''' <summary>

@@ -69,7 +69,7 @@ Partial Public Class MainForm
             Trace.TraceInformation(UiStrings.StartupCheckpointTrace() & 35)
             ' This single check drives later behaviour: the upload button's visibility and whether
             ' some errors pop up a message box.
-            _isAvailable = Directory.Exists(UiStrings.DebugFolderPath())
+            _isDebugMode = Directory.Exists(UiStrings.DebugFolderPath())
 
             ' The data folder sits under the machine-wide application data folder, not the user
             ' profile. Every later path (log, database, cache, cleanup folders) is built from
@@ -80,11 +80,11 @@ Partial Public Class MainForm
             Try
                 ' Removes this subfolder and its contents on each start. A failure, for example a
                 ' locked file, is traced and does not stop the load. A message box appears only
-                ' when _isAvailable is True.
+                ' when _isDebugMode is True.
                 If Directory.Exists(AppState.AppDirectory & UiStrings.TempSubPath()) Then Directory.Delete(AppState.AppDirectory & UiStrings.TempSubPath(), True)
             Catch ex As Exception
                 Trace.TraceInformation(UiStrings.TempDeleteFailedTrace() & ex.Message)
-                If _isAvailable Then MsgBox(UiStrings.ata())
+                If _isDebugMode Then MsgBox(UiStrings.ata())
             End Try
 
             ' Lets pending window messages run between start-up stages so the window stays
@@ -107,7 +107,7 @@ Partial Public Class MainForm
                 Trace.TraceInformation(UiStrings.OsCheckFailedTrace() & ex.Message)
             End Try
 
-            btnStartUploading.Visible = _isAvailable
+            btnStartUploading.Visible = _isDebugMode
             ' The splash form stays open through database, licence and update work. It is closed
             ' just before the login dialog appears.
             Dim frmLoading As New SplashForm
@@ -198,13 +198,13 @@ Partial Public Class MainForm
             AppState.WriteLog(AppState.AppDirectory & UiStrings.StartupLogFile(), True, UiStrings.FormLoadFailedLog() & ex.Message)
             Trace.TraceInformation(UiStrings.FormLoadErrorTrace() & AppState.StartupStage & UiStrings.CloseParenthesisSpace() & ex.Message)
             ' Exceptions whose message contains the marker text get a message naming the data
-            ' folder path. All others first go through CaptureStateAndOpenOptions(False, False).
+            ' folder path. All others first go through CaptureStateAndShowErrorFiles(False, False).
             ' Both paths end with AppState.ExitApplication().
             If InStr(ex.Message, UiStrings.AccessDeniedMarker(), CompareMethod.Text) > 0 Then
                 MsgBox(UiStrings.DataFolderAccessMessage() & AppState.AppDirectory)
             Else
                 Trace.TraceInformation(UiStrings.CriticalStartupErrorTrace() & AppState.StartupStage)
-                Me.CaptureStateAndOpenOptions(False, False) 'critical problem, kill program
+                Me.CaptureStateAndShowErrorFiles(False, False) 'critical problem, kill program
                 AppState.ExitApplication()
             End If
 
@@ -243,19 +243,19 @@ Partial Public Class MainForm
 
         AppState.StartupStage = 8311
         ' Only the first call fills the count. After that it is non-zero and keeps that value.
-        If _dailyActionCount = 0 Then
+        If _runningInstanceCount = 0 Then
             ' Number of processes with this name
-            _dailyActionCount = Process.GetProcessesByName(Process.GetCurrentProcess.ProcessName).Length()
+            _runningInstanceCount = Process.GetProcessesByName(Process.GetCurrentProcess.ProcessName).Length()
         End If
-        Trace.TraceInformation(UiStrings.ProcessCountTrace() & _dailyActionCount)
+        Trace.TraceInformation(UiStrings.ProcessCountTrace() & _runningInstanceCount)
 
-        ' During teardown _isNavigating is True, so the Closed events raised by Destroy do not
+        ' During teardown _isRestartingBrowsers is True, so the Closed events raised by Destroy do not
         ' trigger the handlers that recreate the views. It is cleared again only after the engine
         ' has been stopped and released.
         If _browserEngine IsNot Nothing Then
             ' Restart the browser engine
             ' IMPORTANT: MULTI-THREAD
-            _isNavigating = True
+            _isRestartingBrowsers = True
             Trace.TraceInformation(UiStrings.RestartingBrowserEngineTrace())
             If _mainBrowser IsNot Nothing Then
                 Trace.TraceInformation(UiStrings.DestroyingBrowserViewTrace())
@@ -274,7 +274,7 @@ Partial Public Class MainForm
             _browserEngine.Stop(False)
             _browserEngine = Nothing
             Application.DoEvents()
-            _isNavigating = False
+            _isRestartingBrowsers = False
         End If
 
         Try
@@ -420,7 +420,7 @@ Partial Public Class MainForm
 
     ''' <summary>
     ''' Replaces the browser's own context menu with four entries. Three use the fixed command ids
-    ''' 102, 100 and 101; the last uses the value of _flashCount.
+    ''' 102, 100 and 101; the last uses the value of _copyLinkCommandId.
     ''' </summary>
     Private Sub BuildContextMenu(ByVal sender As Object, ByVal e As EO.WebBrowser.BeforeContextMenuEventArgs)
         ' Clear the standard menu.
@@ -434,16 +434,16 @@ Partial Public Class MainForm
 
         e.Menu.Items.Add(New EO.WebBrowser.MenuItem(UiStrings.BackMenuText(), 100))
         e.Menu.Items.Add(New EO.WebBrowser.MenuItem(UiStrings.ForwardMenuText(), 101))
-        e.Menu.Items.Add(New EO.WebBrowser.MenuItem(UiStrings.CopyLinkMenuText(), _flashCount))
+        e.Menu.Items.Add(New EO.WebBrowser.MenuItem(UiStrings.CopyLinkMenuText(), _copyLinkCommandId))
     End Sub
 
     ''' <summary>
-    ''' Only the entry whose id equals _flashCount does anything here. It copies the right-clicked
+    ''' Only the entry whose id equals _copyLinkCommandId does anything here. It copies the right-clicked
     ''' link's URL to the clipboard, but only when that URL differs from UiStrings.ata().
     ''' </summary>
     Private Sub HandleContextCommand(ByVal sender As Object, ByVal e As EO.WebBrowser.CommandEventArgs)
         Dim wv As EO.WebBrowser.WebView = CType(sender, EO.WebBrowser.WebView)
-        If e.CommandId = _flashCount And e.MenuInfo.LinkUrl <> UiStrings.ata() Then
+        If e.CommandId = _copyLinkCommandId And e.MenuInfo.LinkUrl <> UiStrings.ata() Then
             Clipboard.SetText(e.MenuInfo.LinkUrl)
         End If
     End Sub
@@ -548,19 +548,19 @@ Partial Public Class MainForm
         Dim params(2) As Object
         params(0) = UiStrings.HttpRequestWorkerArgument()
         params(1) = preRequest
-        ' _lastStatus is reset before the worker starts, so a value left over from an earlier call
+        ' _lastResponse is reset before the worker starts, so a value left over from an earlier call
         ' is never returned.
-        _lastStatus = UiStrings.ata()
+        _lastResponse = UiStrings.ata()
 
         ' The call blocks its caller but keeps the UI pumping, polling every 10 ms until the
-        ' worker is no longer busy. The returned string is whatever _lastStatus holds at that
+        ' worker is no longer busy. The returned string is whatever _lastResponse holds at that
         ' point.
         bwGeneral.RunWorkerAsync(params)
         While bwGeneral.IsBusy = True
             Application.DoEvents() : Thread.Sleep(10)
         End While
 
-        Return _lastStatus
+        Return _lastResponse
     End Function
 
     ''' <summary>
@@ -577,7 +577,7 @@ ReRead:
         Try
             sourceData = readStream.ReadToEnd()
         Catch ex As Exception
-            If _isAvailable = True Then
+            If _isDebugMode = True Then
                 MsgBox(UiStrings.ResponseReadRetryMessage())
             End If
 
@@ -712,7 +712,7 @@ ReRead:
         ' The view is recreated on the same picture box only when neither a restart nor form
         ' shutdown is in progress. Closes caused by InitializeBrowsers or OnFormClosing are
         ' therefore ignored.
-        If Not _isNavigating And Not _isClosing Then
+        If Not _isRestartingBrowsers And Not _isClosing Then
             _browserEngine.AllowRestart = True
             Trace.TraceInformation(UiStrings.MainBrowserClosedTrace() & CInt(e.Reason))
 
@@ -726,7 +726,7 @@ ReRead:
     ''' Same rule as the main view's Closed handler, but without setting AllowRestart on the engine.
     ''' </summary>
     Private Sub HandleSecondaryViewClosed(ByVal sender As Object, ByVal e As EO.WebBrowser.WebViewClosedEventArgs)
-        If Not _isNavigating And Not _isClosing Then
+        If Not _isRestartingBrowsers And Not _isClosing Then
             Trace.TraceInformation(UiStrings.SecondaryBrowserClosedTrace() & CInt(e.Reason))
             _secondaryBrowser.Create(picBrowser2.Handle)
             Trace.TraceInformation(UiStrings.SecondaryBrowserRecreatedTrace())

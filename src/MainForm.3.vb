@@ -16,7 +16,7 @@ Partial Public Class MainForm
     ''' Chooses how OnLoadFailed reports a failed page: True shows this form's own message box,
     ''' False lets the browser show its default error page.
     ''' </summary>
-    Dim _isAvailable As Boolean
+    Dim _isDebugMode As Boolean
     Dim _mainBrowser As EO.WebBrowser.WebView
     ''' <summary>
     ''' Created anew by each ShowLicenseWizard call and shared with the wizard's event handlers
@@ -52,7 +52,7 @@ Partial Public Class MainForm
 #End If
             ' Exactly one notice is shown per failure: either this message box or the browser's
             ' own error page, never both.
-            If _isAvailable = True Then
+            If _isDebugMode = True Then
                 MsgBox("Failed to load the webpage due to connection or Proxy failure. " _
                        + "Please check your connection or proxy settings and try again. " _
                        + "If the problem persists, please contact the developer.")
@@ -635,7 +635,7 @@ Partial Public Class MainForm
 #Region " REG ACTIONS "
     ''' <summary>
     ''' Checks whether a per-user and a per-machine registry key can be opened for writing.
-    ''' TotalShutdowns works as a progress marker: each step sets the next value from 31 to 39, so
+    ''' AppState.StartupStage works as a progress marker: each step sets the next value from 31 to 39, so
     ''' its last value shows how far the check got. A missing key only yields Nothing and a trace
     ''' line, while a denied write access throws and ends with 399.
     ''' </summary>

@@ -17,11 +17,11 @@ Partial Public Class MainForm
         ' The current version is appended to the base address, so the request tells the server
         ' which version is asking.
         Dim stUrlString As String = UiStrings.UpdateCheckUrl() & _currentVersion
-        _csrfToken = AppState.DownloadText(stUrlString, False)
-        Trace.TraceInformation(UiStrings.LatestVersionLabel() & _csrfToken)
+        _latestVersionText = AppState.DownloadText(stUrlString, False)
+        Trace.TraceInformation(UiStrings.LatestVersionLabel() & _latestVersionText)
         ' Text that is not a version, such as the empty text of a failed download, skips the
         ' prompt.
-        If Version.TryParse(_csrfToken, versionLatest) AndAlso versionLatest > versionLocal Then
+        If Version.TryParse(_latestVersionText, versionLatest) AndAlso versionLatest > versionLocal Then
             ' The End statement stops the process at once, so no later code in this method or its
             ' caller runs and form closing events are not raised.
             If MsgBox(UiStrings.UpdatePromptText(), MsgBoxStyle.OkCancel, UiStrings.UpdatePromptTitle()) = MsgBoxResult.Cancel Then
@@ -373,9 +373,9 @@ Partial Public Class MainForm
             Return False
         End If
 
-        _lastStatus = If(CStr(_mainBrowser.EvalScript(UiStrings.PageHtmlScript, False)), UiStrings.EmptyText())
+        _lastResponse = If(CStr(_mainBrowser.EvalScript(UiStrings.PageHtmlScript, False)), UiStrings.EmptyText())
         Dim doc As New HtmlAgilityPack.HtmlDocument
-        doc.LoadHtml(_lastStatus)
+        doc.LoadHtml(_lastResponse)
         Dim node As HtmlAgilityPack.HtmlNode = doc.DocumentNode.SelectSingleNode("//meta[@id='tumblr_form_key']")
         If node IsNot Nothing Then AppState.myFormKey = node.GetAttributeValue("content", UiStrings.EmptyText())
         node = doc.DocumentNode.SelectSingleNode("//a[@class='posts']")
@@ -387,14 +387,14 @@ Partial Public Class MainForm
     End Function
 
     ''' <summary>
-    ''' Reads the post, following, likes and followers counts from the HTML in _lastStatus. It
+    ''' Reads the post, following, likes and followers counts from the HTML in _lastResponse. It
     ''' stores a stats row for the account when the last saved date is a valid date other than
-    ''' today, then copies the numeric following and followers counts into _blogPostCount and
-    ''' _failedCount. If the blog's stats node is missing, nothing is parsed or logged.
+    ''' today, then copies the numeric following and followers counts into _followingCount and
+    ''' _followersCount. If the blog's stats node is missing, nothing is parsed or logged.
     ''' </summary>
     Private Sub ParseBlogStats()
         Dim doc As New HtmlAgilityPack.HtmlDocument
-        doc.LoadHtml(_lastStatus)
+        doc.LoadHtml(_lastResponse)
         Dim articleNum As String
         Dim following As String
         Dim followers As String
@@ -444,16 +444,16 @@ Partial Public Class MainForm
                 ' A missing node or a failed insert lands here; the whole page is traced as well
                 ' so the markup can be checked.
                 Trace.TraceInformation(UiStrings.BlogStatsErrorTrace() & ex.Message)
-                Trace.TraceInformation(UiStrings.BlogStatsPageTrace() & _lastStatus)
+                Trace.TraceInformation(UiStrings.BlogStatsPageTrace() & _lastResponse)
             End Try
             ' If parsing failed before this value was set, it is still Nothing, IsNumeric returns
             ' False, and the field keeps its previous value.
             If IsNumeric(following) Then
-                _blogPostCount = CInt(following)
+                _followingCount = CInt(following)
             End If
-            ' Same rule for followers: only numeric text overwrites _failedCount.
+            ' Same rule for followers: only numeric text overwrites _followersCount.
             If IsNumeric(followers) Then
-                _failedCount = CInt(followers)
+                _followersCount = CInt(followers)
             End If
             Trace.TraceInformation(UiStrings.BlogStatsCollectedTrace())
             AppState.WriteLog(AppState.AppDirectory & UiStrings.SessionLogFileName(), True, UiStrings.BlogStatsCollectedLog())

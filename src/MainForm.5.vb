@@ -32,7 +32,7 @@ Partial Public Class MainForm
     ''' <param name="bln_ResumingFromBreak">True to show alternate headers in the dialog</param>
     ''' <param name="blnStartThread">True to start the main thread pump worker</param>
     ''' <remarks></remarks>
-    Private Sub CaptureStateAndOpenOptions(bln_ResumingFromBreak As Boolean, blnStartThread As Boolean)
+    Private Sub CaptureStateAndShowErrorFiles(bln_ResumingFromBreak As Boolean, blnStartThread As Boolean)
 
 
         ' Records browser and status details in the trace log before the bwERROR worker is
@@ -70,7 +70,7 @@ Partial Public Class MainForm
         ' single failure line is logged.
         Try
 
-            Trace.TraceInformation(Resources.UiStrings.TraceLastStatus() & _lastStatus)
+            Trace.TraceInformation(Resources.UiStrings.TraceLastStatus() & _lastResponse)
 
             Trace.TraceInformation(Resources.UiStrings.TraceMainScriptResult() & _
                                    _mainBrowser.EvalScript(Resources.UiStrings.MainScript(), False))
@@ -137,7 +137,7 @@ Partial Public Class MainForm
     End Sub
 
     Private Sub SendErrorReportToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles SendErrorReportToolStripMenuItem.Click
-        CaptureStateAndOpenOptions(True, False)
+        CaptureStateAndShowErrorFiles(True, False)
     End Sub
 
     ''' <summary>
@@ -238,12 +238,12 @@ Partial Public Class MainForm
 
         ' Both factors are fixed at 1 here, whatever value was read from the registry.
         _dpiScaleX = 1
-        _actionDelayMax = 1
+        _dpiScaleY = 1
         ' 125% zoom gives a 1.25 scaling factor
-        Trace.TraceInformation(Resources.UiStrings.TraceScalingFactors() & _dpiScaleX & Resources.UiStrings.Comma() & _actionDelayMax)
+        Trace.TraceInformation(Resources.UiStrings.TraceScalingFactors() & _dpiScaleX & Resources.UiStrings.Comma() & _dpiScaleY)
 
         Trace.TraceInformation(Resources.UiStrings.TraceSplitterDistance() & SplitContainer1.SplitterDistance)
-        If _actionDelayMax = 1.25 Then
+        If _dpiScaleY = 1.25 Then
             ' move navigation pane and header 2 up
             NNavigationPane1.Top = NNavigationPane1.Top - 45
             pnlHeader2.Top = pnlHeader2.Top - 40

@@ -825,7 +825,7 @@ Partial Public Class MainForm
     End Sub
 
     ''' <summary>
-    ''' Parses _lastStatus and builds one of two XPath forms from the tag parts, choosing the form
+    ''' Parses _lastResponse and builds one of two XPath forms from the tag parts, choosing the form
     ''' with searchSingleOrDblTag. It returns the matched node's inner text or one of its
     ''' attributes. When nothing matches, the function returns Nothing, the default for an
     ''' unassigned String result.
@@ -838,7 +838,7 @@ Partial Public Class MainForm
 
         Dim webHtml As HtmlAgilityPack.HtmlDocument = New HtmlAgilityPack.HtmlDocument()
 
-        webHtml.LoadHtml(_lastStatus)
+        webHtml.LoadHtml(_lastResponse)
 
         Dim reNode As HtmlNode
 

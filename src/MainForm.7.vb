@@ -47,7 +47,7 @@ Partial Public Class MainForm
         Do
             Trace.TraceInformation("Gather page: " & url)
             _mainBrowser.LoadUrl(url).WaitOne()
-            _lastStatus = If(CStr(_mainBrowser.EvalScript(Resources.UiStrings.PageHtmlScript, False)), Resources.UiStrings.ata)
+            _lastResponse = If(CStr(_mainBrowser.EvalScript(Resources.UiStrings.PageHtmlScript, False)), Resources.UiStrings.ata)
             countBefore = items.Count
             _captchaText = Resources.UiStrings.ata
             nextUrl = ScrapeEntries(gatherMode, source, False, items, stopAtLast, baseUrl, counter, Integer.MaxValue, 1, postType)
@@ -80,11 +80,11 @@ Partial Public Class MainForm
         Try
             If useScript = True Then
                 ' With useScript the page comes from the browser's script result. Otherwise it
-                ' comes from the cached _lastStatus text, which the SearchSource branch reads and rewrites
+                ' comes from the cached _lastResponse text, which the SearchSource branch reads and rewrites
                 ' later.
                 doc.LoadHtml(CStr(_mainBrowser.EvalScript(Resources.UiStrings.PageHtmlScript, False)))
             Else
-                doc.LoadHtml(_lastStatus)
+                doc.LoadHtml(_lastResponse)
             End If
 
 
@@ -269,20 +269,20 @@ Partial Public Class MainForm
                     End If
                 ElseIf source = Resources.UiStrings.SearchSource Then
 
-                    ' The loop bound comes from the AppState.CountOccurrences call on _lastStatus. For … To
+                    ' The loop bound comes from the AppState.CountOccurrences call on _lastResponse. For … To
                     ' includes the bound, so a result of 4 gives five passes.
-                    Trace.TraceInformation(Resources.UiStrings.SearchResultsTrace & AppState.CountOccurrences(_lastStatus, Resources.UiStrings.BlogNameMarker))
+                    Trace.TraceInformation(Resources.UiStrings.SearchResultsTrace & AppState.CountOccurrences(_lastResponse, Resources.UiStrings.BlogNameMarker))
 
-                    For loopvar As Integer = 0 To AppState.CountOccurrences(_lastStatus, Resources.UiStrings.BlogNameMarker)
-                        ' Each pass asks GetBetween for a fragment of the current _lastStatus. That
+                    For loopvar As Integer = 0 To AppState.CountOccurrences(_lastResponse, Resources.UiStrings.BlogNameMarker)
+                        ' Each pass asks GetBetween for a fragment of the current _lastResponse. That
                         ' fragment is removed below, which changes what the next pass gets back.
-                        sNewFeed = CStr(AppState.GetBetween(_lastStatus, Resources.UiStrings.BlogNameMarker, Resources.UiStrings.CommaText, True))
+                        sNewFeed = CStr(AppState.GetBetween(_lastResponse, Resources.UiStrings.BlogNameMarker, Resources.UiStrings.CommaText, True))
                         Trace.TraceInformation(Resources.UiStrings.SearchResultTrace & sNewFeed)
                         If sNewFeed.Contains(Resources.UiStrings.Colon) Then
-                            ' Removing the matched fragment from _lastStatus changes the cached
+                            ' Removing the matched fragment from _lastResponse changes the cached
                             ' page for later passes. It also changes the page for the next-page
-                            ' step below, which reads _lastStatus again.
-                            _lastStatus = Replace(_lastStatus, sNewFeed, Resources.UiStrings.ata)
+                            ' step below, which reads _lastResponse again.
+                            _lastResponse = Replace(_lastResponse, sNewFeed, Resources.UiStrings.ata)
                             sNewFeed = CStr(AppState.GetBetween(sNewFeed, Resources.UiStrings.Colon, Resources.UiStrings.CommaText, False))
                             ' The fragment is narrowed with GetBetween, and DoubleQuote is stripped before the
                             ' duplicate check.
@@ -709,11 +709,11 @@ Partial Public Class MainForm
                 ElseIf source.StartsWith(Resources.UiStrings.LikedBySource) Then
 
                 ElseIf source = Resources.UiStrings.SearchSource Then
-                    ' This reads _lastStatus again, so any fragments the SearchSource loop removed earlier
+                    ' This reads _lastResponse again, so any fragments the SearchSource loop removed earlier
                     ' in this call are no longer in it.
-                    If _lastStatus.Contains(Resources.UiStrings.NextPageMarker) Then
+                    If _lastResponse.Contains(Resources.UiStrings.NextPageMarker) Then
                         ' get last video link from video page here
-                        _captchaText = CStr(AppState.GetBetween(_lastStatus, Resources.UiStrings.SearchPath, Resources.UiStrings.CommaText, True))
+                        _captchaText = CStr(AppState.GetBetween(_lastResponse, Resources.UiStrings.SearchPath, Resources.UiStrings.CommaText, True))
                         ' The value is cut just before DoubleQuote. If DoubleQuote is absent, IndexOf gives -1 and
                         ' Mid throws into the outer Catch.
                         _captchaText = Mid(_captchaText, 1, _captchaText.IndexOf(Resources.UiStrings.DoubleQuote))

@@ -84,7 +84,7 @@ Partial Public Class MainForm
                 NProgressBar1.Properties.Text = "Getting Source Follow IDs"
                 Trace.TraceInformation(NProgressBar1.Properties.Text)
                 'check we have a ID
-                ID = BuildUserUrl(txtFollowTarget.Text)
+                ID = BuildPostIdToken(txtFollowTarget.Text)
                 If AppState.StopRequested = True Then
                     Return
                 End If
@@ -157,7 +157,7 @@ Partial Public Class MainForm
 
             NProgressBar1.Properties.Text = "Preparing to follow ID: " + f + " (" + CStr(counter + 1) + "/" + FollowTarget + ")"
 
-            _commentPosted = False
+            _itemSkipped = False
 
             Trace.TraceInformation(f + " To Follow")
 
@@ -206,7 +206,7 @@ Partial Public Class MainForm
                     Trace.TraceInformation("Fallowing result: " & _mainBrowser.EvalScript("hkqlm"))
                     Trace.TraceInformation("Internet result: " & _mainBrowser.EvalScript("document.getElementsByTagName('html')[0].innerHTML;"))
 
-                    _commentPosted = True
+                    _itemSkipped = True
                     GoTo FollowTargetAlreadyFollowed
                 End If
 
@@ -221,7 +221,7 @@ Partial Public Class MainForm
             If follow = "Follow" Then
                 DatabaseHelper.ExecuteWithBlobs("Follows", "Follow", """FWD:""" + f + "|{" + AppState.CurrentTarget + """FWD:""", Nothing, Nothing, False)
 
-                _commentPosted = True
+                _itemSkipped = True
             ElseIf follow = "Following" Then
 
                 Trace.TraceInformation("New Follow Needed, target not found?")
@@ -229,21 +229,21 @@ Partial Public Class MainForm
                 If i > 0 And i Mod 30 = 0 Or unchangedCountChecks > 0 Then
                     NProgressBar1.Properties.Text = ""
                     Trace.TraceInformation(NProgressBar1.Properties.Text)
-                    Dim countResult As String = ReadResultFromView(_secondaryBrowser)
+                    Dim countResult As String = ReadFollowCounts(_secondaryBrowser)
                     If AppState.StopRequested = True Then
                         Return
                     End If
 
                     Trace.TraceInformation(countResult)
                     Dim followingCount As Integer = CInt(countResult.Split("|"c)(0))
-                    Trace.TraceInformation(CStr(followingCount) + CStr(_blogPostCount))
+                    Trace.TraceInformation(CStr(followingCount) + CStr(_followingCount))
 
                     If followingCount = 5000 Then
                         MsgBox("")
                         AppState.StopRequested = True
                     End If
 
-                    If followingCount = _blogPostCount And _blogPostCount > 0 Then
+                    If followingCount = _followingCount And _followingCount > 0 Then
                         unchangedCountChecks = unchangedCountChecks + 1
                         Trace.TraceInformation(CStr(unchangedCountChecks))
                         If unchangedCountChecks >= 3 Then
@@ -251,27 +251,27 @@ Partial Public Class MainForm
                             AppState.StopRequested = True
                         Else
                             Trace.TraceInformation("")
-                            _commentPosted = True
+                            _itemSkipped = True
                         End If
                     Else
                         unchangedCountChecks = 0
-                        _blogPostCount = followingCount
+                        _followingCount = followingCount
                     End If
                 End If
 
             Else
 
-                Trace.TraceInformation("Server Script Error? = " + _lastStatus)
-                _commentPosted = True
+                Trace.TraceInformation("Server Script Error? = " + _lastResponse)
+                _itemSkipped = True
 
             End If
 FollowTargetAlreadyFollowed:
-            If AppState.StopRequested = True And _commentPosted = True Then
+            If AppState.StopRequested = True And _itemSkipped = True Then
                 Trace.TraceInformation("Bot has been paused by user, follow has not been processed or resolved yet.")
             End If
 
-            Trace.TraceInformation("Followed = [" + CStr(AppState.StopRequested) + "], Wanted Follow = [" + CStr(_commentPosted))
-            If AppState.StopRequested = False And _commentPosted = False Then
+            Trace.TraceInformation("Followed = [" + CStr(AppState.StopRequested) + "], Wanted Follow = [" + CStr(_itemSkipped))
+            If AppState.StopRequested = False And _itemSkipped = False Then
 
 
                 Trace.TraceInformation("Followed appears successful.")
@@ -345,7 +345,7 @@ FailedToGetID:
         commands(0) = "findvalueoftext"
         commands(1) = "<meta name=""tumblr-form-key"" id=""tumblr_form_key"" content=""" + content + """>"
         commands(2) = ""
-        _lastStatus = ""
+        _lastResponse = ""
 
         bwGeneral.RunWorkerAsync(commands)
         Do While bwGeneral.IsBusy = True
@@ -375,7 +375,7 @@ FailedToGetID:
         result(0) = "findvalueoftext"
         result(1) = searchText
         result(2) = ""
-        _lastStatus = ""
+        _lastResponse = ""
 
         bwGeneral.RunWorkerAsync(result)
         Do While bwGeneral.IsBusy = True
@@ -392,7 +392,7 @@ FailedToGetID:
 
         Try
 
-            If InStr(1, _lastStatus, " QueueButtonOrig", CompareMethod.Text) <> 0 Then
+            If InStr(1, _lastResponse, " QueueButtonOrig", CompareMethod.Text) <> 0 Then
 
                 value = HttpUtility.HtmlDecode(ReadProfileValue("", "", " QueueButtonOrig", Chr(34), False))
 
@@ -400,7 +400,7 @@ FailedToGetID:
                 value = AppState.GetBetween(value, "'>", Chr(34), False) & "   " & AppState.GetBetween(value, "data-form-state=" + Chr(34), Chr(34), False)
 
 
-            ElseIf InStr(1, _lastStatus, " Dropdown_Btn_Background", CompareMethod.Text) <> 0 Then
+            ElseIf InStr(1, _lastResponse, " Dropdown_Btn_Background", CompareMethod.Text) <> 0 Then
 
                 value = HttpUtility.HtmlDecode(ReadProfileValue("", "", " Dropdown_Btn_Background", Chr(34), True))
 
@@ -409,7 +409,7 @@ FailedToGetID:
             Else
 
                 Trace.TraceInformation("Critical Failure: Can't find the Post Message button, it can't attempt to get the post form key. Are you actually running the script on your own reblog form?")
-                If _isAvailable = True Then MsgBox("")
+                If _isDebugMode = True Then MsgBox("")
 
 
             End If
@@ -430,7 +430,7 @@ FailedToGetID:
         End If
         ExtractCount = value
     End Function
-    Private Function BuildUserUrl(ByVal url As String) As String
+    Private Function BuildPostIdToken(ByVal url As String) As String
         Trace.TraceInformation("Post URL: " + url)
 
 
@@ -445,7 +445,7 @@ FailedToGetID:
         Dim result As String = "ID:" + postID + "/" + postgibberish + ":ID"
 
         Trace.TraceInformation("Result: " + result)
-        BuildUserUrl = result
+        BuildPostIdToken = result
     End Function
     Private Function GetEmptyText(ByVal flag As Boolean, ByVal text As String) As String
         Dim result As String
@@ -569,7 +569,7 @@ FailedToGetID:
     ''' Loads the dashboard in view and returns its following and followers counts as
     ''' "following|followers". A count that can't be read is 0.
     ''' </summary>
-    Private Function ReadResultFromView(ByVal view As WebView) As String
+    Private Function ReadFollowCounts(ByVal view As WebView) As String
         Dim doc As New HtmlDocument
         Dim counts(1) As String
         Dim paths() As String = {UiStrings.FollowingXPath(), UiStrings.FollowersXPath()}

@@ -13,24 +13,24 @@ Partial Public Class MainForm
     Private Const COL_RESULT As String = "is_following"
     Private Const COL_SUCCESS As String = "No"
     Private Const HTTP_HEADER_ANSIPC As String = "X-AnsiPC"
-    Private Const JAVASCRIPT_AJAXFUNCTION_IMAGE As String = "document.getElementById('unfollow_status') ? document.getElementById('unfollow_status').textContent : 'ready: waiting for post or answer'"
+    Private Const JAVASCRIPT_UNFOLLOW_STATUS As String = "document.getElementById('unfollow_status') ? document.getElementById('unfollow_status').textContent : 'ready: waiting for post or answer'"
     Private Const LINK_HTTP As String = "http://www.tumblr.com/dashboard/iframe?url=%2Fsvc%2Fpost%2Ftinyfollow&post_id="
-    Private Const SQL_AND_SITE As String = "' AND is_following = '"
+    Private Const SQL_AND_FOLLOWING As String = "' AND is_following = '"
     Private Const STOR_FOLLOW As String = "Follow"
     Private Const STOR_FOLLOWED As String = "WHERE is_following = '"
-    Private Const ULTIMATE_POST_HEADER As String = "http://www.tumblr.com/svc/post/upload_photo"
+    Private Const UPLOAD_PHOTO_URL As String = "http://www.tumblr.com/svc/post/upload_photo"
     Private Const WEBCLIENT_DOWNLOAD_FILE As String = "WebClientDownloadFile"
     Private Const WEBCLIENT_POST_ARRAY As String = "WebClientPostArray"
     Private Const btnStartButtonText As String = "stop"
     Private Const eHTMLAGILITY As String = "HtmlAgility"
     Private Const eREADY As String = "ready"
     Private Const eURL_QUERY_CHECK As String = "UrlQueryCheck"
-    Private Const postWindowFunctionName As String = "data"
+    Private Const UPLOAD_FIELD_NAME As String = "data"
     Private Const sBACKUP As String = "ErrorReport"
     Private Const sBACKUP_EXT As String = ".glp"
     Private Const sLog As String = "error.log"
     Private Const sTUMBLENINJA_PREFIX As String = "errorreport"
-    Private Const sUNFOLLOW_ERROR As String = "unfollowed"
+    Private Const sUNFOLLOWED As String = "unfollowed"
     Private Const strDefaultUnfollowDays As String = "7"
     Private Const strFollowingPageEnd As String = "%26action%3Dunfollow"
     Private Const strFollowingPageStart As String = "&can_reblog=1&in_reply_to=&state=all&action=unfollow&t_url=%2Fsvc%2Fpost%2Ftinyfollow%3Fpost_id%3D"
@@ -41,7 +41,7 @@ Partial Public Class MainForm
     ''' Runs one unfollow session. It builds the candidate list from local storage, then visits each
     ''' user's page in _secondaryBrowser and polls an injected script until it answers. Each outcome
     ''' is recorded as COL_SUCCESS or COL_ERROR, with paced pauses in between.
-    ''' blnStopAllButtonPressed and _commentPosted are shared with the skip button and the popup
+    ''' AppState.StopRequested and _itemSkipped are shared with the skip button and the popup
     ''' watcher, so those handlers can end the wait or the session from outside.
     ''' </summary>
     Private Sub RunUnfollowing()
@@ -99,7 +99,7 @@ Partial Public Class MainForm
         If Trim(txtUnfollowSendAmount.Text) = "max" Then
             ' In "max" mode the limit comes from the page: text before the first "|" is taken as
             ' the count, so a result of "250|..." gives 250.
-            strUnFollowCount = ReadResultFromView(_secondaryBrowser)
+            strUnFollowCount = ReadFollowCounts(_secondaryBrowser)
 
             ' Returns directly rather than jumping to Cancel_Unfollow, so the progress bar keeps
             ' its "Starting..." text.
@@ -203,9 +203,9 @@ Partial Public Class MainForm
                 ' reads "#3 of 40" even if earlier users failed.
                 NProgressBar1.Properties.Text = "Unfollowing " & strCurrentUser & " - #" & lngCurrent + 1 & " of " & intUnFollowCount & "..."
 
-                ' _commentPosted serves here as a per-user "not counted" flag. It is reset for
-                ' each user and set when the outcome is not a success or when skip is pressed.
-                _commentPosted = False
+                ' _itemSkipped is reset for each user and set when the outcome is not a success or
+                ' when skip is pressed.
+                _itemSkipped = False
 
 ' A timed-out wait jumps back here, which reloads the blank page and the user's page and restarts
 ' the timer.
@@ -234,7 +234,7 @@ unfollow_start:
 
                     ' Polls the page script on every pass. The returned text decides whether to
                     ' keep waiting, leave the loop or restart.
-                    strResults = CStr(_secondaryBrowser.EvalScript(JAVASCRIPT_AJAXFUNCTION_IMAGE, False))
+                    strResults = CStr(_secondaryBrowser.EvalScript(JAVASCRIPT_UNFOLLOW_STATUS, False))
 
                     Trace.TraceInformation("script eval results = " & strResults)
 
@@ -264,24 +264,24 @@ unfollow_start:
                 AppState.Delay(1)
                 _secondaryBrowser.LoadUrl(UiStrings.BlankPageUrl())
 
-                ' Only an answer exactly equal to sUNFOLLOW_ERROR leaves _commentPosted False. Any
+                ' Only an answer exactly equal to sUNFOLLOWED leaves _itemSkipped False. Any
                 ' other answer, including a clean ready one, is recorded as an error below and not
                 ' counted.
-                If strResults <> sUNFOLLOW_ERROR Then
-                    Trace.TraceInformation("Error checking for continue.  Avoiding dialog popup and going to next user w/o incrementing # unfollows. " & _lastStatus)
-                    _commentPosted = True
+                If strResults <> sUNFOLLOWED Then
+                    Trace.TraceInformation("Error checking for continue.  Avoiding dialog popup and going to next user w/o incrementing # unfollows. " & _lastResponse)
+                    _itemSkipped = True
                 End If
 
                 'If the stop all button has been pressed, get out and clean up
                 If AppState.StopRequested Then Exit For
 
-                If AppState.StopRequested And _commentPosted Then
+                If AppState.StopRequested And _itemSkipped Then
                     AppState.StopRequested = False
                 End If
 
                 ' Success path: advance the count, update the all-time total kept as text in
                 ' Settings, and mark the user COL_SUCCESS in storage.
-                If Not AppState.StopRequested And Not _commentPosted Then
+                If Not AppState.StopRequested And Not _itemSkipped Then
                     lngCurrent += 1
                     ' The bar's maximum may be lower than the success count, so an out-of-range
                     ' value is ignored rather than stopping the session.
@@ -294,7 +294,7 @@ unfollow_start:
                     Settings.lngUnfollowsAllTime = CStr(CLng(Settings.lngUnfollowsAllTime) + 1)
                     Settings.Save()
                     'Add to storage for user
-                    DatabaseHelper.InsertDelimitedRecords(UiStrings.FollowsTable(), COL_RESULT, COL_SUCCESS, UiStrings.ExistingNameFilterStart() & Replace(strCurrentUser, "'", "''") & SQL_AND_SITE & AppState.YES & UiStrings.SqlQuote(), Nothing, Nothing)
+                    DatabaseHelper.InsertDelimitedRecords(UiStrings.FollowsTable(), COL_RESULT, COL_SUCCESS, UiStrings.ExistingNameFilterStart() & Replace(strCurrentUser, "'", "''") & SQL_AND_FOLLOWING & AppState.YES & UiStrings.SqlQuote(), Nothing, Nothing)
 
                     ' No pause follows the last unfollow, since the loop ends immediately
                     ' afterwards.
@@ -319,10 +319,10 @@ unfollow_start:
                                                 NProgressBar1)
                         End If
                     End If
-                ElseIf Not AppState.StopRequested And _commentPosted Then
+                ElseIf Not AppState.StopRequested And _itemSkipped Then
                     ' A user not counted is still marked COL_ERROR in storage, so the stored
                     ' result reflects this attempt.
-                    DatabaseHelper.InsertDelimitedRecords(UiStrings.FollowsTable(), COL_RESULT, COL_ERROR, UiStrings.ExistingNameFilterStart() & Replace(strCurrentUser, "'", "''") & SQL_AND_SITE & AppState.YES & UiStrings.SqlQuote(), Nothing, Nothing)
+                    DatabaseHelper.InsertDelimitedRecords(UiStrings.FollowsTable(), COL_RESULT, COL_ERROR, UiStrings.ExistingNameFilterStart() & Replace(strCurrentUser, "'", "''") & SQL_AND_FOLLOWING & AppState.YES & UiStrings.SqlQuote(), Nothing, Nothing)
                 End If
 
                 ' Ends the session once the target number of successes is reached, even if
@@ -352,12 +352,12 @@ Cancel_Unfollow:
 #Region "Other Items"
 
     ''' <summary>
-    ''' Open the info dialog
+    ''' Opens the account dialog
     ''' </summary>
     ''' <param name="sender"></param>
     ''' <param name="e"></param>
     ''' <remarks></remarks>
-    Private Sub ShowInfoDialog(ByVal sender As Object, ByVal e As EventArgs) Handles btnSelectMessages.Click
+    Private Sub ShowAccountDialog(ByVal sender As Object, ByVal e As EventArgs) Handles btnSelectMessages.Click
         ' Opens the account dialog modally with a fixed SiteName.
         Dim frm As AccountDialog
         frm = New AccountDialog
@@ -371,7 +371,7 @@ Cancel_Unfollow:
     ''' </summary>
     Private Sub OnStopClicked(ByVal sender As Object, ByVal e As EventArgs) Handles btnNavSkip.Click
         AppState.StopRequested = True
-        _commentPosted = True
+        _itemSkipped = True
         Trace.TraceInformation("skip button pressed")
     End Sub
 
@@ -387,7 +387,7 @@ Cancel_Unfollow:
     ''' Menu entry that opens the settings dialog on its GENERAL tab.
     ''' </summary>
     Private Sub OpenBrowserSettings(ByVal sender As Object, ByVal e As EventArgs) Handles SettingsToolStripMenuItem.Click
-        ShowBrowserDialog("GENERAL")
+        ShowSettingsDialog("GENERAL")
     End Sub
 
     ''' <summary>
@@ -395,7 +395,7 @@ Cancel_Unfollow:
     ''' and the image flag are captured before the dialog so changes can be detected after it
     ''' closes.
     ''' </summary>
-    Private Sub ShowBrowserDialog(ByVal strTabName As String)
+    Private Sub ShowSettingsDialog(ByVal strTabName As String)
 
         Dim blnImagesDisabled As Boolean
         Dim blnProxyWasEnabled As Boolean = CBool(DatabaseHelper.SelectString(UiStrings.AccountDatabase(), UiStrings.ProxyEnabledColumn(), UiStrings.AccountWhereUsername() & AppState.CurrentAccount & UiStrings.SqlQuote(), UiStrings.ata()))
@@ -429,16 +429,16 @@ Cancel_Unfollow:
 
     End Sub
 
-    Private Sub OnBrowserSettingsClicked(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles GeneralToolStripMenuItem1.Click
-        ShowBrowserDialog("GENERAL")
+    Private Sub OnGeneralSettingsClicked(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles GeneralToolStripMenuItem1.Click
+        ShowSettingsDialog("GENERAL")
     End Sub
 
-    Private Sub OnBrowserDataClicked(ByVal sender As Object, ByVal e As EventArgs) Handles ProxyToolStripMenuItem2.Click
-        ShowBrowserDialog(UiStrings.ProxyTabName())
+    Private Sub OnProxySettingsClicked(ByVal sender As Object, ByVal e As EventArgs) Handles ProxyToolStripMenuItem2.Click
+        ShowSettingsDialog(UiStrings.ProxyTabName())
     End Sub
 
-    Private Sub OnBrowserHelpClicked(ByVal sender As Object, ByVal e As EventArgs) Handles TimeDelayToolStripMenuItem2.Click
-        ShowBrowserDialog("INTERVALS")
+    Private Sub OnTimeDelaySettingsClicked(ByVal sender As Object, ByVal e As EventArgs) Handles TimeDelayToolStripMenuItem2.Click
+        ShowSettingsDialog("INTERVALS")
     End Sub
 
     ''' <summary>
@@ -493,7 +493,7 @@ Cancel_Unfollow:
     ''' <summary>
     ''' Opens the welcome dialog in compact mode.
     ''' </summary>
-    Private Sub ShowAccountDialog(ByVal sender As Object, ByVal e As EventArgs) Handles HowDoesNinjaPinnerWorkToolStripMenuItem.Click
+    Private Sub ShowWelcomeDialog(ByVal sender As Object, ByVal e As EventArgs) Handles HowDoesNinjaPinnerWorkToolStripMenuItem.Click
         Dim frm As New WelcomeDialog
         frm.CompactMode = True
         frm.ShowDialog()
@@ -524,7 +524,7 @@ Cancel_Unfollow:
                     ' Closing the window also raises both flags, which ends any unfollow wait loop
                     ' in the same way as the skip button.
                     AppState.StopRequested = True
-                    _commentPosted = True
+                    _itemSkipped = True
                 End If
             End If
         Loop
@@ -535,7 +535,7 @@ Cancel_Unfollow:
     ''' <summary>
     ''' Saves settings, then opens the login dialog with True.
     ''' </summary>
-    Private Sub OnExportLogClicked(ByVal sender As Object, ByVal e As EventArgs) Handles ToolStripMenuItem9.Click
+    Private Sub OnSwitchAccountClicked(ByVal sender As Object, ByVal e As EventArgs) Handles ToolStripMenuItem9.Click
         Trace.TraceInformation("clicking History Log")
         SaveSettings()
         ShowLoginDialog(True)
@@ -613,7 +613,7 @@ Cancel_Unfollow:
     ''' <summary>
     ''' Background dispatcher for bwGeneral. Element 0 of the argument array selects the job, and
     ''' the later elements are its inputs. Results are passed back through the shared fields
-    ''' _lastStatus, _pageDocument and _captchaText, which the caller reads after IsBusy turns
+    ''' _lastResponse, _pageDocument and _captchaText, which the caller reads after IsBusy turns
     ''' False.
     ''' </summary>
     Private Sub OnWebWorkerDoWork(ByVal sender As Object, ByVal e As System.ComponentModel.DoWorkEventArgs) Handles bwGeneral.DoWork
@@ -628,9 +628,9 @@ Cancel_Unfollow:
                 response = CType(request.GetResponse(), HttpWebResponse)
             Catch ex As Exception
                 Trace.TraceInformation("Exception in BWWorkerThread = " & ex.Message)
-                ' Any failure of GetResponse leaves CLOUDFLARE_ERROR in _lastStatus, and the body
+                ' Any failure of GetResponse leaves CLOUDFLARE_ERROR in _lastResponse, and the body
                 ' is not read.
-                _lastStatus = CLOUDFLARE_ERROR
+                _lastResponse = CLOUDFLARE_ERROR
                 Exit Sub
             End Try
 
@@ -644,11 +644,11 @@ Cancel_Unfollow:
                 End Try
             End If
 
-            _lastStatus = ReadStreamToEnd(response.GetResponseStream())
+            _lastResponse = ReadStreamToEnd(response.GetResponseStream())
         ElseIf e.Argument(0) = UiStrings.PostEndpoint() Then
-            _lastStatus = _activeProfile.SendRequest(CStr(e.Argument(1)), CStr(e.Argument(2)), True)
+            _lastResponse = _activeProfile.SendRequest(CStr(e.Argument(1)), CStr(e.Argument(2)), True)
         ElseIf e.Argument(0) = BACKPAGE_PAGE Then
-            _lastStatus = _activeProfile.GetPage(CStr(e.Argument(1)))
+            _lastResponse = _activeProfile.GetPage(CStr(e.Argument(1)))
         ElseIf e.Argument(0) = eHTMLAGILITY Then
             Dim tPage As New HtmlAgilityPack.HtmlDocument
             Dim web As New HtmlAgilityPack.HtmlWeb
@@ -666,12 +666,12 @@ Cancel_Unfollow:
 
             web = Nothing
         ElseIf e.Argument(0) = eURL_QUERY_CHECK Then
-            _lastStatus = AppState.DownloadText(CStr(e.Argument(1)), False)
+            _lastResponse = AppState.DownloadText(CStr(e.Argument(1)), False)
         ElseIf e.Argument(0) = WEBCLIENT_DOWNLOAD_FILE Then
             Trace.TraceInformation("strResults_BG = Download file")
             Dim wc As New WebClient
 
-            ' Download errors are only traced. _lastStatus is left untouched, so callers must
+            ' Download errors are only traced. _lastResponse is left untouched, so callers must
             ' check the file itself.
             Try
                 wc.DownloadFile(e.Argument(1), e.Argument(2))
@@ -684,7 +684,7 @@ Cancel_Unfollow:
 
             Trace.TraceInformation("Done downloading file")
         ElseIf e.Argument(0) = WEBCLIENT_POST_ARRAY Then
-            _lastStatus = _activeProfile.UploadMultipart(ULTIMATE_POST_HEADER, CStr(e.Argument(1)), postWindowFunctionName, UiStrings.UploadMimeValue(), CType(e.Argument(2), NameValueCollection))
+            _lastResponse = _activeProfile.UploadMultipart(UPLOAD_PHOTO_URL, CStr(e.Argument(1)), UPLOAD_FIELD_NAME, UiStrings.UploadMimeValue(), CType(e.Argument(2), NameValueCollection))
         End If
 
     End Sub
@@ -749,7 +749,7 @@ Cancel_Unfollow:
     End Sub
 
     ''' <summary>
-    ''' Posts nvcValues to strUrl through bwGeneral and returns _lastStatus once the worker
+    ''' Posts nvcValues to strUrl through bwGeneral and returns _lastResponse once the worker
     ''' finishes. The UI is pumped every 10 ms meanwhile.
     ''' </summary>
     Private Function RunWebRequest(ByVal strUrl As String, ByVal nvcValues As NameValueCollection) As String
@@ -761,9 +761,9 @@ Cancel_Unfollow:
         arrArguments(1) = strUrl
         arrArguments(2) = nvcValues
 
-        ' Cleared first so that a job which never sets _lastStatus returns NULLSTRING rather than
+        ' Cleared first so that a job which never sets _lastResponse returns NULLSTRING rather than
         ' the previous request's result.
-        _lastStatus = UiStrings.ata()
+        _lastResponse = UiStrings.ata()
 
         bwGeneral.RunWorkerAsync(arrArguments)
 
@@ -772,7 +772,7 @@ Cancel_Unfollow:
             Threading.Thread.Sleep(10)
         Loop
 
-        Return _lastStatus
+        Return _lastResponse
 
     End Function
 

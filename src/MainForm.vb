@@ -11,31 +11,31 @@ Imports EO.WebBrowser.DOM
 Partial Public Class MainForm
     Inherits System.Windows.Forms.Form
 
-    Private _commentPosted As Boolean
+    Private _itemSkipped As Boolean
     Private _dialogConfirmed As Boolean
     Private _sessionState As WindowAutomation.WindowHandles
     Private Const _retryLimit As Integer = 16
     Private _pageSource As String
     Private _pageDocument As HtmlAgilityPack.HtmlDocument
-    Private _lastStatus As String
+    Private _lastResponse As String
     Private _isLoggedIn As Boolean
-    Private _csrfToken As String
+    Private _latestVersionText As String
     Private _currentVersion As String
     Private _dpiScaleX As Double
-    Private _actionDelayMax As Double
+    Private _dpiScaleY As Double
     Private _loadStatus As String
-    Private _blogPostCount As Integer
-    Private _failedCount As Integer
+    Private _followingCount As Integer
+    Private _followersCount As Integer
     Private _isCaptchaShown As Boolean
     Private _captchaText As String
     Private _secondaryBrowser As WebView
     Private _proxyAddress As String
     Public _cookies As EO.WebEngine.CookieCollection
-    Private _dailyActionCount As Integer
+    Private _runningInstanceCount As Integer
     Private _lastUrl As String
     Private _isClosing As Boolean
     Private _browserEngine As EO.WebEngine.Engine
-    Private _isNavigating As Boolean
+    Private _isRestartingBrowsers As Boolean
     Private _hasSecondaryPage As Boolean
 
     Private _components As System.ComponentModel.IContainer

@@ -237,7 +237,7 @@ Public Class LicenceFormsTests
                                              shown = True
                                              d.btnOK.PerformClick()
                                          End Sub)
-            GetType(MainForm).GetMethod("CaptureStateAndOpenOptions", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(Form, {False, True})
+            GetType(MainForm).GetMethod("CaptureStateAndShowErrorFiles", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(Form, {False, True})
             Assert.True(shown)
         End Using
     End Sub
