@@ -213,7 +213,7 @@ Optional ByVal p_novalueswrapper As Boolean = False)
 		command.Dispose()
 		command = Nothing
 	End Sub
-	Public Sub InsertDelimitedRecords(
+	Public Sub UpdateDelimitedRecords(
 ByVal p_table As String,
 ByVal p_columns As String,
 ByVal p_values As String,

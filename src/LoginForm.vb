@@ -20,7 +20,7 @@ Public Class LoginForm
     End Sub
 
 #Region "Restylers"
-    Private Sub SelectTheAllText(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtUsername.LostFocus
+    Private Sub txtUsername_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtUsername.LostFocus
         txtUsername.SelectionStart = 0
     End Sub
 
@@ -107,7 +107,7 @@ Public Class LoginForm
             ElseIf MsgBox(UiStrings.LoginForm_ValidateLogin_Username1() & SavedUsername & UiStrings.LoginForm_ValidateLogin_Username2() & txtUsername.Text & UiStrings.LoginForm_ValidateLogin_Username3(), MsgBoxStyle.YesNo) = MsgBoxResult.Yes Then
                 IsOk = True
             End If
-            If IsOk = True Then DatabaseHelper.InsertDelimitedRecords(UiStrings.AccountDatabase(), UiStrings.AccountUpdateQuery(), DatabaseHelper.EscapeText(txtUsername.Text) & UiStrings.AccountUpdatePasswordPart() & DatabaseHelper.EscapeText(txtPassword.Text), UiStrings.AccountWhereOldUsername() & DatabaseHelper.EscapeText(SavedUsername) & UiStrings.SqlQuote(), Nothing, Nothing)
+            If IsOk = True Then DatabaseHelper.UpdateDelimitedRecords(UiStrings.AccountDatabase(), UiStrings.AccountUpdateQuery(), DatabaseHelper.EscapeText(txtUsername.Text) & UiStrings.AccountUpdatePasswordPart() & DatabaseHelper.EscapeText(txtPassword.Text), UiStrings.AccountWhereOldUsername() & DatabaseHelper.EscapeText(SavedUsername) & UiStrings.SqlQuote(), Nothing, Nothing)
             If IsOk = True Then SavedUsername = txtUsername.Text
         End If
         If IsOk = True Then SavedUsername = txtUsername.Text

@@ -453,7 +453,7 @@ Partial Public Class MainForm
         GatherItems(UiStrings.SyncFollowersTitle(), False, followers, UiStrings.DashboardPage(),
                  UiStrings.GatherMode(), AppState.CurrentBlog, 99999999, UiStrings.EmptyText())
 
-        DatabaseHelper.InsertDelimitedRecords(UiStrings.FollowersDatabase(), UiStrings.FollowersUpdateStatement(), UiStrings.AlternateValue(),
+        DatabaseHelper.UpdateDelimitedRecords(UiStrings.FollowersDatabase(), UiStrings.FollowersUpdateStatement(), UiStrings.AlternateValue(),
             UiStrings.BlogFilterStart() & AppState.CurrentBlog & UiStrings.QuoteText(), Nothing, Nothing)
 
 

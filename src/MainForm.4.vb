@@ -318,7 +318,7 @@ Partial Public Class MainForm
                 End While
                 ' A session record built from CurrentBlog is inserted after every pass through the
                 ' flow loop, including one that ends because an exit was requested.
-                DatabaseHelper.InsertDelimitedRecords(UiStrings.SessionTableName(), UiStrings.SessionColumns(), AppState.CurrentBlog, UiStrings.SessionDelimiter(), Nothing, Nothing)
+                DatabaseHelper.UpdateDelimitedRecords(UiStrings.SessionTableName(), UiStrings.SessionColumns(), AppState.CurrentBlog, UiStrings.SessionDelimiter(), Nothing, Nothing)
                 If AppState.ExitRequested Then
                     AppState.ExitApplication()
                 End If

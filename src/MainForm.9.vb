@@ -294,7 +294,7 @@ unfollow_start:
                     Settings.lngUnfollowsAllTime = CStr(CLng(Settings.lngUnfollowsAllTime) + 1)
                     Settings.Save()
                     'Add to storage for user
-                    DatabaseHelper.InsertDelimitedRecords(UiStrings.FollowsTable(), COL_RESULT, COL_SUCCESS, UiStrings.ExistingNameFilterStart() & Replace(strCurrentUser, "'", "''") & SQL_AND_FOLLOWING & AppState.YES & UiStrings.SqlQuote(), Nothing, Nothing)
+                    DatabaseHelper.UpdateDelimitedRecords(UiStrings.FollowsTable(), COL_RESULT, COL_SUCCESS, UiStrings.ExistingNameFilterStart() & Replace(strCurrentUser, "'", "''") & SQL_AND_FOLLOWING & AppState.YES & UiStrings.SqlQuote(), Nothing, Nothing)
 
                     ' No pause follows the last unfollow, since the loop ends immediately
                     ' afterwards.
@@ -322,7 +322,7 @@ unfollow_start:
                 ElseIf Not AppState.StopRequested And _itemSkipped Then
                     ' A user not counted is still marked COL_ERROR in storage, so the stored
                     ' result reflects this attempt.
-                    DatabaseHelper.InsertDelimitedRecords(UiStrings.FollowsTable(), COL_RESULT, COL_ERROR, UiStrings.ExistingNameFilterStart() & Replace(strCurrentUser, "'", "''") & SQL_AND_FOLLOWING & AppState.YES & UiStrings.SqlQuote(), Nothing, Nothing)
+                    DatabaseHelper.UpdateDelimitedRecords(UiStrings.FollowsTable(), COL_RESULT, COL_ERROR, UiStrings.ExistingNameFilterStart() & Replace(strCurrentUser, "'", "''") & SQL_AND_FOLLOWING & AppState.YES & UiStrings.SqlQuote(), Nothing, Nothing)
                 End If
 
                 ' Ends the session once the target number of successes is reached, even if

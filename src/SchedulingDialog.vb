@@ -2,7 +2,7 @@ Imports System.Windows.Forms
 
 ''' <summary>
 ''' The dialog reads its stored values into the controls on Load and writes the same properties back
-''' on OK, so any new setting must be added to both SchedulingControl_Load and btnOK_Click.
+''' on OK, so any new setting must be added to both SchedulingDialog_Load and btnOK_Click.
 ''' </summary>
 Public Class SchedulingDialog
 
@@ -15,7 +15,7 @@ Public Class SchedulingDialog
     ''' checking a radio button clears the other in its group, radSchedulingOff wins if both stored
     ''' flags are True.
     ''' </summary>
-    Private Sub SchedulingControl_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+    Private Sub SchedulingDialog_Load(sender As Object, e As EventArgs) Handles MyBase.Load
 
         FormatEntireFormNevron()
 

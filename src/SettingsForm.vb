@@ -98,10 +98,10 @@ Public Class SettingsForm
         ' CommaText() separator, in that order. Only the last argument differs between the branches:
         ' ata() for all accounts, or the same per-account selector that Load reads with.
         If chkUseProxyForAllAccounts.Checked = True Then
-            DatabaseHelper.InsertDelimitedRecords(Global.Resources.UiStrings.AccountsTable(), Global.Resources.UiStrings.ProxySettingsColumns(), IIf(chkEnableProxy.Checked = True, Global.Resources.UiStrings.OneValue(), Global.Resources.UiStrings.ZeroText()) & Global.Resources.UiStrings.CommaText() & txtProxy.Text & Global.Resources.UiStrings.CommaText() & txtPort.Text & Global.Resources.UiStrings.CommaText() &
+            DatabaseHelper.UpdateDelimitedRecords(Global.Resources.UiStrings.AccountsTable(), Global.Resources.UiStrings.ProxySettingsColumns(), IIf(chkEnableProxy.Checked = True, Global.Resources.UiStrings.OneValue(), Global.Resources.UiStrings.ZeroText()) & Global.Resources.UiStrings.CommaText() & txtProxy.Text & Global.Resources.UiStrings.CommaText() & txtPort.Text & Global.Resources.UiStrings.CommaText() &
                          txtProxyUsername.Text & Global.Resources.UiStrings.CommaText() & txtProxyPassword.Text, Global.Resources.UiStrings.ata(), Nothing, Nothing)
         Else
-            DatabaseHelper.InsertDelimitedRecords(Global.Resources.UiStrings.AccountsTable(), Global.Resources.UiStrings.ProxySettingsColumns(), IIf(chkEnableProxy.Checked = True, Global.Resources.UiStrings.OneValue(), Global.Resources.UiStrings.ZeroText()) & Global.Resources.UiStrings.CommaText() & txtProxy.Text & Global.Resources.UiStrings.CommaText() & txtPort.Text & Global.Resources.UiStrings.CommaText() &
+            DatabaseHelper.UpdateDelimitedRecords(Global.Resources.UiStrings.AccountsTable(), Global.Resources.UiStrings.ProxySettingsColumns(), IIf(chkEnableProxy.Checked = True, Global.Resources.UiStrings.OneValue(), Global.Resources.UiStrings.ZeroText()) & Global.Resources.UiStrings.CommaText() & txtProxy.Text & Global.Resources.UiStrings.CommaText() & txtPort.Text & Global.Resources.UiStrings.CommaText() &
                         txtProxyUsername.Text & Global.Resources.UiStrings.CommaText() & txtProxyPassword.Text, Global.Resources.UiStrings.AccountUsernameFilter() & AppState.CurrentAccount & Global.Resources.UiStrings.SingleQuote(), Nothing, Nothing)
         End If
         ' The flag is saved after the proxy record, and Settings.Save runs once at the end, so
@@ -118,7 +118,7 @@ Public Class SettingsForm
     ''' Each ActiveTabName is compared with a tab's own caption resource, so renaming a tab caption
     ''' changes which value selects it.
     ''' </summary>
-    Private Sub AddAccountOptions_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub SettingsForm_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
         ' The shared theme is applied first and ChangeTheme runs after it, so ChangeTheme's
         ' palette values are the ones that remain.
@@ -218,7 +218,7 @@ Public Class SettingsForm
         Next
         Me.BackColor = Color.FromArgb(108, 127, 146)
     End Sub
-    Private Sub NTabPage1_Paint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles tabTimeDelay.Paint
+    Private Sub tabTimeDelay_Paint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles tabTimeDelay.Paint
 
     End Sub
 

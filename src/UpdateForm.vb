@@ -22,7 +22,7 @@ Partial Public Class UpdateForm
     Private _LatestVersion As String
     Private _QlmFileName As String
     Private _DownloadURL As String
-    Private _ZipPathName As String
+    Private _InstallerPath As String
     Private _ProgSeg As String
     Public UpdateDownloaded As Boolean
     Public AutoStart As Boolean
@@ -57,12 +57,12 @@ Partial Public Class UpdateForm
         End If
 
         Dim Resp As HttpWebResponse
-        Dim lenHttpwebresponse As HttpWebRequest
+        Dim request As HttpWebRequest
 
         Try
-            lenHttpwebresponse = HttpWebRequest.Create(_DownloadURL)
-            lenHttpwebresponse.UserAgent = UiStrings.Signature
-            Resp = lenHttpwebresponse.GetResponse
+            request = HttpWebRequest.Create(_DownloadURL)
+            request.UserAgent = UiStrings.Signature
+            Resp = request.GetResponse
             Resp.Close()
         Catch ex As Exception
             MsgBox(ex.Message)
@@ -93,13 +93,13 @@ Partial Public Class UpdateForm
         Application.DoEvents()
 
         Try
-            DownloadXX(_DownloadURL, _ZipPathName)
+            BeginDownload(_DownloadURL, _InstallerPath)
         Catch ex As Exception
             System.Diagnostics.Trace.TraceInformation(UiStrings.TraceMessage162_ErrorDownloadingFile & ex.Message)
             If _Stream IsNot Nothing Then _Stream.Close()
             _WebClient.Dispose()
-            _ZipPathName = Replace(_ZipPathName, UiStrings.ApplicationName_QuickLaunch, UiStrings.ApplicationName_qlmLicenceServer, 1, -1, CompareMethod.Text)
-            DownloadXX(_DownloadURL, _ZipPathName)
+            _InstallerPath = Replace(_InstallerPath, UiStrings.ApplicationName_QuickLaunch, UiStrings.ApplicationName_qlmLicenceServer, 1, -1, CompareMethod.Text)
+            BeginDownload(_DownloadURL, _InstallerPath)
         End Try
 
         lblProgress.Text = UiStrings.Update_CheckingForUpdatesMessage
@@ -116,7 +116,7 @@ Partial Public Class UpdateForm
                 lblProgress.Text = UiStrings.General_Empty
             End If
             Application.DoEvents()
-            System.Diagnostics.Process.Start(_ZipPathName)
+            System.Diagnostics.Process.Start(_InstallerPath)
             UpdateDownloaded = True
             'close the form
             Me.Invoke(New MethodInvoker(AddressOf Me.Close))
@@ -125,7 +125,7 @@ Partial Public Class UpdateForm
         End Try
     End Sub
 
-    Private Sub ExtractAllFilesFromAZipFile(sZip As String, sDir As String)
+    Private Sub CreatePathDirectories(sZip As String, sDir As String)
         'Creates the directories named in the path under the target directory
 
         Dim ff, d As String
@@ -189,14 +189,14 @@ Partial Public Class UpdateForm
         Return totalBytes
 
     End Function
-    Private Sub DownloadXX(ByVal _URL As String, ByVal SP As String)
+    Private Sub BeginDownload(ByVal _URL As String, ByVal savePath As String)
 
         _WebClient = New WebClient
         _WebClient.Headers.Add(UiStrings.Update_UserAgentHeader)
         _Stream = _WebClient.OpenRead(_URL)
 
         ' create the file 
-        _FileStream = New FileStream(SP, FileMode.Create)
+        _FileStream = New FileStream(savePath, FileMode.Create)
 
         ' progress bar            
         lblProgress.Text = UiStrings.Update_CheckingForUpdatesMessage
@@ -299,11 +299,11 @@ Partial Public Class UpdateForm
             Dim rijndael As New System.Security.Cryptography.RijndaelManaged
 
             ' Create the decryptor making using the current key
-            Dim li_algoHandle As System.Security.Cryptography.CryptoStream = New System.Security.Cryptography.CryptoStream(xfile, rijndael.CreateDecryptor(keyBytes, keyBytes), System.Security.Cryptography.CryptoStreamMode.Read)
+            Dim decryptStream As System.Security.Cryptography.CryptoStream = New System.Security.Cryptography.CryptoStream(xfile, rijndael.CreateDecryptor(keyBytes, keyBytes), System.Security.Cryptography.CryptoStreamMode.Read)
 
             Do
                 'get the next byte
-                Dim intCurrentByte As Integer = li_algoHandle.ReadByte()
+                Dim intCurrentByte As Integer = decryptStream.ReadByte()
 
                 If intCurrentByte = -1 Then
                     Exit Do
@@ -316,7 +316,7 @@ Partial Public Class UpdateForm
 
             ' close the file
             sw.Close()
-            li_algoHandle.Close()
+            decryptStream.Close()
             xfile.Close()
 
         Catch ex As Exception
@@ -427,7 +427,7 @@ Partial Public Class UpdateForm
 
         Me.BringToFront()
 
-        _ZipPathName = AppState.AppDirectory & UiStrings.Register_License
+        _InstallerPath = AppState.AppDirectory & UiStrings.Register_License
 
         Dim v As New Version(Application.ProductVersion)
         Dim x As String = v.Major & v.Minor & v.Build

@@ -1,7 +1,7 @@
 ''' <summary>
 ''' Shows the welcome dialog and, when it is dismissed, stores whether it should appear again. Load
 ''' reads CompactMode once, so callers must set it before showing the form. Load then calls
-''' AppState.CenterForm and the parameterless btnOK_Click overload, which restyles the controls with fixed
+''' AppState.CenterForm and ApplyTheme, which restyles the controls with fixed
 ''' colours. Only the OK click handler writes and saves the setting, then closes the form.
 ''' </summary>
 Public Class WelcomeDialog
@@ -22,11 +22,11 @@ Public Class WelcomeDialog
         End If
 
         AppState.CenterForm(Me)
-        btnOK_Click()
+        ApplyTheme()
 
     End Sub
 
-    Private Sub btnOK_Click()
+    Private Sub ApplyTheme()
         ' Each control is reached late-bound through Object, so any property it lacks raises an
         ' error that is skipped rather than stopping the loop.
         On Error Resume Next
