@@ -152,7 +152,7 @@ Partial Public Class MainForm
         Dim lastDashboardComponents(2) As String
         Dim reblogcount As Long
         Dim TextReblogsString As String
-        Dim forReblogging As Boolean
+        Dim fromMonitoredBlogs As Boolean
         Dim ReblogScheduleList As New ArrayList
 
         'Validate entries
@@ -199,9 +199,9 @@ Partial Public Class MainForm
 
             'Load administration variables:
             If chkReblogMonitor.Checked = True Then
-                forReblogging = True
+                fromMonitoredBlogs = True
             Else
-                forReblogging = False
+                fromMonitoredBlogs = False
             End If
 
             Dim ReblogScheduleNextDate As String
@@ -220,15 +220,15 @@ Partial Public Class MainForm
             Trace.TraceInformation("Next post date:" & ReblogScheduleNextDate)
 
             reblogcount = 0
-            Dim NoOfReblogsDone As Integer
+            Dim skippedNonPhotos As Integer
 
             Do
                 ' The cancel flag is reset at the start of every pass, so a cancel raised during
                 ' the 120 second pause is cleared here and not honoured.
                 AppState.AlarmCancelled = False
-                NoOfReblogsDone = 0
+                skippedNonPhotos = 0
 
-                If forReblogging = True Then
+                If fromMonitoredBlogs = True Then
                     'Reblog from the monitored blogs
                     Trace.TraceInformation("Start reblog on radio button = radReblogInstant")
 
@@ -371,7 +371,7 @@ Partial Public Class MainForm
                     Trace.TraceInformation("Message url is" & _secondaryBrowser.Url)
 
                     'Set start time for the time-out check below
-                    Dim MyTime As Date = Now
+                    Dim loadStartTime As Date = Now
 
                     Dim LoadMessage As String
                     ' Polls the page. An empty or missing post_three value, or one starting with "Post",
@@ -403,7 +403,7 @@ Partial Public Class MainForm
                             End If
                         End If
 
-                        If AppState.GetTimeTaken(MyTime) > 7 Then
+                        If AppState.GetTimeTaken(loadStartTime) > 7 Then
                             ' Skip this post and get another one
                             Trace.TraceInformation("Waited to reblog for a long time but nothing happened, skip this post and get another one")
                             ' Marking the entry as handled makes the code at NextPost skip
@@ -459,7 +459,7 @@ Partial Public Class MainForm
                     End If
 
                     ' In photos-only mode, a page without "ls_photo" has its confirm button
-                    ' clicked. Any script error is ignored. The post is counted in NoOfReblogsDone
+                    ' clicked. Any script error is ignored. The post is counted in skippedNonPhotos
                     ' rather than reblogcount, and the wait and history steps are skipped.
                     If chkOnlyReblogPhotos.Checked And Not PageContainsText("ls_photo", True) Then
                         Try
@@ -471,7 +471,7 @@ Partial Public Class MainForm
                             Trace.TraceInformation("Delete button didn't exist so ignore!")
                         End Try
 
-                        NoOfReblogsDone += 1
+                        skippedNonPhotos += 1
                         Continue For
                     End If
 
@@ -631,9 +631,9 @@ NextPost:
                 ' Leaves the outer loop unless this is monitored-blog mode still below the limit;
                 ' dashboard and file modes always make a single pass. The count of skipped
                 ' non-photo posts is reported only in those single-pass modes.
-                If Not (forReblogging And reblogcount < ReblogNextPostLimit) Then
-                    If Not forReblogging AndAlso NoOfReblogsDone > 0 Then
-                        MsgBox("Skipped " & NoOfReblogsDone & " posts that were not photos.", MsgBoxStyle.OkOnly)
+                If Not (fromMonitoredBlogs And reblogcount < ReblogNextPostLimit) Then
+                    If Not fromMonitoredBlogs AndAlso skippedNonPhotos > 0 Then
+                        MsgBox("Skipped " & skippedNonPhotos & " posts that were not photos.", MsgBoxStyle.OkOnly)
                     End If
                     Exit Do
                 End If

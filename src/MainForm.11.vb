@@ -21,7 +21,7 @@ Partial Public Class MainForm
         Dim TOTAL_ITEMS As String = CType(txtBlogTotalPosts.Text, Integer)
         Dim NUM_COMPLETE As Long = 0
         AppState.isKilled = False
-        Dim intBlackHoleTag As Integer = -1
+        Dim queueRow As Integer = -1
 
         If AppState.isKilled = False Then
             AppState.isKilled = False
@@ -49,7 +49,7 @@ Partial Public Class MainForm
 
                 Trace.TraceInformation(NProgressBar1.Properties.Text)
 
-                PostBlog(intBlackHoleTag, dteBlog)
+                PostBlog(queueRow, dteBlog)
                 If dteBlog = UiStrings.NowKeyword() Then
                     dteBlog = Now()
                 End If
@@ -87,7 +87,7 @@ Partial Public Class MainForm
 
     End Sub
 
-    Private Sub PostBlog(ByRef intBlackHoleTag As Integer, ByVal dteDate As String)
+    Private Sub PostBlog(ByRef queueRow As Integer, ByVal dteDate As String)
 
         Dim strTags, strState, strType As String
         Dim strQUEUE As String = UiStrings.EmptyText()
@@ -99,25 +99,25 @@ Partial Public Class MainForm
 
         Dim count As Integer = DatabaseHelper.SelectInteger(UiStrings.QueueTable(), UiStrings.QueueBodyColumn(), UiStrings.EmptyText())
 
-        While strQUEUE = UiStrings.EmptyText() And strQUEUE_URL = UiStrings.EmptyText() And intBlackHoleTag < count - 1
-            intBlackHoleTag += 1
-            strQUEUE = DatabaseHelper.SelectString(UiStrings.QueueTable(), UiStrings.QueueBodyColumn(), UiStrings.RowFilterStart() & intBlackHoleTag & UiStrings.RowFilterEnd(), UiStrings.EmptyText())
-            strQUEUE_URL = DatabaseHelper.SelectString(UiStrings.QueueTable(), UiStrings.QueueSourceColumn(), UiStrings.RowFilterStart() & intBlackHoleTag & UiStrings.RowFilterEnd(), UiStrings.EmptyText())
-            strTags = DatabaseHelper.SelectString(UiStrings.QueueTable(), UiStrings.QueueTagsColumn(), UiStrings.RowFilterStart() & intBlackHoleTag & UiStrings.RowFilterEnd(), UiStrings.EmptyText())
-            strState = DatabaseHelper.SelectString(UiStrings.QueueTable(), UiStrings.QueueStateColumn(), UiStrings.RowFilterStart() & intBlackHoleTag & UiStrings.RowFilterEnd(), UiStrings.EmptyText())
-            strType = DatabaseHelper.SelectString(UiStrings.QueueTable(), UiStrings.QueueTypeColumn(), UiStrings.RowFilterStart() & intBlackHoleTag & UiStrings.RowFilterEnd(), UiStrings.EmptyText())
+        While strQUEUE = UiStrings.EmptyText() And strQUEUE_URL = UiStrings.EmptyText() And queueRow < count - 1
+            queueRow += 1
+            strQUEUE = DatabaseHelper.SelectString(UiStrings.QueueTable(), UiStrings.QueueBodyColumn(), UiStrings.RowFilterStart() & queueRow & UiStrings.RowFilterEnd(), UiStrings.EmptyText())
+            strQUEUE_URL = DatabaseHelper.SelectString(UiStrings.QueueTable(), UiStrings.QueueSourceColumn(), UiStrings.RowFilterStart() & queueRow & UiStrings.RowFilterEnd(), UiStrings.EmptyText())
+            strTags = DatabaseHelper.SelectString(UiStrings.QueueTable(), UiStrings.QueueTagsColumn(), UiStrings.RowFilterStart() & queueRow & UiStrings.RowFilterEnd(), UiStrings.EmptyText())
+            strState = DatabaseHelper.SelectString(UiStrings.QueueTable(), UiStrings.QueueStateColumn(), UiStrings.RowFilterStart() & queueRow & UiStrings.RowFilterEnd(), UiStrings.EmptyText())
+            strType = DatabaseHelper.SelectString(UiStrings.QueueTable(), UiStrings.QueueTypeColumn(), UiStrings.RowFilterStart() & queueRow & UiStrings.RowFilterEnd(), UiStrings.EmptyText())
         End While
 
 
-        If strQUEUE = UiStrings.EmptyText() And strQUEUE_URL = UiStrings.EmptyText() And intBlackHoleTag = count - 1 Then
-            intBlackHoleTag = -1
-            While strQUEUE = UiStrings.EmptyText() And strQUEUE_URL = UiStrings.EmptyText() And intBlackHoleTag < count - 1
-                intBlackHoleTag += 1
-                strQUEUE = DatabaseHelper.SelectString(UiStrings.QueueTable(), UiStrings.QueueBodyColumn(), UiStrings.RowFilterStart() & intBlackHoleTag & UiStrings.RowFilterEnd(), UiStrings.EmptyText())
-                strQUEUE_URL = DatabaseHelper.SelectString(UiStrings.QueueTable(), UiStrings.QueueSourceColumn(), UiStrings.RowFilterStart() & intBlackHoleTag & UiStrings.RowFilterEnd(), UiStrings.EmptyText())
-                strTags = DatabaseHelper.SelectString(UiStrings.QueueTable(), UiStrings.QueueTagsColumn(), UiStrings.RowFilterStart() & intBlackHoleTag & UiStrings.RowFilterEnd(), UiStrings.EmptyText())
-                strState = DatabaseHelper.SelectString(UiStrings.QueueTable(), UiStrings.QueueStateColumn(), UiStrings.RowFilterStart() & intBlackHoleTag & UiStrings.RowFilterEnd(), UiStrings.EmptyText())
-                strType = DatabaseHelper.SelectString(UiStrings.QueueTable(), UiStrings.QueueTypeColumn(), UiStrings.RowFilterStart() & intBlackHoleTag & UiStrings.RowFilterEnd(), UiStrings.EmptyText())
+        If strQUEUE = UiStrings.EmptyText() And strQUEUE_URL = UiStrings.EmptyText() And queueRow = count - 1 Then
+            queueRow = -1
+            While strQUEUE = UiStrings.EmptyText() And strQUEUE_URL = UiStrings.EmptyText() And queueRow < count - 1
+                queueRow += 1
+                strQUEUE = DatabaseHelper.SelectString(UiStrings.QueueTable(), UiStrings.QueueBodyColumn(), UiStrings.RowFilterStart() & queueRow & UiStrings.RowFilterEnd(), UiStrings.EmptyText())
+                strQUEUE_URL = DatabaseHelper.SelectString(UiStrings.QueueTable(), UiStrings.QueueSourceColumn(), UiStrings.RowFilterStart() & queueRow & UiStrings.RowFilterEnd(), UiStrings.EmptyText())
+                strTags = DatabaseHelper.SelectString(UiStrings.QueueTable(), UiStrings.QueueTagsColumn(), UiStrings.RowFilterStart() & queueRow & UiStrings.RowFilterEnd(), UiStrings.EmptyText())
+                strState = DatabaseHelper.SelectString(UiStrings.QueueTable(), UiStrings.QueueStateColumn(), UiStrings.RowFilterStart() & queueRow & UiStrings.RowFilterEnd(), UiStrings.EmptyText())
+                strType = DatabaseHelper.SelectString(UiStrings.QueueTable(), UiStrings.QueueTypeColumn(), UiStrings.RowFilterStart() & queueRow & UiStrings.RowFilterEnd(), UiStrings.EmptyText())
             End While
         End If
 
@@ -160,7 +160,7 @@ Partial Public Class MainForm
             End If
         ElseIf strType = UiStrings.PhotoPostType() Then
             If strQUEUE_URL.StartsWith(UiStrings.HttpPrefix()) = False Then
-                Dim strNumberPhotos As String = My.Computer.FileSystem.GetFileInfo(strQUEUE_URL).Length.ToString
+                Dim strFileSize As String = My.Computer.FileSystem.GetFileInfo(strQUEUE_URL).Length.ToString
                 Dim uploadFields As New System.Collections.Specialized.NameValueCollection()
                 With uploadFields
                     .Add(UiStrings.UploadFieldChannel(), AppState.CurrentBlog)
@@ -172,7 +172,7 @@ Partial Public Class MainForm
                     .Add(UiStrings.UploadFieldBlog(), AppState.CurrentBlog)
                     .Add(UiStrings.UploadFieldCaption(), UiStrings.EmptyText())
                     .Add(UiStrings.UploadFieldTags(), UiStrings.EmptyText())
-                    .Add(UiStrings.UploadFieldSize(), strNumberPhotos)
+                    .Add(UiStrings.UploadFieldSize(), strFileSize)
                     .Add(UiStrings.UploadFieldMime(), UiStrings.UploadMimeValue())
                     .Add(UiStrings.UploadFieldExtraA(), UiStrings.EmptyText())
                     .Add(UiStrings.UploadFieldExtraB(), UiStrings.EmptyText())
@@ -191,9 +191,9 @@ Partial Public Class MainForm
                         strQueueReblog(0) = UiStrings.PostEndpoint()
                         strQueueReblog(1) = UiStrings.PostMode()
                         If dteDate = UiStrings.NowKeyword() Then
-                            strQueueReblog(2) = UiStrings.PostFieldFormKey() & AppState.myFormKey & UiStrings.PhotoFieldBlogName() & AppState.CurrentBlog & UiStrings.PostFieldState() & strState & UiStrings.PhotoFieldFileSize() & strNumberPhotos & UiStrings.PhotoFieldCaption() & strQUEUE & UiStrings.PostFieldTags() & strTags & UiStrings.PhotoFieldUploadedUrl() & response & UiStrings.PhotoFieldEnd()
+                            strQueueReblog(2) = UiStrings.PostFieldFormKey() & AppState.myFormKey & UiStrings.PhotoFieldBlogName() & AppState.CurrentBlog & UiStrings.PostFieldState() & strState & UiStrings.PhotoFieldFileSize() & strFileSize & UiStrings.PhotoFieldCaption() & strQUEUE & UiStrings.PostFieldTags() & strTags & UiStrings.PhotoFieldUploadedUrl() & response & UiStrings.PhotoFieldEnd()
                         Else
-                            strQueueReblog(2) = UiStrings.PostFieldFormKey() & AppState.myFormKey & UiStrings.PhotoFieldBlogName() & AppState.CurrentBlog & UiStrings.PostFieldState() & strState & UiStrings.PhotoFieldFileSize() & strNumberPhotos & UiStrings.PhotoFieldCaption() & strQUEUE & UiStrings.PostFieldTags() & strTags & UiStrings.PostFieldScheduleDate() & CType(dteDate, Date).ToString(UiStrings.ScheduleDateFormat()) & UiStrings.PhotoFieldScheduledUploadedUrl() & response & UiStrings.PhotoFieldEnd()
+                            strQueueReblog(2) = UiStrings.PostFieldFormKey() & AppState.myFormKey & UiStrings.PhotoFieldBlogName() & AppState.CurrentBlog & UiStrings.PostFieldState() & strState & UiStrings.PhotoFieldFileSize() & strFileSize & UiStrings.PhotoFieldCaption() & strQUEUE & UiStrings.PostFieldTags() & strTags & UiStrings.PostFieldScheduleDate() & CType(dteDate, Date).ToString(UiStrings.ScheduleDateFormat()) & UiStrings.PhotoFieldScheduledUploadedUrl() & response & UiStrings.PhotoFieldEnd()
                         End If
                     End If
                 End With
@@ -202,14 +202,14 @@ Partial Public Class MainForm
                     System.IO.File.Delete(AppState.settingLogDirectory & UiStrings.TempImageFileName())
                 End If
                 DownloadFile(strQUEUE_URL, AppState.settingLogDirectory & UiStrings.TempImageFileName())
-                Dim strNumberPhotos As String = My.Computer.FileSystem.GetFileInfo(AppState.settingLogDirectory & UiStrings.TempImageFileName()).Length.ToString
+                Dim strFileSize As String = My.Computer.FileSystem.GetFileInfo(AppState.settingLogDirectory & UiStrings.TempImageFileName()).Length.ToString
                 _lastResponse = UiStrings.EmptyText()
                 strQueueReblog(0) = UiStrings.PostEndpoint()
                 strQueueReblog(1) = UiStrings.PostMode()
                 If dteDate = UiStrings.NowKeyword() Then
-                    strQueueReblog(2) = UiStrings.PostFieldFormKey() & AppState.myFormKey & UiStrings.PhotoFieldBlogName() & AppState.CurrentBlog & UiStrings.PostFieldState() & strState & UiStrings.PhotoFieldFileSize() & strNumberPhotos & UiStrings.PhotoFieldCaption() & strQUEUE & UiStrings.PostFieldTags() & strTags & UiStrings.PhotoFieldSourceUrl() & strQUEUE_URL & UiStrings.PhotoFieldEnd()
+                    strQueueReblog(2) = UiStrings.PostFieldFormKey() & AppState.myFormKey & UiStrings.PhotoFieldBlogName() & AppState.CurrentBlog & UiStrings.PostFieldState() & strState & UiStrings.PhotoFieldFileSize() & strFileSize & UiStrings.PhotoFieldCaption() & strQUEUE & UiStrings.PostFieldTags() & strTags & UiStrings.PhotoFieldSourceUrl() & strQUEUE_URL & UiStrings.PhotoFieldEnd()
                 Else
-                    strQueueReblog(2) = UiStrings.PostFieldFormKey() & AppState.myFormKey & UiStrings.PhotoFieldBlogName() & AppState.CurrentBlog & UiStrings.PostFieldState() & strState & UiStrings.PhotoFieldFileSize() & strNumberPhotos & UiStrings.PhotoFieldCaption() & strQUEUE & UiStrings.PostFieldTags() & strTags & UiStrings.PostFieldScheduleDate() & CType(dteDate, Date).ToString(UiStrings.ScheduleDateFormat()) & UiStrings.PhotoFieldScheduledSourceUrl() & strQUEUE_URL & UiStrings.PhotoFieldEnd()
+                    strQueueReblog(2) = UiStrings.PostFieldFormKey() & AppState.myFormKey & UiStrings.PhotoFieldBlogName() & AppState.CurrentBlog & UiStrings.PostFieldState() & strState & UiStrings.PhotoFieldFileSize() & strFileSize & UiStrings.PhotoFieldCaption() & strQUEUE & UiStrings.PostFieldTags() & strTags & UiStrings.PostFieldScheduleDate() & CType(dteDate, Date).ToString(UiStrings.ScheduleDateFormat()) & UiStrings.PhotoFieldScheduledSourceUrl() & strQUEUE_URL & UiStrings.PhotoFieldEnd()
                 End If
             End If
         End If
@@ -363,7 +363,7 @@ Partial Public Class MainForm
         Dim strPostDate As String
         Dim strAddedToQueue As String
         Dim strAttempt As String
-        Dim strBlogType As String
+        Dim strCsvLine As String
 
         Dim intRowNumber As Integer = 1
         Dim sr As New StreamReader(UiStrings.ImportFilePath())
@@ -413,13 +413,13 @@ Partial Public Class MainForm
                 End If
 
 
-                strBlogType = UiStrings.RecordStart() & intRowNumber & UiStrings.RecordRowEnd() & strAttempt & UiStrings.FieldSeparator() & _
+                strCsvLine = UiStrings.RecordStart() & intRowNumber & UiStrings.RecordRowEnd() & strAttempt & UiStrings.FieldSeparator() & _
                     street & UiStrings.FieldSeparator() & layer & UiStrings.FieldSeparator() & strPostDate & UiStrings.FieldSeparator() & _
                     destination & UiStrings.RecordTypeSeparator() & caption & UiStrings.FieldSeparator() & strAddedToQueue & UiStrings.RecordBreak() & _
                     strLink & UiStrings.RecordBreakAlt() & type & UiStrings.RecordBreak() & intSourceBlog & UiStrings.RecordEnd()
 
 
-                AppState.WriteLog(UiStrings.ImportLogFile(), True, strBlogType)
+                AppState.WriteLog(UiStrings.ImportLogFile(), True, strCsvLine)
             Else
 
                 MsgBox(UiStrings.EmptyText())
@@ -457,22 +457,22 @@ Partial Public Class MainForm
             UiStrings.BlogFilterStart() & AppState.CurrentBlog & UiStrings.QuoteText(), Nothing, Nothing)
 
 
-        Dim blackHoleitem As String
+        Dim followerName As String
 
-        Dim lngBlackHole As Integer = followers.Count - 1
+        Dim lastIndex As Integer = followers.Count - 1
 
         Dim i As Integer = 0
-        While i <= lngBlackHole
+        While i <= lastIndex
             lblPopupText.Text = UiStrings.SyncProgressStart() & i + 1 & UiStrings.CountSeparator() & followers.Count
             Application.DoEvents()
             Threading.Thread.Sleep(5)
 
-            blackHoleitem = followers(i)
+            followerName = followers(i)
 
             ' The gathered name and the blog go to SQL as parameters.
             Using command As System.Data.SQLite.SQLiteCommand = DatabaseHelper.Connection.CreateCommand()
-                command.Parameters.AddWithValue("@name", LCase(blackHoleitem))
-                command.Parameters.AddWithValue("@username", blackHoleitem)
+                command.Parameters.AddWithValue("@name", LCase(followerName))
+                command.Parameters.AddWithValue("@username", followerName)
                 command.Parameters.AddWithValue("@blog", AppState.CurrentBlog)
                 command.CommandText = "SELECT COUNT(" & UiStrings.FollowerCountQuery() & ") FROM " & UiStrings.FollowersDatabase() & " WHERE LOWER(username) = @name AND blog = @blog"
                 If CInt(command.ExecuteScalar()) = 0 Then

@@ -238,8 +238,8 @@ Partial Public Class MainForm
         ' start and restart. The proxy settings are re-read from the database on each call.
         Dim proxyValue As EO.Base.ProxyInfo
         Dim iProxyEnabled As Boolean
-        Dim turnout, turnoutPort, turnoutUsername, turnoutPassword As String
-        turnout = UiStrings.ata() : turnoutPort = UiStrings.ata() : turnoutUsername = UiStrings.SingleQuote() : turnoutPassword = UiStrings.ata()
+        Dim proxyHost, proxyPort, proxyUsername, proxyPassword As String
+        proxyHost = UiStrings.ata() : proxyPort = UiStrings.ata() : proxyUsername = UiStrings.SingleQuote() : proxyPassword = UiStrings.ata()
 
         AppState.StartupStage = 8311
         ' Only the first call fills the count. After that it is non-zero and keeps that value.
@@ -306,18 +306,18 @@ Partial Public Class MainForm
             ' PROXY RELATED WORK
             If iProxyEnabled = True Then
                 Try
-                    turnout = DatabaseHelper.SelectString(UiStrings.AccountsTable(), UiStrings.ProxyKeyword(), UiStrings.AccountUsernameFilter() & AppState.CurrentAccount & UiStrings.SingleQuote(), UiStrings.ata())
-                    Trace.TraceInformation(UiStrings.ProxyHostTrace() & turnout)
-                    turnoutPort = DatabaseHelper.SelectString(UiStrings.AccountsTable(), UiStrings.AccountProxyPortColumn(), UiStrings.AccountUsernameFilter() & AppState.CurrentAccount & UiStrings.SingleQuote(), UiStrings.ata())
-                    Trace.TraceInformation(UiStrings.ProxySettingTrace() & turnoutPort)
-                    turnoutUsername = DatabaseHelper.SelectString(UiStrings.AccountsTable(), UiStrings.AccountProxyUsernameColumn(), UiStrings.AccountUsernameFilter() & AppState.CurrentAccount & UiStrings.SingleQuote(), UiStrings.ata())
-                    Trace.TraceInformation(UiStrings.ProxySettingTrace() & turnoutUsername)
-                    turnoutPassword = DatabaseHelper.SelectString(UiStrings.AccountsTable(), UiStrings.AccountProxyPasswordColumn(), UiStrings.AccountUsernameFilter() & AppState.CurrentAccount & UiStrings.SingleQuote(), UiStrings.ata())
+                    proxyHost = DatabaseHelper.SelectString(UiStrings.AccountsTable(), UiStrings.ProxyKeyword(), UiStrings.AccountUsernameFilter() & AppState.CurrentAccount & UiStrings.SingleQuote(), UiStrings.ata())
+                    Trace.TraceInformation(UiStrings.ProxyHostTrace() & proxyHost)
+                    proxyPort = DatabaseHelper.SelectString(UiStrings.AccountsTable(), UiStrings.AccountProxyPortColumn(), UiStrings.AccountUsernameFilter() & AppState.CurrentAccount & UiStrings.SingleQuote(), UiStrings.ata())
+                    Trace.TraceInformation(UiStrings.ProxySettingTrace() & proxyPort)
+                    proxyUsername = DatabaseHelper.SelectString(UiStrings.AccountsTable(), UiStrings.AccountProxyUsernameColumn(), UiStrings.AccountUsernameFilter() & AppState.CurrentAccount & UiStrings.SingleQuote(), UiStrings.ata())
+                    Trace.TraceInformation(UiStrings.ProxySettingTrace() & proxyUsername)
+                    proxyPassword = DatabaseHelper.SelectString(UiStrings.AccountsTable(), UiStrings.AccountProxyPasswordColumn(), UiStrings.AccountUsernameFilter() & AppState.CurrentAccount & UiStrings.SingleQuote(), UiStrings.ata())
                     Trace.TraceInformation(UiStrings.ProxySettingTrace() & "********")
                     ' The port is converted with CInt, so a non-numeric port raises here. Any
                     ' failure in this block is traced and shown in a message box.
-                    proxyValue = New EO.Base.ProxyInfo(EO.Base.ProxyType.HTTP, turnout, CInt(turnoutPort), turnoutUsername, turnoutPassword)
-                    _activeProfile.SetProxy(turnout, CInt(turnoutPort), turnoutUsername <> UiStrings.ata(), turnoutUsername, turnoutPassword)
+                    proxyValue = New EO.Base.ProxyInfo(EO.Base.ProxyType.HTTP, proxyHost, CInt(proxyPort), proxyUsername, proxyPassword)
+                    _activeProfile.SetProxy(proxyHost, CInt(proxyPort), proxyUsername <> UiStrings.ata(), proxyUsername, proxyPassword)
                 Catch ex As Exception
                     Trace.TraceInformation(UiStrings.ProxySetupFailedTrace() & ex.Message)
                     MsgBox(UiStrings.ProxyApplyFailedMessage())
@@ -568,8 +568,8 @@ Partial Public Class MainForm
     ''' and retries from the ReRead label, up to three reads in all; when the third fails too, the
     ''' request counts as failed and CLOUDFLARE_ERROR is returned, as when GetResponse throws.
     ''' </summary>
-    Private Function ReadStreamToEnd(ByVal abc As IO.Stream) As String
-        Dim readStream As New StreamReader(abc)
+    Private Function ReadStreamToEnd(ByVal responseStream As IO.Stream) As String
+        Dim readStream As New StreamReader(responseStream)
         Dim sourceData As String
         Dim readAttempts As Integer = 0
 

@@ -731,21 +731,21 @@ Partial Public Class MainForm
             Dim LocalVersion As Version = New Version(Application.ProductVersion)
             _currentTarget = LocalVersion.Major & UiStrings.VersionSeparator() & LocalVersion.Minor & UiStrings.VersionSeparator() & LocalVersion.Build & UiStrings.VersionSeparator() & LocalVersion.Revision
 
-            Dim ProductVersion As String
+            Dim DownloadUrl As String
 
-            Dim Build As String
+            Dim FileName As String
 
-            Dim Revision As String
+            Dim LatestVersion As String
 
-            ' The newest release comes back through the ByRef Revision argument, and its version
+            ' The newest release comes back through the ByRef LatestVersion argument, and its version
             ' is read from the <Build> element of that text.
             AppState.License.QlmLicenseObject.GetLatestVersion(AppState.License.QlmLicenseObject.DefaultWebServiceUrl, 5, 3, 0,
-            ProductVersion, Build, Revision)
+            DownloadUrl, FileName, LatestVersion)
 
             Trace.TraceInformation("Current Version: " & _currentTarget)
-            Trace.TraceInformation("Release Version: " & Revision)
+            Trace.TraceInformation("Release Version: " & LatestVersion)
 
-            NewVersion = AppState.GetBetween(Revision, "<Build>", "</Build>", False).ToString
+            NewVersion = AppState.GetBetween(LatestVersion, "<Build>", "</Build>", False).ToString
 
             Try
 

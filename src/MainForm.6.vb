@@ -45,7 +45,7 @@ Partial Public Class MainForm
     ''' and recorded in _gatheredItems; strStartFromLastID makes the scan resume just after that
     ''' name.
     ''' </summary>
-    Private Sub FilterList(ByRef iK As ArrayList, ByVal strType As String, Optional ByVal numToParse As Integer = 0, Optional ByVal strStartFromLastID As String = "")
+    Private Sub FilterList(ByRef usernames As ArrayList, ByVal strType As String, Optional ByVal numToParse As Integer = 0, Optional ByVal strStartFromLastID As String = "")
         'Removes users from the given array
         'Should not add them back on to the array
 
@@ -93,18 +93,18 @@ Partial Public Class MainForm
 
         'Get the last IDs we've already parsed 
         Trace.TraceInformation(UiStrings.FilterListTypeTrace() & strType)
-        Trace.TraceInformation(UiStrings.FilterListCountTrace() & iK.Count)
+        Trace.TraceInformation(UiStrings.FilterListCountTrace() & usernames.Count)
 
         ' VB fixes the For upper bound when the loop starts, so removals do not shorten it. If
         ' strStartFromLastID is in the list, the first pass jumps i to just past it and clears it
         ' so the jump happens once; for [a, b, c] and start "b", scanning begins at c. A name not
         ' in the list leaves the scan starting at 0.
-        For i = 0 To iK.Count - 1
+        For i = 0 To usernames.Count - 1
 
             'Make sure we're not trying to again!
-            If strStartFromLastID <> UiStrings.ata() And iK.Contains(strStartFromLastID) Then
+            If strStartFromLastID <> UiStrings.ata() And usernames.Contains(strStartFromLastID) Then
                 'Needs to only trigger once!
-                i = iK.IndexOf(strStartFromLastID) + 1
+                i = usernames.IndexOf(strStartFromLastID) + 1
                 'Now make sure we know started at the beginning again!
                 strStartFromLastID = UiStrings.ata()
             End If
@@ -117,11 +117,11 @@ Partial Public Class MainForm
 
             ' Guards the fixed bound: if five names started and two were removed, Count is 3 and
             ' the loop stops at i = 3 instead of reading past the end.
-            If Not i < iK.Count Then Exit For
+            If Not i < usernames.Count Then Exit For
 
             ' Branches are tried in order and the first match wins, so the last-username and
             ' record-present checks apply to every strType before any type-specific check.
-            usernameToAdd = iK.Item(i)
+            usernameToAdd = usernames.Item(i)
 
             'First test if its the last username to parse against
             If usernameToAdd = AppState.LastUsernameToParse Then
@@ -131,7 +131,7 @@ Partial Public Class MainForm
                 ' Stepping i back after Remove makes the Next increment land on the element that
                 ' slid into slot i; removing b at i = 1 from [a, b, c] leaves [a, c], i becomes 0,
                 ' and the next pass reads c.
-                iK.Remove(usernameToAdd)
+                usernames.Remove(usernameToAdd)
                 i -= 1
 
                 If _gatheredItems.Contains(usernameToAdd) = False Then _gatheredItems.Add(usernameToAdd)
@@ -140,7 +140,7 @@ Partial Public Class MainForm
 
                 Trace.TraceInformation(UiStrings.BlacklistedUserTrace())
 
-                iK.Remove(usernameToAdd)
+                usernames.Remove(usernameToAdd)
                 i -= 1
                 If _gatheredItems.Contains(usernameToAdd) = False Then _gatheredItems.Add(usernameToAdd)
 
@@ -150,7 +150,7 @@ Partial Public Class MainForm
                 If DatabaseHelper.SelectInteger(UiStrings.FollowsTable(), UiStrings.FollowsUsernameColumn(), UiStrings.FollowedUserFilterStart() & Replace(LCase(usernameToAdd), "'", "''") & UiStrings.SingleQuote()) > 0 Then
 
                     'already followed before
-                    iK.Remove(usernameToAdd)
+                    usernames.Remove(usernameToAdd)
                     ' The lookup lowercases the name and doubles single quotes before splicing it
                     ' into the query, so O'Neil becomes o''neil; any count above zero drops the
                     ' user.
@@ -171,13 +171,13 @@ Partial Public Class MainForm
                         'Only decrement the search index if the recent addition 
                         'is before where the index is. Otherwise the removal
                         'will offset the ordering
-                        If iK.IndexOf(usernameToAdd) <= i Then
+                        If usernames.IndexOf(usernameToAdd) <= i Then
                             ' Remove deletes the first occurrence, which is what IndexOf reports,
                             ' so i steps back only when that slot is at or before the current
                             ' position.
                             i -= 1
                         End If
-                        iK.Remove(usernameToAdd)
+                        usernames.Remove(usernameToAdd)
                         If _gatheredItems.Contains(usernameToAdd) = False Then _gatheredItems.Add(usernameToAdd)
 
                     End If
@@ -189,7 +189,7 @@ Partial Public Class MainForm
 
                 If DatabaseHelper.SelectInteger(UiStrings.LikesTable(), UiStrings.UsernameColumn(), UiStrings.LowerUsernameFilter() & Replace(LCase(usernameToAdd), "'", "''") & UiStrings.SingleQuote()) > 0 Then
                     Trace.TraceInformation(UiStrings.AlreadyLikedTrace() & usernameToAdd)
-                    iK.Remove(usernameToAdd)
+                    usernames.Remove(usernameToAdd)
                     i -= 1
                     If _gatheredItems.Contains(usernameToAdd) = False Then _gatheredItems.Add(usernameToAdd)
                 End If
@@ -199,13 +199,13 @@ Partial Public Class MainForm
                 ' The in-memory list from before the loop is checked first. The database query
                 ' runs only when the skip-messaged setting is on, because AndAlso short-circuits.
                 If alreadyMessagedIDS.Contains(usernameToAdd) Then
-                    If iK.IndexOf(usernameToAdd) <= i Then
+                    If usernames.IndexOf(usernameToAdd) <= i Then
                         i -= 1
                     End If
-                    iK.Remove(usernameToAdd)
+                    usernames.Remove(usernameToAdd)
                     If _gatheredItems.Contains(usernameToAdd) = False Then _gatheredItems.Add(usernameToAdd)
                 ElseIf skipIfMessagedBefore AndAlso DatabaseHelper.SelectInteger(UiStrings.MessagesTable(), UiStrings.UsernameColumn(), UiStrings.LowerUsernameFilter() & Replace(LCase(usernameToAdd), "'", "''") & UiStrings.SingleQuote()) > 0 Then
-                    iK.Remove(usernameToAdd)
+                    usernames.Remove(usernameToAdd)
                     i -= 1
                     If _gatheredItems.Contains(usernameToAdd) = False Then _gatheredItems.Add(usernameToAdd)
                 End If
@@ -215,7 +215,7 @@ Partial Public Class MainForm
                 ' This type and the next always run their database check; neither depends on a
                 ' settings flag.
                 If DatabaseHelper.SelectInteger(UiStrings.ReblogsTable(), UiStrings.UsernameColumn(), UiStrings.LowerUsernameFilter() & Replace(LCase(usernameToAdd), "'", "''") & UiStrings.SingleQuote()) > 0 Then
-                    iK.Remove(usernameToAdd)
+                    usernames.Remove(usernameToAdd)
                     i -= 1
                     If _gatheredItems.Contains(usernameToAdd) = False Then _gatheredItems.Add(usernameToAdd)
                 End If
@@ -223,7 +223,7 @@ Partial Public Class MainForm
             ElseIf strType = UiStrings.CommentType() Then
 
                 If DatabaseHelper.SelectInteger(UiStrings.CommentsTable(), UiStrings.UsernameColumn(), UiStrings.PostUrlFilterStart() & Replace(LCase(usernameToAdd), "'", "''") & UiStrings.SingleQuote()) > 0 Then
-                    iK.Remove(usernameToAdd)
+                    usernames.Remove(usernameToAdd)
                     i -= 1
                     If _gatheredItems.Contains(usernameToAdd) = False Then _gatheredItems.Add(usernameToAdd)
                 End If
@@ -246,13 +246,13 @@ Partial Public Class MainForm
 
     ''' <summary>
     ''' Loads the target page in _mainBrowser and repeats a cycle: wait for page markers, wait for
-    ''' scripts to report loading done, parse the page HTML, append usernames to iD, then trigger
+    ''' scripts to report loading done, parse the page HTML, append usernames to results, then trigger
     ''' the next scroll. The cycle ends when the count limit is hit, no more content loads, a script
     ''' call fails or StopThread is set. Results go into the caller's list: ListViewItems for
     ''' followers, strings for profile grabs.
     ''' </summary>
     Public Sub CollectUsers(ByVal strUserProfileURL As String, _
-                  ByVal iD As ArrayList, _
+                  ByVal results As ArrayList, _
                   ByVal strPauseSeconds As String, _
                   ByVal strLimitType As String, _
                   ByVal bReturnUsername As Boolean, _
@@ -262,7 +262,7 @@ Partial Public Class MainForm
                   ByVal strTypeSearch As String, _
                   ByVal strTagClickingOn As String)
 
-        ' Counts only the entries added in this call, while the progress text shows iD.Count,
+        ' Counts only the entries added in this call, while the progress text shows results.Count,
         ' which also includes anything the caller passed in.
         Dim totalSoFar As Integer = 0
 
@@ -286,38 +286,38 @@ Partial Public Class MainForm
             AppState.Delay(1)
 
             Trace.TraceInformation(UiStrings.TagPageLoadedTrace())
-            Dim iSoFar As Integer
+            Dim countLimit As Integer
             'Going to trust here it may be incorrectly set
 
             If IsNumeric(strLimitTypeNum) = False Then
                 ' IsNumeric also accepts decimals, and CInt rounds them, so "12.5" gives a limit
                 ' of 12 by banker's rounding.
-                iSoFar = CInt(UiStrings.DefaultCollectLimit())
+                countLimit = CInt(UiStrings.DefaultCollectLimit())
             Else
-                iSoFar = CInt(strLimitTypeNum)
+                countLimit = CInt(strLimitTypeNum)
             End If
 
             ' One document is reused; each LoadHtml replaces its whole content with the latest
             ' page HTML.
-            Dim strHtml As New HtmlAgilityPack.HtmlDocument
+            Dim htmlDoc As New HtmlAgilityPack.HtmlDocument
 
             While (True)
 
                 ' Allows at most one Reload per outer pass while waiting for the marker text.
-                Dim loadNewTags As Boolean = False
+                Dim reloadDone As Boolean = False
 
                 While Not PageContainsText(UiStrings.TaggedPathMarker(), True) And Not AppState.StopThread
 
                     Application.DoEvents()
                     Thread.Sleep(10)
 
-                    If PageContainsText(UiStrings.PageErrorMarker(), False) And Not loadNewTags Then
+                    If PageContainsText(UiStrings.PageErrorMarker(), False) And Not reloadDone Then
                         'Try one reload here
 
                         .Reload()
                         ' This wait ends only when the TaggedPathMarker marker appears or StopThread is set. If
                         ' PageErrorMarker shows up first, the page is reloaded once per pass.
-                        loadNewTags = True
+                        reloadDone = True
                         Trace.TraceInformation(UiStrings.TagPageReloadTrace())
 
                     End If
@@ -415,32 +415,32 @@ Partial Public Class MainForm
                 ' throw, and that lands in this Catch.
                 Try
 
-                    strHtml.LoadHtml(.EvalScript(UiStrings.PageHtmlScript(), False))
+                    htmlDoc.LoadHtml(.EvalScript(UiStrings.PageHtmlScript(), False))
 
                     ' Both waits re-read the page HTML until the follower (FollowerEntryXPath) or profile (ProfilePostWaitXPath)
                     ' nodes appear.
                     If bForFollowers Then
 
                         'Wait for all follower content to load
-                        While strHtml.DocumentNode.SelectNodes(UiStrings.FollowerEntryXPath()) Is Nothing And Not AppState.StopThread
+                        While htmlDoc.DocumentNode.SelectNodes(UiStrings.FollowerEntryXPath()) Is Nothing And Not AppState.StopThread
 
                             Application.DoEvents()
                             Thread.Sleep(10)
                             AppState.Delay(1)
-                            strHtml.LoadHtml(.EvalScript(UiStrings.PageHtmlScript(), False))
+                            htmlDoc.LoadHtml(.EvalScript(UiStrings.PageHtmlScript(), False))
 
                             Application.DoEvents()
 
                             'Test if there is something on the page telling user no followers yet
-                            If strHtml.DocumentNode.SelectSingleNode(UiStrings.BodyXPath()).InnerText.Contains(UiStrings.NoFollowersMarker()) Then
+                            If htmlDoc.DocumentNode.SelectSingleNode(UiStrings.BodyXPath()).InnerText.Contains(UiStrings.NoFollowersMarker()) Then
 
                                 ' Either message ends the whole collection and returns with
-                                ' whatever iD already holds.
+                                ' whatever results already holds.
                                 Trace.TraceInformation(UiStrings.NoFollowersTrace())
                                 bLimitReached = True
                                 Exit Sub
 
-                            ElseIf strHtml.DocumentNode.SelectSingleNode(UiStrings.BodyXPath()).InnerText.Contains(UiStrings.PrivateFollowersMarker()) Then
+                            ElseIf htmlDoc.DocumentNode.SelectSingleNode(UiStrings.BodyXPath()).InnerText.Contains(UiStrings.PrivateFollowersMarker()) Then
 
                                 Trace.TraceInformation(UiStrings.PrivateFollowersTrace())
                                 bLimitReached = True
@@ -451,15 +451,15 @@ Partial Public Class MainForm
 
                     Else
 
-                        Do While strHtml.DocumentNode.SelectNodes(UiStrings.ProfilePostWaitXPath()) Is Nothing And Not AppState.StopThread
+                        Do While htmlDoc.DocumentNode.SelectNodes(UiStrings.ProfilePostWaitXPath()) Is Nothing And Not AppState.StopThread
 
                             Application.DoEvents()
                             Thread.Sleep(10)
                             AppState.Delay(1)
-                            strHtml.LoadHtml(.EvalScript(UiStrings.PageHtmlScript(), False))
+                            htmlDoc.LoadHtml(.EvalScript(UiStrings.PageHtmlScript(), False))
                             Application.DoEvents()
 
-                            If strHtml.DocumentNode.SelectSingleNode(UiStrings.BodyXPath()).InnerText.Contains(UiStrings.NoFollowersMarker()) Then
+                            If htmlDoc.DocumentNode.SelectSingleNode(UiStrings.BodyXPath()).InnerText.Contains(UiStrings.NoFollowersMarker()) Then
                                 bLimitReached = True
                                 ' Exit While leaves the enclosing outer While, not this Do loop,
                                 ' so the NoFollowersMarker marker also ends collection for profile grabs.
@@ -488,7 +488,7 @@ Partial Public Class MainForm
                 If AppState.StopThread Then Exit While
 
                 'Now add the Follower ID to the array
-                strHtml.LoadHtml(.EvalScript(UiStrings.PageHtmlScript(), False))
+                htmlDoc.LoadHtml(.EvalScript(UiStrings.PageHtmlScript(), False))
 
                 ' bFoundMainHeading resets every pass, but followerIDHolder keeps its value across
                 ' passes.
@@ -497,7 +497,7 @@ Partial Public Class MainForm
                     'Lets check for heading at top first
                     Dim bFoundMainHeading As Boolean = False
 
-                    For Each textAreaObject As HtmlNode In strHtml.DocumentNode.SelectNodes(UiStrings.FollowerEntryXPath())
+                    For Each textAreaObject As HtmlNode In htmlDoc.DocumentNode.SelectNodes(UiStrings.FollowerEntryXPath())
 
                         If AppState.StopThread Then Exit For
 
@@ -559,11 +559,11 @@ Partial Public Class MainForm
                                     profileListViewItem.Text = followerID
                                 End If
 
-                                iD.Add(profileListViewItem)
+                                results.Add(profileListViewItem)
 
                                 ' Leaving the For with bLimitReached set makes the end-of-pass
                                 ' check exit the outer loop.
-                                If IsNumeric(iSoFar) AndAlso totalSoFar >= iSoFar Then
+                                If IsNumeric(countLimit) AndAlso totalSoFar >= countLimit Then
                                     'This is the number we're supposed to stop at
                                     bLimitReached = True
                                     Exit For
@@ -579,7 +579,7 @@ Partial Public Class MainForm
                 Else
                     'Profile grab
 
-                    For Each textAreaObject As HtmlNode In strHtml.DocumentNode.SelectNodes(UiStrings.ProfilePostXPath())
+                    For Each textAreaObject As HtmlNode In htmlDoc.DocumentNode.SelectNodes(UiStrings.ProfilePostXPath())
 
                         ' Only the first ChildLinkXPath child is read, because the Exit For below stops after
                         ' one. Its HrefAttribute value is HTML-decoded, URL-decoded and run through three
@@ -619,17 +619,17 @@ Partial Public Class MainForm
                                 followerID = Mid(followerID, followerID.LastIndexOf(UiStrings.Slash()) + 2)
 
                                 'Add the follow to the list
-                                If iD.IndexOf(followerID) = -1 Or bReturnUsername Then
+                                If results.IndexOf(followerID) = -1 Or bReturnUsername Then
 
-                                    ' A name already in iD is skipped unless bReturnUsername is
+                                    ' A name already in results is skipped unless bReturnUsername is
                                     ' set, in which case duplicates are added.
                                     totalSoFar += 1
 
                                     Trace.TraceInformation(UiStrings.FoundUserTrace() & followerID)
 
-                                    iD.Add(followerID)
+                                    results.Add(followerID)
 
-                                    If IsNumeric(iSoFar) AndAlso totalSoFar >= iSoFar Then
+                                    If IsNumeric(countLimit) AndAlso totalSoFar >= countLimit Then
 
                                         'This is the number we're supposed to stop at
                                         bLimitReached = True
@@ -645,9 +645,9 @@ Partial Public Class MainForm
 
                 End If
 
-                ' The label part depends on strTypeSearch, followed by iD.Count, Slash and the limit
-                ' iSoFar.
-                Me.NProgressBar1.Properties.Text = UiStrings.CollectedProgressStart() & IIf(strTypeSearch = UiStrings.LikeType() Or strTypeSearch = UiStrings.ReblogType() Or strTypeSearch = UiStrings.CommentType() Or (strTypeSearch = UiStrings.ScrapeType() And strEqualityType = UiStrings.PostsGatherMode()), UiStrings.CollectedPostsText(), UiStrings.CollectedUsersText()) & UiStrings.ColonSpace() & iD.Count & UiStrings.Slash() & iSoFar
+                ' The label part depends on strTypeSearch, followed by results.Count, Slash and the limit
+                ' countLimit.
+                Me.NProgressBar1.Properties.Text = UiStrings.CollectedProgressStart() & IIf(strTypeSearch = UiStrings.LikeType() Or strTypeSearch = UiStrings.ReblogType() Or strTypeSearch = UiStrings.CommentType() Or (strTypeSearch = UiStrings.ScrapeType() And strEqualityType = UiStrings.PostsGatherMode()), UiStrings.CollectedPostsText(), UiStrings.CollectedUsersText()) & UiStrings.ColonSpace() & results.Count & UiStrings.Slash() & countLimit
                 Application.DoEvents()
 
                 If Not bLimitReached Then

@@ -72,9 +72,9 @@ Partial Public Class MainForm
         ' the nodes that are iterated below.
         Dim doc As New HtmlAgilityPack.HtmlDocument
 
-        ' IsMatching becomes True only when a size limit is reached. A stop at LastBlogPostID
-        ' leaves it False, so the next-page step at the end still runs after such a stop.
-        Dim IsMatching As Boolean = False
+        ' A stop at LastBlogPostID leaves limitReached False, so the next-page step at the end
+        ' still runs after such a stop.
+        Dim limitReached As Boolean = False
         ' sNewFeed holds the key built for the node being processed, and each loop overwrites it.
         Dim sNewFeed As String
         Try
@@ -95,7 +95,7 @@ Partial Public Class MainForm
             Trace.TraceInformation(Resources.UiStrings.CaptchaShownTrace & _isCaptchaShown)
 
             ' Only the UsersGatherMode and PostsGatherMode modes collect anything. Any other mode skips straight to the
-            ' next-page step with IsMatching still False.
+            ' next-page step with limitReached still False.
             If mode = Resources.UiStrings.UsersGatherMode Then
                 ' Because Or does not short-circuit, both comparisons are evaluated. Either source
                 ' value leads into the same parsing code.
@@ -142,9 +142,9 @@ Partial Public Class MainForm
                                 ' pageCount 3, collection stops once items holds 60 entries,
                                 ' counting entries carried over from earlier calls.
                                 If items.Count >= (pageSize * pageCount) Then
-                                    IsMatching = True
+                                    limitReached = True
                                     ' Reaching the limit blanks the return value. The Else at the
-                                    ' end blanks it again whenever IsMatching is True.
+                                    ' end blanks it again whenever limitReached is True.
                                     _captchaText = Resources.UiStrings.ata
                                     Exit For
                                 End If
@@ -174,7 +174,7 @@ Partial Public Class MainForm
 
                                 End If
                                 If items.Count >= (pageSize * pageCount) Then
-                                    IsMatching = True
+                                    limitReached = True
                                     _captchaText = Resources.UiStrings.ata
                                     Exit For
                                 End If
@@ -207,7 +207,7 @@ Partial Public Class MainForm
 
                                 End If
                                 If items.Count >= (pageSize * pageCount) Then
-                                    IsMatching = True
+                                    limitReached = True
                                     _captchaText = Resources.UiStrings.ata
                                     Exit For
                                 End If
@@ -231,7 +231,7 @@ Partial Public Class MainForm
                                     items.Add(sNewFeed)
                                 End If
                                 If items.Count >= (pageSize * pageCount) Then
-                                    IsMatching = True
+                                    limitReached = True
                                     Exit For
                                 End If
 
@@ -261,7 +261,7 @@ Partial Public Class MainForm
                                 items.Add(sNewFeed)
                             End If
                             If items.Count >= (pageSize * pageCount) Then
-                                IsMatching = True
+                                limitReached = True
                                 Exit For
                             End If
                         Next
@@ -294,7 +294,7 @@ Partial Public Class MainForm
                             ' This branch caps at pageSize alone, not pageSize times pageCount.
                             ' With pageSize 20 and pageCount 3, it stops at 20.
                             If items.Count >= pageSize Then
-                                IsMatching = True
+                                limitReached = True
                                 Exit For
                             End If
                         End If
@@ -303,7 +303,7 @@ Partial Public Class MainForm
                     ' This second pass over the parsed doc runs only when the first loop did not
                     ' reach the cap.
                     Trace.TraceInformation(Resources.UiStrings.NoSearchResultListTrace & (doc.DocumentNode.SelectNodes(Resources.UiStrings.SearchResultsXPath) Is Nothing).ToString)
-                    If Not IsMatching AndAlso doc.DocumentNode.SelectNodes(Resources.UiStrings.SearchResultsXPath) IsNot Nothing Then
+                    If Not limitReached AndAlso doc.DocumentNode.SelectNodes(Resources.UiStrings.SearchResultsXPath) IsNot Nothing Then
 
                         For Each node As HtmlAgilityPack.HtmlNode In doc.DocumentNode.SelectNodes(Resources.UiStrings.SearchResultsXPath)(0).SelectNodes(Resources.UiStrings.ListItemXPath)
 
@@ -319,7 +319,7 @@ Partial Public Class MainForm
                             End If
 
                             If items.Count >= pageSize Then
-                                IsMatching = True
+                                limitReached = True
                                 Exit For
                             End If
                         Next
@@ -404,7 +404,7 @@ Partial Public Class MainForm
                                             items.Add(sNewFeed)
                                         End If
                                         If items.Count >= (pageSize * pageCount) Then
-                                            IsMatching = True
+                                            limitReached = True
                                             Exit For
                                         End If
                                     End If
@@ -453,7 +453,7 @@ Partial Public Class MainForm
                                         items.Add(sNewFeed)
                                     End If
                                     If items.Count >= (pageSize * pageCount) Then
-                                        IsMatching = True
+                                        limitReached = True
                                         Exit For
                                     End If
                                 Catch ex As Exception
@@ -512,7 +512,7 @@ Partial Public Class MainForm
                                         ' Logs the item count, pageSize and pageCount that
                                         ' triggered the limit.
                                         Trace.TraceInformation(Resources.UiStrings.LimitReachedTrace & items.Count & Resources.UiStrings.CommaSpace & pageSize & Resources.UiStrings.CommaSpace & pageCount)
-                                        IsMatching = True
+                                        limitReached = True
                                         Exit For
                                     End If
                                 End If
@@ -555,7 +555,7 @@ Partial Public Class MainForm
                             End If
 
                             If items.Count >= (pageSize * pageCount) Then
-                                IsMatching = True
+                                limitReached = True
                                 Exit For
                             End If
                         Next
@@ -582,7 +582,7 @@ Partial Public Class MainForm
                             End If
 
                             If items.Count >= (pageSize * pageCount) Then
-                                IsMatching = True
+                                limitReached = True
                                 Exit For
                             End If
                         Next
@@ -612,7 +612,7 @@ Partial Public Class MainForm
                                 items.Add(sNewFeed)
                             End If
                             If items.Count >= (pageSize * pageCount) Then
-                                IsMatching = True
+                                limitReached = True
                                 Exit For
                             End If
                         Next
@@ -649,7 +649,7 @@ Partial Public Class MainForm
                                 items.Add(sNewFeed)
                             End If
                             If items.Count >= (pageSize * pageCount) Then
-                                IsMatching = True
+                                limitReached = True
                                 Exit For
                             End If
                         Next
@@ -675,7 +675,7 @@ Partial Public Class MainForm
                                 items.Add(sNewFeed)
                             End If
                             If items.Count >= (pageSize * pageCount) Then
-                                IsMatching = True
+                                limitReached = True
                                 Exit For
                             End If
                         Next
@@ -687,7 +687,7 @@ Partial Public Class MainForm
             ' The next-page value is derived only when no limit was reached and StopScraping is not set.
             ' For LikedBySource sources nothing is assigned, so _captchaText keeps whatever it held before
             ' this call.
-            If Not IsMatching And Not AppState.StopScraping Then
+            If Not limitReached And Not AppState.StopScraping Then
 
                 Trace.TraceInformation(Resources.UiStrings.LookingForNextPageTrace)
 

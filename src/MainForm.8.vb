@@ -43,10 +43,10 @@ Partial Public Class MainForm
         Dim result(2) As String
         Dim f As String
         Dim ids(2) As String
-        Dim FollowTarget As String
+        Dim followLimit As String
         Dim unchangedCountChecks As Integer = 0
         Dim counter As Long = 0
-        Dim arrLikeIDs As New ArrayList
+        Dim arrFollowIDs As New ArrayList
 
 
         If (txtFollowTarget.Text = "" Or txtFollowTarget.Text.StartsWith("#")) And resumeFromList = False Then
@@ -66,15 +66,15 @@ Partial Public Class MainForm
 
         If resumeFromList = False Then
             LockPanel(pnlAutoFollow, btnStartFollowing)
-            FollowTarget = CInt(txtFollowSendAmount.Text)
+            followLimit = CInt(txtFollowSendAmount.Text)
         Else
-            FollowTarget = previousIds.Count
+            followLimit = previousIds.Count
         End If
 
         AppState.StopRequested = False
         NProgressBar1.Visible = True
         NProgressBar1.Properties.Value = 0
-        NProgressBar1.Properties.Maximum = FollowTarget
+        NProgressBar1.Properties.Maximum = followLimit
         NProgressBar1.Properties.Text = ""
 
         Dim ID As String
@@ -101,13 +101,13 @@ Partial Public Class MainForm
             If cboFollowGatherFrom.SelectedItem.ToString() = "File" Then
                 Dim filelines As String() = IO.File.ReadAllLines(txtFollowTarget.Text.Trim())
                 For i = 0 To filelines.Length - 1
-                    arrLikeIDs.Add(filelines(i))
+                    arrFollowIDs.Add(filelines(i))
                 Next i
 
-                FilterList(arrLikeIDs, "", 0, "")
+                FilterList(arrFollowIDs, "", 0, "")
             Else
                 'Gather the follow IDs
-                GatherItems("", False, arrLikeIDs, cboFollowGatherFrom.SelectedItem.ToString(), "Users", ID, FollowTarget, txtFollowTarget.Text)
+                GatherItems("", False, arrFollowIDs, cboFollowGatherFrom.SelectedItem.ToString(), "Users", ID, followLimit, txtFollowTarget.Text)
             End If
 
 
@@ -117,7 +117,7 @@ Partial Public Class MainForm
             If AppState.StopRequested = True Then
                 GoTo exitWithNoError
             End If
-            If arrLikeIDs.Count = 0 Then
+            If arrFollowIDs.Count = 0 Then
                 If cboFollowGatherFrom.SelectedItem.ToString() = "ID" Then
                     MsgBox("Check the target ID in the ID field, there are none listed as following that person. If the public follow list is not available try the auto options." + vbCrLf + "This error could also be the result of running a slow server or network connection.")
                     GoTo exitWithNoError
@@ -132,30 +132,30 @@ Partial Public Class MainForm
         Else
 
             'Last workable ID's list gathered
-            arrLikeIDs.Clear()
+            arrFollowIDs.Clear()
             For i = 0 To previousIds.Count - 1
-                arrLikeIDs.Add(previousIds(i))
+                arrFollowIDs.Add(previousIds(i))
             Next i
         End If
 
 
         NProgressBar1.Visible = True
         NProgressBar1.Properties.Value = 0
-        NProgressBar1.Properties.Maximum = FollowTarget
+        NProgressBar1.Properties.Maximum = followLimit
         NProgressBar1.Properties.Text = ""
 
-        For i = 0 To arrLikeIDs.Count - 1
+        For i = 0 To arrFollowIDs.Count - 1
 
             If AppState.StopRequested = True Then
                 Exit For
             End If
-            f = arrLikeIDs(i)
+            f = arrFollowIDs(i)
 
             Trace.TraceInformation("Raw ids got to this point: " + f)
 
             f = f.TrimEnd("}")
 
-            NProgressBar1.Properties.Text = "Preparing to follow ID: " + f + " (" + CStr(counter + 1) + "/" + FollowTarget + ")"
+            NProgressBar1.Properties.Text = "Preparing to follow ID: " + f + " (" + CStr(counter + 1) + "/" + followLimit + ")"
 
             _itemSkipped = False
 
@@ -166,7 +166,7 @@ Partial Public Class MainForm
             _secondaryBrowser.LoadUrl("http://www.tumblr.com/dashboard/iframe?url=%2Fsvc%2Fpost%2Ftinyfollow&post_id=" + f &
                                                        "&can_reblog=1&in_reply_to=&state=all&action=follow&t_url=%2Fsvc%2Fpost%2Ftinyfollow" + f).WaitOne()
             AppState.Delay(1)
-            Dim aiiTime As Date = Now
+            Dim startTime As Date = Now
             Dim follow As String
 
             Do
@@ -199,7 +199,7 @@ Partial Public Class MainForm
                     AppState.Delay(1)
                 End If
 
-                If AppState.GetTimeTaken(aiiTime) >= 10 Then
+                If AppState.GetTimeTaken(startTime) >= 10 Then
 
                     Trace.TraceInformation("10 seconds")
                     Trace.TraceInformation(_secondaryBrowser.Url)
@@ -296,21 +296,21 @@ FollowTargetAlreadyFollowed:
 
                 AppSettingsModule.Settings.Save()
 
-                If counter < FollowTarget - 1 Then
+                If counter < followLimit - 1 Then
 
                     If AppSettingsModule.Settings.chkTakeBreaks = True And (counter Mod AppSettingsModule.Settings.txtBreakActions = 0) Then
 
-                        RunCountdown(True, "Following User [" + CStr(counter) + "/" + FollowTarget + "], waiting (Take Breaks 'On')", "", CInt(AppSettingsModule.Settings.txtBreakMinutes) * 60, CInt(AppSettingsModule.Settings.txtBreakMinutes) * 60, NProgressBar1)
+                        RunCountdown(True, "Following User [" + CStr(counter) + "/" + followLimit + "], waiting (Take Breaks 'On')", "", CInt(AppSettingsModule.Settings.txtBreakMinutes) * 60, CInt(AppSettingsModule.Settings.txtBreakMinutes) * 60, NProgressBar1)
 
                     Else
 
-                        RunCountdown(True, "Following User [" + CStr(counter) + "/" + FollowTarget + "], waiting", "", AppSettingsModule.Settings.txtInterval, AppSettingsModule.Settings.txtInterval2, NProgressBar1)
+                        RunCountdown(True, "Following User [" + CStr(counter) + "/" + followLimit + "], waiting", "", AppSettingsModule.Settings.txtInterval, AppSettingsModule.Settings.txtInterval2, NProgressBar1)
                     End If
 
 
                 End If
             End If
-            If counter >= FollowTarget Then
+            If counter >= followLimit Then
                 Trace.TraceInformation("Hit user target")
                 Exit For
             End If
@@ -484,11 +484,11 @@ FailedToGetID:
 
 
     Private Sub RunCountdown(ByVal showProgress As Boolean, ByVal caption As String, ByVal tag As String, ByVal fromSeconds As Integer, ByVal toSeconds As Integer, ByVal progressBar As NProgressBar)
-        Dim currentHourSeconds As Long
+        Dim waitSeconds As Long
         Dim secondsLeft As Integer
         Dim minutesLeft As Integer
         Dim hoursLeft As Integer
-        Dim maxSeconds As Integer
+        Dim lastSecondsLeft As Integer
         Dim dateStart As Date
 
         Try
@@ -499,8 +499,8 @@ FailedToGetID:
                 Trace.TraceInformation("Wait " + CStr(fromSeconds) + " to " + CStr(toSeconds))
                 Dim t As Integer = 0
                 progressBar.Properties.ShowText = True
-                If t = 0 Then currentHourSeconds = AppState.RandomSeconds(fromSeconds, toSeconds + 1)
-                maxSeconds = currentHourSeconds + 1
+                If t = 0 Then waitSeconds = AppState.RandomSeconds(fromSeconds, toSeconds + 1)
+                lastSecondsLeft = waitSeconds + 1
 
                 dateStart = Now
 
@@ -511,8 +511,8 @@ FailedToGetID:
                     'Give the thread time to run
                     Threading.Thread.Sleep(10)
 
-                    secondsLeft = currentHourSeconds - DateDiff("s", dateStart, Now)
-                    If secondsLeft <> maxSeconds Then
+                    secondsLeft = waitSeconds - DateDiff("s", dateStart, Now)
+                    If secondsLeft <> lastSecondsLeft Then
                         minutesLeft = secondsLeft \ 60
                         hoursLeft = minutesLeft \ 60
 
@@ -548,11 +548,11 @@ FailedToGetID:
                         Application.DoEvents()
 
                         'Update time difference
-                        maxSeconds = secondsLeft
+                        lastSecondsLeft = secondsLeft
 
                     End If
 
-                Loop Until secondsLeft <= 0 Or currentHourSeconds = 0 Or AppState.StopRequested = True
+                Loop Until secondsLeft <= 0 Or waitSeconds = 0 Or AppState.StopRequested = True
                 Trace.TraceInformation("End of wait timer")
 
             End If

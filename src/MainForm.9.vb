@@ -749,16 +749,16 @@ Cancel_Unfollow:
     End Sub
 
     ''' <summary>
-    ''' Posts nvcValues to strUrl through bwGeneral and returns _lastResponse once the worker
+    ''' Uploads strFilePath with nvcValues through bwGeneral and returns _lastResponse once the worker
     ''' finishes. The UI is pumped every 10 ms meanwhile.
     ''' </summary>
-    Private Function RunWebRequest(ByVal strUrl As String, ByVal nvcValues As NameValueCollection) As String
+    Private Function RunWebRequest(ByVal strFilePath As String, ByVal nvcValues As NameValueCollection) As String
 
         CancelBackgroundWork()
 
         Dim arrArguments(2) As Object
         arrArguments(0) = WEBCLIENT_POST_ARRAY
-        arrArguments(1) = strUrl
+        arrArguments(1) = strFilePath
         arrArguments(2) = nvcValues
 
         ' Cleared first so that a job which never sets _lastResponse returns NULLSTRING rather than
