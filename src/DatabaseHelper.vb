@@ -207,8 +207,8 @@ Optional ByVal p_novalueswrapper As Boolean = False)
 		'Set up the command, connection and reader circuit
 		command = Connection.CreateCommand
 		command.CommandText = statement
-		If p_binary1 IsNot Nothing Then command.Parameters.AddWithValue(Resources.UiStrings.Blob1Parameter(), CType(p_binary1, Object))
-		If p_binary2 IsNot Nothing Then command.Parameters.AddWithValue(Resources.UiStrings.Blob2Parameter(), CType(p_binary2, Object))
+		If p_binary1 IsNot Nothing Then command.Parameters.AddWithValue(Resources.UiStrings.Blob1Parameter(), p_binary1)
+		If p_binary2 IsNot Nothing Then command.Parameters.AddWithValue(Resources.UiStrings.Blob2Parameter(), p_binary2)
 		command.ExecuteNonQuery()
 		command.Dispose()
 		command = Nothing
@@ -245,11 +245,11 @@ Optional ByVal p_binary2() As Byte = Nothing)
 		command.CommandText = statement
 		If p_binary1 IsNot Nothing Then
 			statement = Replace(statement, Resources.UiStrings.QuotedBlob1Parameter(), Resources.UiStrings.Blob1Parameter())
-			command.Parameters.AddWithValue(Resources.UiStrings.Blob1Parameter(), CType(p_binary1, Object))
+			command.Parameters.AddWithValue(Resources.UiStrings.Blob1Parameter(), p_binary1)
 		End If
 		If p_binary2 IsNot Nothing Then
 			statement = Replace(statement, Resources.UiStrings.QuotedBlob2Parameter(), Resources.UiStrings.Blob2Parameter())
-			command.Parameters.AddWithValue(Resources.UiStrings.Blob2Parameter(), CType(p_binary2, Object))
+			command.Parameters.AddWithValue(Resources.UiStrings.Blob2Parameter(), p_binary2)
 		End If
 		command.CommandText = statement
 		command.ExecuteNonQuery()
@@ -315,7 +315,6 @@ ByVal p_criteria As String)
 	''' <param name="p_default">the 'default' (or '_nothing') value to return if there is no answer to be given by the query. **wrapper field**</param>
 	''' <returns>the value extracted from the database; or p_default if the database gave no result.</returns>
 	Public Function SelectString(ByVal p_table As String, ByVal p_selectfields As String, ByVal p_criteria As String, Optional ByVal p_default As String = "") As String
-		Dim result As String
 		Dim value As String = p_default
 		Dim statement As String
 		Dim reader As SQLiteDataReader
@@ -338,8 +337,6 @@ ByVal p_criteria As String)
 			End If
 		End While
 
-		result = value
-
 		'Close things down - this should clean up the code.
 		command.Dispose()
 		reader.Close()
@@ -347,7 +344,7 @@ ByVal p_criteria As String)
 		command = Nothing
 
 		'Return a result to the calling code.
-		Return result
+		Return value
 	End Function
 	''' <summary>
 	''' Populates a control with the results of a specified query - a connection must already be open before calling this function
@@ -458,12 +455,12 @@ Optional ByVal p_orderby As String = "")
 		'Read the results (if any) and populate the listview
 		While reader.Read()
 
-			Dim item As New ListViewItem(UnescapeText(CType(reader.Item(0).ToString, String)))
-			item.Name = CType(reader.Item(0).ToString, String)
+			Dim item As New ListViewItem(UnescapeText(reader.Item(0).ToString))
+			item.Name = reader.Item(0).ToString
 
 			For column As Integer = 1 To p_columncount - 1
 
-				item.SubItems.Add(CType(reader.Item(column).ToString, String))
+				item.SubItems.Add(reader.Item(column).ToString)
 
 			Next
 
@@ -679,14 +676,11 @@ ByVal p_criteria As String) As ArrayList
 	''' <remarks>The check is made in lowercase, on the basis that MySQL doesn't handle Like in a binary mode. If it did, then this would accept case sensitivity in the username.</remarks>
 	Public Function IsRecordPresent(ByVal p_username As String) As Boolean
 
-		Dim present As Boolean
 		Dim criteria As String
 
 		criteria = Resources.UiStrings.LowerUsernameFilter() & Replace(LCase(p_username), Resources.UiStrings.SingleQuote(), Resources.UiStrings.SingleQuote() & Resources.UiStrings.SingleQuote()) & Resources.UiStrings.SingleQuote()
 
-		present = CBool(SelectInteger(Resources.UiStrings.BlacklistTable(), Resources.UiStrings.UsernameColumn(), criteria) > 0)
-
-		Return present
+		Return SelectInteger(Resources.UiStrings.BlacklistTable(), Resources.UiStrings.UsernameColumn(), criteria) > 0
 
 	End Function
 	''' <summary>
@@ -723,10 +717,10 @@ Optional ByVal p_orderby As String = "")
 		'Read the results (if any) and populate the listview
 		While reader.Read()
 
-			Dim item As New ListViewItem(UnescapeText(CType(reader.Item(0).ToString, String)))
-			item.Name = CType(reader.Item(0).ToString, String)
-			item.SubItems.Add(CType(reader.Item(1).ToString, String))
-			item.SubItems.Add(CType(reader.Item(2).ToString, String))
+			Dim item As New ListViewItem(UnescapeText(reader.Item(0).ToString))
+			item.Name = reader.Item(0).ToString
+			item.SubItems.Add(reader.Item(1).ToString)
+			item.SubItems.Add(reader.Item(2).ToString)
 			p_control.Items.Add(item)
 
 		End While

@@ -229,8 +229,7 @@ Public Class HttpSession
             abstream.Write(boundaryBytes, 0, boundaryBytes.Length)
             ' The file part follows the fields; its header carries the field name, the file path
             ' as given, and the content type.
-            Dim outString As String = String.Format(UiStrings.FilePartHeaderTemplate(), fieldName, filePath, newLine, contentType)
-            headerBytes = Encoding.UTF8.GetBytes(outString)
+            headerBytes = Encoding.UTF8.GetBytes(String.Format(UiStrings.FilePartHeaderTemplate(), fieldName, filePath, newLine, contentType))
             abstream.Write(headerBytes, 0, headerBytes.Length)
 
             Using fstream As New FileStream(filePath, FileMode.Open, FileAccess.Read)

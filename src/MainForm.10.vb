@@ -27,11 +27,9 @@ Partial Public Class MainForm
             End If
             Application.UseWaitCursor = True
             Dim sw As New StreamWriter(lPath, False)
-            Dim rbl As New ArrayList
-            ' The ArrayList created on the line above is replaced by the list the query returns.
             ' The empty third argument is passed as it stands, and each returned item becomes one
             ' line of the file.
-            rbl = DatabaseHelper.SelectList(UiStrings.ReblogQueueName, UiStrings.ReblogQueueColumn, "")
+            Dim rbl As ArrayList = DatabaseHelper.SelectList(UiStrings.ReblogQueueName, UiStrings.ReblogQueueColumn, "")
             For j As Integer = 0 To rbl.Count - 1
                 sw.WriteLine(rbl.Item(j))
             Next
@@ -214,7 +212,7 @@ Partial Public Class MainForm
             If Settings.radStartImmediately = True Then
                 ReblogScheduleNextDate = UiStrings.StartImmediately
             Else
-                ReblogScheduleNextDate = CDate(Settings.dteBlogFirstPostDate).Date & " " & CDate(Settings.dteBlogFirstPostTime).TimeOfDay.ToString
+                ReblogScheduleNextDate = Settings.dteBlogFirstPostDate.Date & " " & Settings.dteBlogFirstPostTime.TimeOfDay.ToString
             End If
 
             Trace.TraceInformation("Next post date:" & ReblogScheduleNextDate)

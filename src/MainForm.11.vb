@@ -37,7 +37,7 @@ Partial Public Class MainForm
             If AppSettingsModule.Settings.radStartImmediately Then
                 dteBlog = UiStrings.NowKeyword()
             Else
-                dteBlog = CType(AppSettingsModule.Settings.dteBlogFirstPostDate, Date).Date & UiStrings.DateTimeSeparator() & CType(AppSettingsModule.Settings.dteBlogFirstPostTime, Date).TimeOfDay.ToString
+                dteBlog = AppSettingsModule.Settings.dteBlogFirstPostDate.Date & UiStrings.DateTimeSeparator() & AppSettingsModule.Settings.dteBlogFirstPostTime.TimeOfDay.ToString
             End If
 
 
@@ -45,7 +45,7 @@ Partial Public Class MainForm
                 If AppState.isKilled = True Then
                     Exit For
                 End If
-                NProgressBar1.Properties.Text = UiStrings.PostingProgressStart() & CType(NUM_COMPLETE + 1, String) & UiStrings.CountSeparator() & TOTAL_ITEMS
+                NProgressBar1.Properties.Text = UiStrings.PostingProgressStart() & (NUM_COMPLETE + 1) & UiStrings.CountSeparator() & TOTAL_ITEMS
 
                 Trace.TraceInformation(NProgressBar1.Properties.Text)
 
@@ -184,7 +184,7 @@ Partial Public Class MainForm
                     Trace.TraceInformation(UiStrings.TraceUploadResponse() & response)
                     If AppState.isKilled Then Exit Sub
                     If InStr(response, UiStrings.UploadSuccessMarker(), CompareMethod.Binary) > 0 Then
-                        response = CStr(AppState.GetBetween(response, UiStrings.UploadUrlStart(), UiStrings.UploadUrlEnd(), False))
+                        response = AppState.GetBetween(response, UiStrings.UploadUrlStart(), UiStrings.UploadUrlEnd(), False)
                         response = Mid(response, InStr(response, UiStrings.HttpPrefix(), CompareMethod.Binary))
                         response = Replace(Replace(response, UiStrings.ResponseNoise(), UiStrings.EmptyText()), UiStrings.EscapedSeparator(), UiStrings.CountSeparator())
                         _lastResponse = UiStrings.EmptyText()

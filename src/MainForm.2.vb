@@ -329,9 +329,7 @@ Partial Public Class MainForm
         End If
 
         ' Write the following always.
-        Dim sCachePath As String = AppState.AppDirectory & UiStrings.CacheSubPath() & AppState.CurrentAccount
-
-        _browserEngine.Options.CachePath = sCachePath
+        _browserEngine.Options.CachePath = AppState.AppDirectory & UiStrings.CacheSubPath() & AppState.CurrentAccount
 
         ' IMPORTANT
         Dim bo As EO.WebEngine.BrowserOptions = New EO.WebEngine.BrowserOptions()
@@ -636,9 +634,7 @@ ReRead:
                         ' encoding. If decoding fails, the handler exits before anything is
                         ' overwritten.
                         Dim bytes() As Byte = e.Request.PostData(0).Data
-                        Dim enc As Encoding = Encoding.Default
-
-                        Dim p As String = enc.GetString(bytes)
+                        Dim p As String = Encoding.Default.GetString(bytes)
                     Catch ex As Exception
                         Exit Sub
                     End Try

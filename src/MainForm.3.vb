@@ -745,7 +745,7 @@ Partial Public Class MainForm
             Trace.TraceInformation("Current Version: " & _currentTarget)
             Trace.TraceInformation("Release Version: " & LatestVersion)
 
-            NewVersion = AppState.GetBetween(LatestVersion, "<Build>", "</Build>", False).ToString
+            NewVersion = AppState.GetBetween(LatestVersion, "<Build>", "</Build>", False)
 
             Try
 

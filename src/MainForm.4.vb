@@ -16,8 +16,7 @@ Partial Public Class MainForm
         Trace.TraceInformation(UiStrings.CurrentVersionLabel() & _currentVersion)
         ' The current version is appended to the base address, so the request tells the server
         ' which version is asking.
-        Dim stUrlString As String = UiStrings.UpdateCheckUrl() & _currentVersion
-        _latestVersionText = AppState.DownloadText(stUrlString, False)
+        _latestVersionText = AppState.DownloadText(UiStrings.UpdateCheckUrl() & _currentVersion, False)
         Trace.TraceInformation(UiStrings.LatestVersionLabel() & _latestVersionText)
         ' Text that is not a version, such as the empty text of a failed download, skips the
         ' prompt.

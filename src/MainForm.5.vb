@@ -217,10 +217,9 @@ Partial Public Class MainForm
         Trace.TraceInformation(Resources.UiStrings.TraceMainHeaderTop() & pnlMainHeader.Top)
         Trace.TraceInformation(Resources.UiStrings.TraceHeader2Top() & pnlHeader2.Top)
         Trace.TraceInformation(Resources.UiStrings.TraceNavigationTop() & NNavigationPane1.Top & Resources.UiStrings.Comma() & NNavigationPane1.Height)
-        Dim registeredUser = My.Computer.Registry.CurrentUser
         ' Opens the current user's key read-only. OpenSubKey returns Nothing when the key is
         ' missing, and the GetValue below then throws.
-        Dim tumbleNinjaKey = registeredUser.OpenSubKey(Resources.UiStrings.RegSoftwarePath(), False)
+        Dim tumbleNinjaKey = My.Computer.Registry.CurrentUser.OpenSubKey(Resources.UiStrings.RegSoftwarePath(), False)
 
         'read registery for value to suit setting
         Trace.TraceInformation(Resources.UiStrings.TraceReadScaling())

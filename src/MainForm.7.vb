@@ -251,7 +251,7 @@ Partial Public Class MainForm
                                 ' Any failure while reading or reshaping the attribute through GetBetween
                                 ' skips only this node.
                                 sNewFeed = node.GetAttributeValue(Resources.UiStrings.HrefAttribute, Resources.UiStrings.ata)
-                                sNewFeed = CStr(AppState.GetBetween(sNewFeed, Resources.UiStrings.DoubleSlash, Resources.UiStrings.DotText, False))
+                                sNewFeed = AppState.GetBetween(sNewFeed, Resources.UiStrings.DoubleSlash, Resources.UiStrings.DotText, False)
                             Catch
                                 Continue For
                             End Try
@@ -276,14 +276,14 @@ Partial Public Class MainForm
                     For loopvar As Integer = 0 To AppState.CountOccurrences(_lastResponse, Resources.UiStrings.BlogNameMarker)
                         ' Each pass asks GetBetween for a fragment of the current _lastResponse. That
                         ' fragment is removed below, which changes what the next pass gets back.
-                        sNewFeed = CStr(AppState.GetBetween(_lastResponse, Resources.UiStrings.BlogNameMarker, Resources.UiStrings.CommaText, True))
+                        sNewFeed = AppState.GetBetween(_lastResponse, Resources.UiStrings.BlogNameMarker, Resources.UiStrings.CommaText, True)
                         Trace.TraceInformation(Resources.UiStrings.SearchResultTrace & sNewFeed)
                         If sNewFeed.Contains(Resources.UiStrings.Colon) Then
                             ' Removing the matched fragment from _lastResponse changes the cached
                             ' page for later passes. It also changes the page for the next-page
                             ' step below, which reads _lastResponse again.
                             _lastResponse = Replace(_lastResponse, sNewFeed, Resources.UiStrings.ata)
-                            sNewFeed = CStr(AppState.GetBetween(sNewFeed, Resources.UiStrings.Colon, Resources.UiStrings.CommaText, False))
+                            sNewFeed = AppState.GetBetween(sNewFeed, Resources.UiStrings.Colon, Resources.UiStrings.CommaText, False)
                             ' The fragment is narrowed with GetBetween, and DoubleQuote is stripped before the
                             ' duplicate check.
                             sNewFeed = Replace(sNewFeed, Resources.UiStrings.DoubleQuote, Resources.UiStrings.ata)
@@ -631,7 +631,7 @@ Partial Public Class MainForm
                             If sNewFeedTerminator.StartsWith(Resources.UiStrings.JavaScriptUrlPrefix) Then
                                 ' Addresses starting with JavaScriptUrlPrefix are narrowed through GetBetween with HttpLinkPrefix
                                 ' and SingleQuote, and any trailing apostrophes are removed.
-                                sNewFeedTerminator = AppState.GetBetween(sNewFeedTerminator, Resources.UiStrings.HttpLinkPrefix, Resources.UiStrings.SingleQuote, True).ToString.TrimEnd(New Char() {"'"c})
+                                sNewFeedTerminator = AppState.GetBetween(sNewFeedTerminator, Resources.UiStrings.HttpLinkPrefix, Resources.UiStrings.SingleQuote, True).TrimEnd(New Char() {"'"c})
                             End If
 
                             sNewFeed = ExtractCount(sNewFeedTerminator)
@@ -713,7 +713,7 @@ Partial Public Class MainForm
                     ' in this call are no longer in it.
                     If _lastResponse.Contains(Resources.UiStrings.NextPageMarker) Then
                         ' get last video link from video page here
-                        _captchaText = CStr(AppState.GetBetween(_lastResponse, Resources.UiStrings.SearchPath, Resources.UiStrings.CommaText, True))
+                        _captchaText = AppState.GetBetween(_lastResponse, Resources.UiStrings.SearchPath, Resources.UiStrings.CommaText, True)
                         ' The value is cut just before DoubleQuote. If DoubleQuote is absent, IndexOf gives -1 and
                         ' Mid throws into the outer Catch.
                         _captchaText = Mid(_captchaText, 1, _captchaText.IndexOf(Resources.UiStrings.DoubleQuote))

@@ -163,7 +163,7 @@ Partial Public Class MainForm
 
 
             _secondaryBrowser.LoadUrl("about:home").WaitOne()
-            _secondaryBrowser.LoadUrl("http://www.tumblr.com/dashboard/iframe?url=%2Fsvc%2Fpost%2Ftinyfollow&post_id=" + f &
+            _secondaryBrowser.LoadUrl(LINK_HTTP + f &
                                                        "&can_reblog=1&in_reply_to=&state=all&action=follow&t_url=%2Fsvc%2Fpost%2Ftinyfollow" + f).WaitOne()
             AppState.Delay(1)
             Dim startTime As Date = Now
@@ -342,7 +342,7 @@ FailedToGetID:
     Private Function RequestPage(ByVal content As String) As String
         Dim commands(2) As String
         Dim value As String
-        commands(0) = "findvalueoftext"
+        commands(0) = BACKPAGE_PAGE
         commands(1) = "<meta name=""tumblr-form-key"" id=""tumblr_form_key"" content=""" + content + """>"
         commands(2) = ""
         _lastResponse = ""
@@ -372,7 +372,7 @@ FailedToGetID:
     Private Function ExtractCount(ByVal searchText As String) As String
         Dim result(2) As String
         Dim value As String
-        result(0) = "findvalueoftext"
+        result(0) = BACKPAGE_PAGE
         result(1) = searchText
         result(2) = ""
         _lastResponse = ""
@@ -478,8 +478,7 @@ FailedToGetID:
     End Sub
 
     Private Function HasPendingWork() As Boolean
-        Dim pending As Boolean = False
-        HasPendingWork = pending
+        HasPendingWork = False
     End Function
 
 

@@ -387,7 +387,7 @@ Cancel_Unfollow:
     ''' Menu entry that opens the settings dialog on its GENERAL tab.
     ''' </summary>
     Private Sub OpenBrowserSettings(ByVal sender As Object, ByVal e As EventArgs) Handles SettingsToolStripMenuItem.Click
-        ShowSettingsDialog("GENERAL")
+        ShowSettingsDialog(UiStrings.GeneralTabName())
     End Sub
 
     ''' <summary>
@@ -430,7 +430,7 @@ Cancel_Unfollow:
     End Sub
 
     Private Sub OnGeneralSettingsClicked(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles GeneralToolStripMenuItem1.Click
-        ShowSettingsDialog("GENERAL")
+        ShowSettingsDialog(UiStrings.GeneralTabName())
     End Sub
 
     Private Sub OnProxySettingsClicked(ByVal sender As Object, ByVal e As EventArgs) Handles ProxyToolStripMenuItem2.Click
@@ -438,7 +438,7 @@ Cancel_Unfollow:
     End Sub
 
     Private Sub OnTimeDelaySettingsClicked(ByVal sender As Object, ByVal e As EventArgs) Handles TimeDelayToolStripMenuItem2.Click
-        ShowSettingsDialog("INTERVALS")
+        ShowSettingsDialog(UiStrings.IntervalsTabName())
     End Sub
 
     ''' <summary>
@@ -555,9 +555,7 @@ Cancel_Unfollow:
 
             OpenFileDialog1.DefaultExt = ".txt"
             OpenFileDialog1.Filter = "Text documents (.txt)|*.txt"
-            Dim results As DialogResult = OpenFileDialog1.ShowDialog
-
-            If results = DialogResult.Cancel Then
+            If OpenFileDialog1.ShowDialog = DialogResult.Cancel Then
                 Exit Sub
             End If
 

@@ -91,7 +91,7 @@ Public Class SettingsForm
                 rkApp.Close()
             End If
         Catch ex As Exception
-            Trace.TraceInformation(Global.Resources.UiStrings.StartupEntryErrorTrace() & "" & ex.Message)
+            Trace.TraceInformation(Global.Resources.UiStrings.StartupEntryErrorTrace() & ex.Message)
         End Try
 
         ' The stored record joins the enable flag, host, port, username and password with the

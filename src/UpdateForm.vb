@@ -430,9 +430,7 @@ Partial Public Class UpdateForm
         _InstallerPath = AppState.AppDirectory & UiStrings.Register_License
 
         Dim v As New Version(Application.ProductVersion)
-        Dim x As String = v.Major & v.Minor & v.Build
-
-        _VerNo = CInt(x)
+        _VerNo = CInt(v.Major & v.Minor & v.Build)
 
         If AutoStart Then
             tmrStartDownload.Interval = 1000
