@@ -2,7 +2,7 @@ Imports System.Net
 Imports System.Reflection
 
 ''' <summary>
-''' Issue 8: the licence windows, the update check and the error report, each driven from its control. Modal windows
+''' The licence windows, the update check and the error report, each driven from its control. Modal windows
 ''' are answered by a timer (Modals); message boxes are closed and their text kept. The licence server is the site
 ''' stand-in (it refuses /licence/*); the update server is a local HttpListener (Server), as the site's files folder
 ''' holds no release record or download; the machine's opener is a recording xdg-open put first on PATH (Opener).
@@ -58,7 +58,7 @@ Public Class LicenceFormsTests
     <Fact>
     Public Sub ActivationCtrlBPackagesTheSessionLogAndShowsWhereItIs()
         Gibraltar.Agent.Log.StartSession(Resources.UiStrings.LogSessionReason())
-        Trace.TraceInformation("issue-8 marker line")
+        Trace.TraceInformation("error report marker line")
         Using ui As New Modals()
             Dim header As String = Nothing, where As String = Nothing
             ui.When(Of ActivationForm)(Sub(f) GetType(Control).GetMethod("OnKeyDown", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(f, {New KeyEventArgs(Keys.Control Or Keys.B)}))
@@ -72,7 +72,7 @@ Public Class LicenceFormsTests
                 trial.Show()
                 trial.btnActivate.PerformClick()
             End Using
-            Assert.Contains("issue-8 marker line", File.ReadAllText(Path.Combine(Folder, "ErrorReport.glp")))
+            Assert.Contains("error report marker line", File.ReadAllText(Path.Combine(Folder, "ErrorReport.glp")))
             Assert.Equal(Resources.UiStrings.AlternateHeader1Text(), header)
             Assert.StartsWith(Path.Combine(Folder, "ErrorReport.glp") & " was saved in " & Folder, where)
         End Using
@@ -211,7 +211,7 @@ Public Class LicenceFormsTests
     <Fact>
     Public Sub SendErrorReportWritesThePackageShowsItAndOpensItsFolder()
         Gibraltar.Agent.Log.StartSession(Resources.UiStrings.LogSessionReason())
-        Trace.TraceInformation("issue-8 report line")
+        Trace.TraceInformation("error report package line")
         Using opener As New Opener(), ui As New Modals()
             Dim where As String = Nothing
             ui.When(Of ErrorFilesDialog)(Sub(d)
@@ -223,7 +223,7 @@ Public Class LicenceFormsTests
 
             Dim package As String = AppState.g_sLastSentEmailFile
             Assert.StartsWith(package & " was saved in " & Folder, where)
-            Assert.Contains("issue-8 report line", File.ReadAllText(package))
+            Assert.Contains("error report package line", File.ReadAllText(package))
             Assert.Equal(Folder, Path.GetDirectoryName(Path.GetFullPath(package.Replace("\", "/"))))
             Assert.Equal({Folder}, opener.Opened())
         End Using
