@@ -86,7 +86,7 @@ Public Class LoginForm
             txtPassword.Focus()
             Exit Function
         End If
-        If SavedUsername <> txtUsername.Text And DatabaseHelper.SelectInteger(UiStrings.AccountDatabase(), UiStrings.AccountCountColumn(), UiStrings.AccountWhereUsername() & DatabaseHelper.EscapeText(txtUsername.Text) & UiStrings.SqlQuote()) > 0 Then
+        If SavedUsername <> txtUsername.Text And DatabaseHelper.SelectInteger(UiStrings.AccountsTableName(), UiStrings.AccountCountColumn(), UiStrings.AccountWhereUsername() & DatabaseHelper.EscapeText(txtUsername.Text) & UiStrings.SqlQuote()) > 0 Then
             MsgBox(UiStrings.LoginForm_ValidateLogin_CantReuseUsername())
             Exit Function
         End If
@@ -99,7 +99,7 @@ Public Class LoginForm
         Application.DoEvents()
         Dim IsOk As Boolean
         If SavedUsername = UiStrings.GlobalString_Empty() Then
-            DatabaseHelper.ExecuteWithBlobs(UiStrings.AccountDatabase(), UiStrings.AccountInsertQuery(), UiStrings.SqlQuote() & DatabaseHelper.EscapeText(txtUsername.Text) & UiStrings.AccountInsertPasswordPart() & DatabaseHelper.EscapeText(txtPassword.Text) & UiStrings.AccountInsertEnd(), Nothing, Nothing, False)
+            DatabaseHelper.ExecuteWithBlobs(UiStrings.AccountsTableName(), UiStrings.AccountInsertColumns(), UiStrings.SqlQuote() & DatabaseHelper.EscapeText(txtUsername.Text) & UiStrings.AccountInsertPasswordPart() & DatabaseHelper.EscapeText(txtPassword.Text) & UiStrings.AccountInsertEnd(), Nothing, Nothing, False)
             IsOk = True
         Else
             If SavedUsername = txtUsername.Text Then
@@ -107,7 +107,7 @@ Public Class LoginForm
             ElseIf MsgBox(UiStrings.LoginForm_ValidateLogin_Username1() & SavedUsername & UiStrings.LoginForm_ValidateLogin_Username2() & txtUsername.Text & UiStrings.LoginForm_ValidateLogin_Username3(), MsgBoxStyle.YesNo) = MsgBoxResult.Yes Then
                 IsOk = True
             End If
-            If IsOk = True Then DatabaseHelper.UpdateDelimitedRecords(UiStrings.AccountDatabase(), UiStrings.AccountUpdateQuery(), DatabaseHelper.EscapeText(txtUsername.Text) & UiStrings.AccountUpdatePasswordPart() & DatabaseHelper.EscapeText(txtPassword.Text), UiStrings.AccountWhereOldUsername() & DatabaseHelper.EscapeText(SavedUsername) & UiStrings.SqlQuote(), Nothing, Nothing)
+            If IsOk = True Then DatabaseHelper.UpdateDelimitedRecords(UiStrings.AccountsTableName(), UiStrings.AccountUpdateColumns(), DatabaseHelper.EscapeText(txtUsername.Text) & UiStrings.AccountUpdatePasswordPart() & DatabaseHelper.EscapeText(txtPassword.Text), UiStrings.AccountWhereOldUsername() & DatabaseHelper.EscapeText(SavedUsername) & UiStrings.SqlQuote(), Nothing, Nothing)
             If IsOk = True Then SavedUsername = txtUsername.Text
         End If
         If IsOk = True Then SavedUsername = txtUsername.Text

@@ -151,8 +151,8 @@ Partial Public Class MainForm
 
         If strType = UiStrings.TextPostType() Then
             _lastResponse = UiStrings.EmptyText()
-            strQueueReblog(0) = UiStrings.PostEndpoint()
-            strQueueReblog(1) = UiStrings.PostMode()
+            strQueueReblog(0) = UiStrings.SendRequestWorkerArgument()
+            strQueueReblog(1) = UiStrings.PostUpdateUrl()
             If dteDate = UiStrings.NowKeyword() Then
                 strQueueReblog(2) = UiStrings.PostFieldFormKey() & AppState.myFormKey & UiStrings.PostFieldBlogName() & AppState.CurrentBlog & UiStrings.PostFieldState() & strState & UiStrings.PostFieldSource() & strQUEUE_URL & UiStrings.PostFieldBody() & strQUEUE & UiStrings.PostFieldTags() & strTags & UiStrings.PostFieldEnd()
             Else
@@ -188,8 +188,8 @@ Partial Public Class MainForm
                         response = Mid(response, InStr(response, UiStrings.HttpPrefix(), CompareMethod.Binary))
                         response = Replace(Replace(response, UiStrings.ResponseNoise(), UiStrings.EmptyText()), UiStrings.EscapedSeparator(), UiStrings.CountSeparator())
                         _lastResponse = UiStrings.EmptyText()
-                        strQueueReblog(0) = UiStrings.PostEndpoint()
-                        strQueueReblog(1) = UiStrings.PostMode()
+                        strQueueReblog(0) = UiStrings.SendRequestWorkerArgument()
+                        strQueueReblog(1) = UiStrings.PostUpdateUrl()
                         If dteDate = UiStrings.NowKeyword() Then
                             strQueueReblog(2) = UiStrings.PostFieldFormKey() & AppState.myFormKey & UiStrings.PhotoFieldBlogName() & AppState.CurrentBlog & UiStrings.PostFieldState() & strState & UiStrings.PhotoFieldFileSize() & strFileSize & UiStrings.PhotoFieldCaption() & strQUEUE & UiStrings.PostFieldTags() & strTags & UiStrings.PhotoFieldUploadedUrl() & response & UiStrings.PhotoFieldEnd()
                         Else
@@ -204,8 +204,8 @@ Partial Public Class MainForm
                 DownloadFile(strQUEUE_URL, AppState.settingLogDirectory & UiStrings.TempImageFileName())
                 Dim strFileSize As String = My.Computer.FileSystem.GetFileInfo(AppState.settingLogDirectory & UiStrings.TempImageFileName()).Length.ToString
                 _lastResponse = UiStrings.EmptyText()
-                strQueueReblog(0) = UiStrings.PostEndpoint()
-                strQueueReblog(1) = UiStrings.PostMode()
+                strQueueReblog(0) = UiStrings.SendRequestWorkerArgument()
+                strQueueReblog(1) = UiStrings.PostUpdateUrl()
                 If dteDate = UiStrings.NowKeyword() Then
                     strQueueReblog(2) = UiStrings.PostFieldFormKey() & AppState.myFormKey & UiStrings.PhotoFieldBlogName() & AppState.CurrentBlog & UiStrings.PostFieldState() & strState & UiStrings.PhotoFieldFileSize() & strFileSize & UiStrings.PhotoFieldCaption() & strQUEUE & UiStrings.PostFieldTags() & strTags & UiStrings.PhotoFieldSourceUrl() & strQUEUE_URL & UiStrings.PhotoFieldEnd()
                 Else
@@ -450,10 +450,10 @@ Partial Public Class MainForm
 
         lblPopupText.Text = UiStrings.SyncLoadingText()
 
-        GatherItems(UiStrings.SyncFollowersTitle(), False, followers, UiStrings.DashboardPage(),
+        GatherItems(UiStrings.SyncFollowersTitle(), False, followers, UiStrings.SyncFollowersSource(),
                  UiStrings.GatherMode(), AppState.CurrentBlog, 99999999, UiStrings.EmptyText())
 
-        DatabaseHelper.UpdateDelimitedRecords(UiStrings.FollowersDatabase(), UiStrings.FollowersUpdateStatement(), UiStrings.AlternateValue(),
+        DatabaseHelper.UpdateDelimitedRecords(UiStrings.FollowersTable(), UiStrings.FollowersUnfollowedColumn(), UiStrings.AlternateValue(),
             UiStrings.BlogFilterStart() & AppState.CurrentBlog & UiStrings.QuoteText(), Nothing, Nothing)
 
 
@@ -474,11 +474,11 @@ Partial Public Class MainForm
                 command.Parameters.AddWithValue("@name", LCase(followerName))
                 command.Parameters.AddWithValue("@username", followerName)
                 command.Parameters.AddWithValue("@blog", AppState.CurrentBlog)
-                command.CommandText = "SELECT COUNT(" & UiStrings.FollowerCountQuery() & ") FROM " & UiStrings.FollowersDatabase() & " WHERE LOWER(username) = @name AND blog = @blog"
+                command.CommandText = "SELECT COUNT(" & UiStrings.FollowerCountQuery() & ") FROM " & UiStrings.FollowersTable() & " WHERE LOWER(username) = @name AND blog = @blog"
                 If CInt(command.ExecuteScalar()) = 0 Then
-                    command.CommandText = "INSERT INTO " & UiStrings.FollowersDatabase() & " (" & UiStrings.FollowersInsertStatement() & ") VALUES (@username, @blog)"
+                    command.CommandText = "INSERT INTO " & UiStrings.FollowersTable() & " (" & UiStrings.FollowersInsertColumns() & ") VALUES (@username, @blog)"
                 Else
-                    command.CommandText = "UPDATE " & UiStrings.FollowersDatabase() & " SET " & UiStrings.FollowersUpdateStatement() & "='" & UiStrings.DefaultValue() & "' WHERE username = @username AND blog = @blog"
+                    command.CommandText = "UPDATE " & UiStrings.FollowersTable() & " SET " & UiStrings.FollowersUnfollowedColumn() & "='" & UiStrings.DefaultValue() & "' WHERE username = @username AND blog = @blog"
 
                 End If
                 command.ExecuteNonQuery()

@@ -119,7 +119,7 @@ Partial Public Class MainForm
         Me.Cursor = Cursors.Default
 
         ' show the error files dialog
-        Trace.TraceInformation(Resources.UiStrings.TraceShowOptions())
+        Trace.TraceInformation(Resources.UiStrings.TraceOpeningErrorFilesDialog())
 
 
         ' Writes a log entry marked with AppState.LogPrefix just before the modal dialog appears.

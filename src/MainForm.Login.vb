@@ -255,7 +255,7 @@ Partial Public Class MainForm
         frmLogin.IsReconnect = reconnect
         ' The stored account (on a reconnect the current one) fills the dialog.
         Using command As System.Data.SQLite.SQLiteCommand = DatabaseHelper.Connection.CreateCommand()
-            command.CommandText = "SELECT username, password FROM " & UiStrings.AccountDatabase() & " WHERE username = @username OR coalesce(@username, '') = '' ORDER BY rowid LIMIT 1"
+            command.CommandText = "SELECT username, password FROM " & UiStrings.AccountsTableName() & " WHERE username = @username OR coalesce(@username, '') = '' ORDER BY rowid LIMIT 1"
             command.Parameters.AddWithValue("@username", DatabaseHelper.EscapeText(AppState.CurrentAccount))
             Using reader As System.Data.SQLite.SQLiteDataReader = command.ExecuteReader()
                 If reader.Read() Then
@@ -351,7 +351,7 @@ Partial Public Class MainForm
         _dialogConfirmed = False
         Dim password As String
         Using command As System.Data.SQLite.SQLiteCommand = DatabaseHelper.Connection.CreateCommand()
-            command.CommandText = "SELECT password FROM " & UiStrings.AccountDatabase() & " WHERE username = @username"
+            command.CommandText = "SELECT password FROM " & UiStrings.AccountsTableName() & " WHERE username = @username"
             command.Parameters.AddWithValue("@username", DatabaseHelper.EscapeText(AppState.CurrentAccount))
             password = DatabaseHelper.UnescapeText(Convert.ToString(command.ExecuteScalar()))
         End Using
@@ -436,7 +436,7 @@ Partial Public Class MainForm
                         ' The four counts are escaped and joined with the value separator, then
                         ' the escaped account name is added. The result is passed into the stats
                         ' insert statement.
-                        DatabaseHelper.ExecuteWithBlobs(UiStrings.StatsTableName(), UiStrings.StatsInsertStatement(), DatabaseHelper.EscapeText(articleNum) & UiStrings.StatsValueSeparator() & DatabaseHelper.EscapeText(following) & UiStrings.StatsValueSeparator() & DatabaseHelper.EscapeText(likestring) & UiStrings.StatsValueSeparator() & DatabaseHelper.EscapeText(followers) & UiStrings.StatsAccountValuePrefix() & DatabaseHelper.EscapeText(AppState.CurrentAccount) & UiStrings.AccountFilterSuffix(), Nothing, Nothing, False)
+                        DatabaseHelper.ExecuteWithBlobs(UiStrings.StatsTableName(), UiStrings.StatsInsertColumns(), DatabaseHelper.EscapeText(articleNum) & UiStrings.StatsValueSeparator() & DatabaseHelper.EscapeText(following) & UiStrings.StatsValueSeparator() & DatabaseHelper.EscapeText(likestring) & UiStrings.StatsValueSeparator() & DatabaseHelper.EscapeText(followers) & UiStrings.StatsAccountValuePrefix() & DatabaseHelper.EscapeText(AppState.CurrentAccount) & UiStrings.AccountFilterSuffix(), Nothing, Nothing, False)
                     End If
                 End If
             Catch ex As Exception

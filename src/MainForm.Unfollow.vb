@@ -398,7 +398,7 @@ Cancel_Unfollow:
     Private Sub ShowSettingsDialog(ByVal strTabName As String)
 
         Dim blnImagesDisabled As Boolean
-        Dim blnProxyWasEnabled As Boolean = CBool(DatabaseHelper.SelectString(UiStrings.AccountDatabase(), UiStrings.ProxyEnabledColumn(), UiStrings.AccountWhereUsername() & AppState.CurrentAccount & UiStrings.SqlQuote(), UiStrings.ata()))
+        Dim blnProxyWasEnabled As Boolean = CBool(DatabaseHelper.SelectString(UiStrings.AccountsTableName(), UiStrings.ProxyEnabledColumn(), UiStrings.AccountWhereUsername() & AppState.CurrentAccount & UiStrings.SqlQuote(), UiStrings.ata()))
 
         blnImagesDisabled = Settings.chkDisableBrowserImages
 
@@ -408,9 +408,9 @@ Cancel_Unfollow:
 
         ' A proxy enabled after the dialog is always reapplied from the stored host and port,
         ' changed or not. It is cleared only when it was on before and is off now.
-        If CBool(DatabaseHelper.SelectString(UiStrings.AccountDatabase(), UiStrings.ProxyEnabledColumn(), UiStrings.AccountWhereUsername() & AppState.CurrentAccount & UiStrings.SqlQuote(), UiStrings.ata())) Then
-            _activeProfile.SetProxy(DatabaseHelper.SelectString(UiStrings.AccountDatabase(), UiStrings.ProxyHostColumn(), UiStrings.AccountWhereUsername() & AppState.CurrentAccount & UiStrings.SqlQuote(), UiStrings.ata()), CInt(DatabaseHelper.SelectString(UiStrings.AccountDatabase(), UiStrings.ProxyPortColumn(), UiStrings.AccountWhereUsername() & AppState.CurrentAccount & UiStrings.SqlQuote(), UiStrings.ata())), False, Nothing, Nothing)
-        ElseIf blnProxyWasEnabled And Not CBool(DatabaseHelper.SelectString(UiStrings.AccountDatabase(), UiStrings.ProxyEnabledColumn(), UiStrings.AccountWhereUsername() & AppState.CurrentAccount & UiStrings.SqlQuote(), UiStrings.ata())) Then
+        If CBool(DatabaseHelper.SelectString(UiStrings.AccountsTableName(), UiStrings.ProxyEnabledColumn(), UiStrings.AccountWhereUsername() & AppState.CurrentAccount & UiStrings.SqlQuote(), UiStrings.ata())) Then
+            _activeProfile.SetProxy(DatabaseHelper.SelectString(UiStrings.AccountsTableName(), UiStrings.ProxyHostColumn(), UiStrings.AccountWhereUsername() & AppState.CurrentAccount & UiStrings.SqlQuote(), UiStrings.ata()), CInt(DatabaseHelper.SelectString(UiStrings.AccountsTableName(), UiStrings.ProxyPortColumn(), UiStrings.AccountWhereUsername() & AppState.CurrentAccount & UiStrings.SqlQuote(), UiStrings.ata())), False, Nothing, Nothing)
+        ElseIf blnProxyWasEnabled And Not CBool(DatabaseHelper.SelectString(UiStrings.AccountsTableName(), UiStrings.ProxyEnabledColumn(), UiStrings.AccountWhereUsername() & AppState.CurrentAccount & UiStrings.SqlQuote(), UiStrings.ata())) Then
             _activeProfile.ClearProxy()
         End If
 
@@ -582,10 +582,10 @@ Cancel_Unfollow:
                     ' A line must split into exactly two parts on ":", so "a:b:c" or a line
                     ' without a colon is skipped. It is also skipped when the SelectInteger lookup
                     ' for that name returns nonzero.
-                    If strParam.Length = 2 AndAlso DatabaseHelper.SelectInteger(UiStrings.AccountDatabase(), UiStrings.AccountCountColumn(), UiStrings.AccountWhereUsername() & Replace(strParam(0), "'", "''") & UiStrings.SqlQuote()) = 0 Then
+                    If strParam.Length = 2 AndAlso DatabaseHelper.SelectInteger(UiStrings.AccountsTableName(), UiStrings.AccountCountColumn(), UiStrings.AccountWhereUsername() & Replace(strParam(0), "'", "''") & UiStrings.SqlQuote()) = 0 Then
                         ' Both values have single quotes doubled before being placed between
                         ' SQL_QUOTE and SQL_VALUE_SEPARATOR in the insert.
-                        DatabaseHelper.ExecuteWithBlobs(UiStrings.AccountDatabase(), UiStrings.AccountInsertQuery(), UiStrings.SqlQuote() & Replace(strParam(0), "'", "''") & UiStrings.AccountInsertPasswordPart() & Replace(strParam(1), "'", "''") & UiStrings.AccountInsertEnd(), Nothing, Nothing, False)
+                        DatabaseHelper.ExecuteWithBlobs(UiStrings.AccountsTableName(), UiStrings.AccountInsertColumns(), UiStrings.SqlQuote() & Replace(strParam(0), "'", "''") & UiStrings.AccountInsertPasswordPart() & Replace(strParam(1), "'", "''") & UiStrings.AccountInsertEnd(), Nothing, Nothing, False)
                         counter = counter + 1
                     End If
                 End If
@@ -643,7 +643,7 @@ Cancel_Unfollow:
             End If
 
             _lastResponse = ReadStreamToEnd(response.GetResponseStream())
-        ElseIf e.Argument(0) = UiStrings.PostEndpoint() Then
+        ElseIf e.Argument(0) = UiStrings.SendRequestWorkerArgument() Then
             _lastResponse = _activeProfile.SendRequest(CStr(e.Argument(1)), CStr(e.Argument(2)), True)
         ElseIf e.Argument(0) = BACKPAGE_PAGE Then
             _lastResponse = _activeProfile.GetPage(CStr(e.Argument(1)))

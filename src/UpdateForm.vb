@@ -52,7 +52,7 @@ Partial Public Class UpdateForm
             MsgBox(UiStrings.Message71_NoUpdateAvailable)
             Exit Sub
         Else
-            lblProgress.Text = UiStrings.Update_CheckingForUpdatesMessage
+            lblProgress.Text = UiStrings.DownloadingUpdateMessage
             Application.DoEvents()
         End If
 
@@ -61,7 +61,7 @@ Partial Public Class UpdateForm
 
         Try
             request = HttpWebRequest.Create(_DownloadURL)
-            request.UserAgent = UiStrings.Signature
+            request.UserAgent = UiStrings.UpdateDownloadUserAgent
             Resp = request.GetResponse
             Resp.Close()
         Catch ex As Exception
@@ -86,9 +86,9 @@ Partial Public Class UpdateForm
 
         If lblProgress.InvokeRequired Then
             Dim d As New StatusCallback(AddressOf OnSetText)
-            Me.Invoke(d, New Object() {UiStrings.Update_CheckingForUpdatesMessage})
+            Me.Invoke(d, New Object() {UiStrings.DownloadingUpdateMessage})
         Else
-            lblProgress.Text = UiStrings.Update_CheckingForUpdatesMessage
+            lblProgress.Text = UiStrings.DownloadingUpdateMessage
         End If
         Application.DoEvents()
 
@@ -98,11 +98,11 @@ Partial Public Class UpdateForm
             System.Diagnostics.Trace.TraceInformation(UiStrings.TraceMessage162_ErrorDownloadingFile & ex.Message)
             If _Stream IsNot Nothing Then _Stream.Close()
             _WebClient.Dispose()
-            _InstallerPath = Replace(_InstallerPath, UiStrings.ApplicationName_QuickLaunch, UiStrings.ApplicationName_qlmLicenceServer, 1, -1, CompareMethod.Text)
+            _InstallerPath = Replace(_InstallerPath, UiStrings.InstallerFileName, UiStrings.FallbackInstallerFileName, 1, -1, CompareMethod.Text)
             BeginDownload(_DownloadURL, _InstallerPath)
         End Try
 
-        lblProgress.Text = UiStrings.Update_CheckingForUpdatesMessage
+        lblProgress.Text = UiStrings.DownloadingUpdateMessage
 
     End Sub
 
@@ -199,13 +199,13 @@ Partial Public Class UpdateForm
         _FileStream = New FileStream(savePath, FileMode.Create)
 
         ' progress bar            
-        lblProgress.Text = UiStrings.Update_CheckingForUpdatesMessage
+        lblProgress.Text = UiStrings.DownloadingUpdateMessage
 
         'create a callback
         _Stream.BeginRead(_Buffer, 0, 8192, AddressOf StreamCallback, Nothing)
 
         'now kick off the processing with an output of what's happening
-        lblProgress.Text = UiStrings.Update_CheckingForUpdatesMessage
+        lblProgress.Text = UiStrings.DownloadingUpdateMessage
 
     End Sub
 
@@ -427,7 +427,7 @@ Partial Public Class UpdateForm
 
         Me.BringToFront()
 
-        _InstallerPath = AppState.AppDirectory & UiStrings.Register_License
+        _InstallerPath = AppState.AppDirectory & UiStrings.InstallerFile
 
         Dim v As New Version(Application.ProductVersion)
         _VerNo = CInt(v.Major & v.Minor & v.Build)
@@ -542,7 +542,7 @@ Partial Public Class UpdateForm
     Private Sub lblProgress_Click(sender As Object, e As EventArgs) Handles lblProgress.Click
 
         'start the download
-        If LCase(lblProgress.Text).Contains(UiStrings.SetupElement_DoubleClickToInstall) Then
+        If LCase(lblProgress.Text).Contains(UiStrings.InstallPromptMarker) Then
             Me.PerformWork()
         End If
 
