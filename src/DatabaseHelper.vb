@@ -147,7 +147,7 @@ Optional ByVal p_appendfilename As Boolean = False)
 						item = line
 					End If
 
-					'Make sure that we TrialNoticeText't already have an entry for this item
+					'Make sure that we don't already have an entry for this item
 					If p_control.Items.IndexOf(item) = -1 Then
 						'Write the item to the listcontrol
 						p_control.Items.Add(item)

@@ -42,7 +42,7 @@ Partial Public Class MainForm
             url = Resources.UiStrings.SiteBaseUrl & Resources.UiStrings.DashboardUrlPath()
         End If
 
-        ' Each page is read whole and filtered, so entries FilterList drops TrialNoticeText't count toward the
+        ' Each page is read whole and filtered, so entries FilterList drops don't count toward the
         ' limit. Stops at the limit, at the last page, or at a page that adds nothing new.
         Do
             Trace.TraceInformation("Gather page: " & url)
@@ -79,9 +79,9 @@ Partial Public Class MainForm
         Dim sNewFeed As String
         Try
             If useScript = True Then
-                ' With useScript the page comes from the browser's script result. Otherwise it
-                ' comes from the cached _lastResponse text, which the SearchSource branch reads and rewrites
-                ' later.
+                ' With useScript the page comes from the browser's script result. Otherwise it comes
+                ' from the cached _lastResponse text, which the SearchSource branch reads and
+                ' rewrites later.
                 doc.LoadHtml(CStr(_mainBrowser.EvalScript(Resources.UiStrings.PageHtmlScript, False)))
             Else
                 doc.LoadHtml(_lastResponse)
@@ -94,15 +94,16 @@ Partial Public Class MainForm
             Trace.TraceInformation(Resources.UiStrings.ScrapeSourceTrace & source)
             Trace.TraceInformation(Resources.UiStrings.CaptchaShownTrace & _isCaptchaShown)
 
-            ' Only the UsersGatherMode and PostsGatherMode modes collect anything. Any other mode skips straight to the
-            ' next-page step with limitReached still False.
+            ' Only the UsersGatherMode and PostsGatherMode modes collect anything. Any other mode
+            ' skips straight to the next-page step with limitReached still False.
             If mode = Resources.UiStrings.UsersGatherMode Then
                 ' Because Or does not short-circuit, both comparisons are evaluated. Either source
                 ' value leads into the same parsing code.
                 If source = Resources.UiStrings.DashboardSource Or source = Resources.UiStrings.TagsSource Then
 
-                    ' _hasSecondaryPage picks between the BlogItemXPath-node layout and the UserItemXPath-node layout.
-                    ' Both layouts feed the same items list and use the same limit.
+                    ' _hasSecondaryPage picks between the BlogItemXPath-node layout and the
+                    ' UserItemXPath-node layout. Both layouts feed the same items list and use the
+                    ' same limit.
                     If _hasSecondaryPage Then
                         ' added for safety with latest HAP assumption SelectNodes returns null if no path matches not empty nodeslist
 
@@ -114,7 +115,7 @@ Partial Public Class MainForm
                             Trace.TraceInformation(Resources.UiStrings.NodesFoundTrace & doc.DocumentNode.SelectNodes(Resources.UiStrings.BlogItemXPath).Count)
 
                             For Each node As HtmlAgilityPack.HtmlNode In doc.DocumentNode.SelectNodes(Resources.UiStrings.BlogItemXPath)
-                                ' A node without the TitleAttribute attribute yields ata. Such a node then
+                                ' A node without the TitleAttribute yields ata. Such a node then
                                 ' matches neither marker test below and adds nothing.
                                 sNewFeed = node.GetAttributeValue(Resources.UiStrings.TitleAttribute, Resources.UiStrings.ata)
                                 ' If either marker is present, both markers are stripped. Whatever
@@ -123,16 +124,16 @@ Partial Public Class MainForm
                                     sNewFeed = Replace(sNewFeed, Resources.UiStrings.UnfollowTitleMarker, Resources.UiStrings.ata).Trim
                                     sNewFeed = Replace(sNewFeed, Resources.UiStrings.FollowTitleMarker, Resources.UiStrings.ata).Trim
                                     ' ArrayList.Contains scans the list with string equality, so
-                                    ' each distinct key is added only once. Any key containing SingleSpace
-                                    ' is always rejected.
+                                    ' each distinct key is added only once. Any key containing
+                                    ' SingleSpace is always rejected.
                                     If (items.Contains(sNewFeed) = False) And sNewFeed.Contains(Resources.UiStrings.SingleSpace) = False Then
                                         items.Add(sNewFeed)
                                     End If
                                 ElseIf sNewFeed.Contains(Resources.UiStrings.TitleSuffixMarker) Then
                                     ' IndexOf is zero-based and gives the number of characters
-                                    ' before TitleSuffixMarker, while Mid is one-based. For example, if TitleSuffixMarker
-                                    ' starts at index 6, Mid(s, 1, 6) keeps the first six
-                                    ' characters, which is everything before the marker.
+                                    ' before TitleSuffixMarker, while Mid is one-based. For example,
+                                    ' if TitleSuffixMarker starts at index 6, Mid(s, 1, 6) keeps the
+                                    ' first six characters, which is everything before the marker.
                                     sNewFeed = Mid(sNewFeed, 1, sNewFeed.IndexOf(Resources.UiStrings.TitleSuffixMarker)).Trim
                                     If (items.Contains(sNewFeed) = False) And sNewFeed.Contains(Resources.UiStrings.SingleSpace) = False Then
                                         items.Add(sNewFeed)
@@ -158,14 +159,14 @@ Partial Public Class MainForm
 
                             For Each node As HtmlAgilityPack.HtmlNode In doc.DocumentNode.SelectNodes(Resources.UiStrings.UserItemXPath)
 
-                                ' A UserItemXPath node without a ChildLinkXPath child is only logged and skipped, but
-                                ' the limit check below still runs for it.
+                                ' A UserItemXPath node without a ChildLinkXPath child is only logged
+                                ' and skipped, but the limit check below still runs for it.
                                 If node.SelectSingleNode(Resources.UiStrings.ChildLinkXPath) Is Nothing Then
                                     Trace.TraceInformation(Resources.UiStrings.UserWithoutLinkTrace)
                                 Else
                                     Trace.TraceInformation(Resources.UiStrings.ScrapedUserTrace & node.SelectSingleNode(Resources.UiStrings.ChildLinkXPath).InnerText)
-                                    ' Here the key is the text content of the ChildLinkXPath child, not an
-                                    ' attribute.
+                                    ' Here the key is the text content of the ChildLinkXPath child,
+                                    ' not an attribute.
                                     sNewFeed = node.SelectSingleNode(Resources.UiStrings.ChildLinkXPath).InnerText
 
                                     If (items.Contains(sNewFeed) = False) And sNewFeed.Contains(Resources.UiStrings.SingleSpace) = False Then
@@ -185,8 +186,9 @@ Partial Public Class MainForm
 
                 ElseIf source.StartsWith(Resources.UiStrings.LikedBySource) Then
 
-                    ' This branch mirrors the DashboardSource/TagsSource secondary layout, but it has no TitleSuffixMarker
-                    ' fallback. Keys without UnfollowTitleMarker or FollowTitleMarker are ignored.
+                    ' This branch mirrors the DashboardSource/TagsSource secondary layout, but it
+                    ' has no TitleSuffixMarker fallback. Keys without UnfollowTitleMarker or
+                    ' FollowTitleMarker are ignored.
                     If _hasSecondaryPage Then
                         If doc.DocumentNode.SelectNodes(Resources.UiStrings.BlogItemXPath) IsNot Nothing Then
 
@@ -218,13 +220,15 @@ Partial Public Class MainForm
                         If doc.DocumentNode.SelectNodes(Resources.UiStrings.LikeNoteXPath) IsNot Nothing Then
 
                             For Each node As HtmlAgilityPack.HtmlNode In doc.DocumentNode.SelectNodes(Resources.UiStrings.LikeNoteXPath)
-                                ' The key comes from the href-like HrefAttribute attribute of the second ChildLinkXPath
-                                ' child. A node with fewer than two such children is skipped.
+                                ' The key comes from the href-like HrefAttribute of the second
+                                ' ChildLinkXPath child. A node with fewer than two such children is
+                                ' skipped.
                                 If node.SelectNodes(Resources.UiStrings.ChildLinkXPath) Is Nothing OrElse node.SelectNodes(Resources.UiStrings.ChildLinkXPath).Count < 2 Then Continue For
                                 sNewFeed = node.SelectNodes(Resources.UiStrings.ChildLinkXPath)(1).GetAttributeValue(Resources.UiStrings.HrefAttribute, Resources.UiStrings.ata)
 
-                                ' NoteHttpsPrefix is removed from the key before the duplicate check, so keys
-                                ' that differ only by NoteHttpsPrefix collapse into one entry.
+                                ' NoteHttpsPrefix is removed from the key before the duplicate
+                                ' check, so keys that differ only by NoteHttpsPrefix collapse into
+                                ' one entry.
                                 sNewFeed = Replace(sNewFeed, Resources.UiStrings.NoteHttpsPrefix, Resources.UiStrings.ata)
 
                                 If (items.Contains(sNewFeed) = False) And sNewFeed.Contains(Resources.UiStrings.SingleSpace) = False Then
@@ -240,8 +244,8 @@ Partial Public Class MainForm
                     End If
                 ElseIf source = Resources.UiStrings.FollowingListSource Or source = Resources.UiStrings.FollowersListSource Then
 
-                    ' Only the first BlogListXPath container is searched. If BlogListXPath matches nothing, nothing
-                    ' is collected.
+                    ' Only the first BlogListXPath container is searched. If BlogListXPath matches
+                    ' nothing, nothing is collected.
                     If doc.DocumentNode.SelectNodes(Resources.UiStrings.BlogListXPath) IsNot Nothing AndAlso doc.DocumentNode.SelectNodes(Resources.UiStrings.BlogListXPath)(0).SelectNodes(Resources.UiStrings.BlogLinkXPath) IsNot Nothing Then
                         For Each node As HtmlAgilityPack.HtmlNode In doc.DocumentNode.SelectNodes(Resources.UiStrings.BlogListXPath)(0).SelectNodes(Resources.UiStrings.BlogLinkXPath)
                             ' DoEvents lets the form handle pending messages during a long loop,
@@ -269,8 +273,8 @@ Partial Public Class MainForm
                     End If
                 ElseIf source = Resources.UiStrings.SearchSource Then
 
-                    ' The loop bound comes from the AppState.CountOccurrences call on _lastResponse. For … To
-                    ' includes the bound, so a result of 4 gives five passes.
+                    ' The loop bound comes from the AppState.CountOccurrences call on _lastResponse.
+                    ' For … To includes the bound, so a result of 4 gives five passes.
                     Trace.TraceInformation(Resources.UiStrings.SearchResultsTrace & AppState.CountOccurrences(_lastResponse, Resources.UiStrings.BlogNameMarker))
 
                     For loopvar As Integer = 0 To AppState.CountOccurrences(_lastResponse, Resources.UiStrings.BlogNameMarker)
@@ -284,8 +288,8 @@ Partial Public Class MainForm
                             ' step below, which reads _lastResponse again.
                             _lastResponse = Replace(_lastResponse, sNewFeed, Resources.UiStrings.ata)
                             sNewFeed = AppState.GetBetween(sNewFeed, Resources.UiStrings.Colon, Resources.UiStrings.CommaText, False)
-                            ' The fragment is narrowed with GetBetween, and DoubleQuote is stripped before the
-                            ' duplicate check.
+                            ' The fragment is narrowed with GetBetween, and DoubleQuote is stripped
+                            ' before the duplicate check.
                             sNewFeed = Replace(sNewFeed, Resources.UiStrings.DoubleQuote, Resources.UiStrings.ata)
                             If items.Contains(sNewFeed) = False And sNewFeed.Contains(Resources.UiStrings.SingleSpace) = False Then
                                 items.Add(sNewFeed)
@@ -329,8 +333,8 @@ Partial Public Class MainForm
             ElseIf mode = Resources.UiStrings.PostsGatherMode Then
                 If source = Resources.UiStrings.DashboardSource Or source = Resources.UiStrings.TagsSource Then
 
-                    ' In PostsGatherMode mode the DashboardSource/TagsSource secondary layout builds keys per postType. It also
-                    ' applies the LastBlogPostID stop rule.
+                    ' In PostsGatherMode the DashboardSource/TagsSource secondary layout builds keys
+                    ' per postType. It also applies the LastBlogPostID stop rule.
                     If _hasSecondaryPage Then
                         ' added for safety with latest HAP assumption SelectNodes returns null if no path matches not empty nodeslist
 
@@ -351,9 +355,10 @@ Partial Public Class MainForm
                                         If node.SelectNodes(Resources.UiStrings.HrefLinkXPath).Count = 0 Then
                                             Continue For
                                         Else
-                                            ' The key is the second HrefLinkXPath link's HrefAttribute attribute, then
-                                            ' Pipe, then that link's text. If the node has only one
-                                            ' HrefLinkXPath link, the index throws into the inner Catch.
+                                            ' The key is the second HrefLinkXPath link's
+                                            ' HrefAttribute, then Pipe, then that link's text. If
+                                            ' the node has only one HrefLinkXPath link, the index
+                                            ' throws into the inner Catch.
                                             sNewFeed = node.SelectNodes(Resources.UiStrings.HrefLinkXPath)(1).GetAttributeValue(Resources.UiStrings.HrefAttribute, Resources.UiStrings.ata) & Resources.UiStrings.Pipe & node.SelectNodes(Resources.UiStrings.HrefLinkXPath)(1).InnerText
                                             ' Split on the pipe character takes the second
                                             ' segment. When it equals ata, the node is skipped. A
@@ -363,9 +368,10 @@ Partial Public Class MainForm
                                         End If
                                     ElseIf postType = Resources.UiStrings.LikeType Or postType = Resources.UiStrings.CommentType Or postType = Resources.UiStrings.ScrapeType Then
                                         If node.SelectSingleNode(Resources.UiStrings.HrefLinkXPath) Is Nothing Then Continue For
-                                        ' The first HrefLinkXPath link is used when its HrefAttribute attribute
-                                        ' contains PostLinkMarker. Otherwise the second HrefLinkXPath link is used, in
-                                        ' the same "attribute, Pipe, text" form.
+                                        ' The first HrefLinkXPath link is used when its
+                                        ' HrefAttribute contains PostLinkMarker. Otherwise the
+                                        ' second HrefLinkXPath link is used, in the same "attribute,
+                                        ' Pipe, text" form.
                                         If node.SelectSingleNode(Resources.UiStrings.HrefLinkXPath).GetAttributeValue(Resources.UiStrings.HrefAttribute, Resources.UiStrings.ata).Contains(Resources.UiStrings.PostLinkMarker) Then
                                             sNewFeed = node.SelectSingleNode(Resources.UiStrings.HrefLinkXPath).GetAttributeValue(Resources.UiStrings.HrefAttribute, Resources.UiStrings.ata) & Resources.UiStrings.Pipe & node.SelectSingleNode(Resources.UiStrings.HrefLinkXPath).InnerText
                                         Else
@@ -415,8 +421,8 @@ Partial Public Class MainForm
                             Trace.TraceInformation(Resources.UiStrings.PostsCollectedTrace)
                         End If
                     Else
-                        ' When _isCaptchaShown is True the PostDivXPath existence check is skipped. If PostDivXPath
-                        ' then matches nothing, the loop below has no nodes to walk.
+                        ' When _isCaptchaShown is True the PostDivXPath existence check is skipped.
+                        ' If PostDivXPath then matches nothing, the loop below has no nodes to walk.
                         If _isCaptchaShown Or (Not _isCaptchaShown AndAlso doc.DocumentNode.SelectSingleNode(Resources.UiStrings.PostDivXPath) IsNot Nothing) Then
 
                             Trace.TraceInformation(Resources.UiStrings.PostsFoundTrace)
@@ -424,16 +430,18 @@ Partial Public Class MainForm
                             For Each node As HtmlAgilityPack.HtmlNode In If(doc.DocumentNode.SelectNodes(Resources.UiStrings.PostDivXPath), Enumerable.Empty(Of HtmlAgilityPack.HtmlNode)())
                                 Try
                                     If postType = Resources.UiStrings.ReblogType Then
-                                        ' For ReblogType the key joins the ReblogButtonHrefAttribute and PostIdAttribute attributes of the
-                                        ' ReblogButtonXPath child with Pipe, then strips ReblogQueryMarker. A missing ReblogButtonXPath
-                                        ' throws into the inner Catch.
+                                        ' For ReblogType the key joins the ReblogButtonHrefAttribute
+                                        ' and PostIdAttribute attributes of the ReblogButtonXPath
+                                        ' child with Pipe, then strips ReblogQueryMarker. A missing
+                                        ' ReblogButtonXPath throws into the inner Catch.
                                         sNewFeed = node.SelectSingleNode(Resources.UiStrings.ReblogButtonXPath).GetAttributeValue(Resources.UiStrings.ReblogButtonHrefAttribute, Resources.UiStrings.ata) & Resources.UiStrings.Pipe & node.SelectSingleNode(Resources.UiStrings.ReblogButtonXPath).GetAttributeValue(Resources.UiStrings.PostIdAttribute, Resources.UiStrings.ata)
                                         sNewFeed = Replace(sNewFeed, Resources.UiStrings.ReblogQueryMarker, Resources.UiStrings.ata)
                                     ElseIf postType = Resources.UiStrings.LikeType Or postType = Resources.UiStrings.CommentType Or postType = Resources.UiStrings.ScrapeType And mode = Resources.UiStrings.PostsGatherMode Then
                                         If node.SelectSingleNode(Resources.UiStrings.PermalinkXPath) Is Nothing Then Continue For
-                                        ' The key joins the PermalinkXPath child's HrefAttribute attribute with the ReblogButtonXPath
-                                        ' child's ReblogButtonLinkAttribute attribute. A missing ReblogButtonXPath throws into the
-                                        ' inner Catch.
+                                        ' The key joins the PermalinkXPath child's HrefAttribute
+                                        ' with the ReblogButtonXPath child's
+                                        ' ReblogButtonLinkAttribute. A missing ReblogButtonXPath
+                                        ' throws into the inner Catch.
                                         sNewFeed = node.SelectSingleNode(Resources.UiStrings.PermalinkXPath).GetAttributeValue(Resources.UiStrings.HrefAttribute, Resources.UiStrings.ata) & Resources.UiStrings.Pipe & node.SelectSingleNode(Resources.UiStrings.ReblogButtonXPath).GetAttributeValue(Resources.UiStrings.ReblogButtonLinkAttribute, Resources.UiStrings.ata)
                                     Else
                                         If node.SelectSingleNode(Resources.UiStrings.PermalinkXPath) Is Nothing Then Continue For
@@ -465,7 +473,7 @@ Partial Public Class MainForm
                     End If
                 ElseIf source.StartsWith(Resources.UiStrings.LikedBySource) Then
 
-                    ' In PostsGatherMode mode this source is handled only for the secondary layout. Otherwise
+                    ' In PostsGatherMode this source is handled only for the secondary layout. Otherwise
                     ' nothing is collected.
                     If _hasSecondaryPage Then
                         ' added for safety with latest HAP assumption SelectNodes returns null if no path matches not empty nodeslist
@@ -475,8 +483,8 @@ Partial Public Class MainForm
                             Trace.TraceInformation(Resources.UiStrings.NodesFoundTrace & doc.DocumentNode.SelectNodes(Resources.UiStrings.BlogItemXPath).Count)
 
                             For Each node As HtmlAgilityPack.HtmlNode In doc.DocumentNode.SelectNodes(Resources.UiStrings.BlogItemXPath)
-                                ' Nodes need at least two ChildLinkXPath links. The first supplies an id and
-                                ' the second supplies the address.
+                                ' Nodes need at least two ChildLinkXPath links. The first supplies
+                                ' an id and the second supplies the address.
                                 If node.SelectNodes(Resources.UiStrings.ChildLinkXPath) IsNot Nothing AndAlso node.SelectNodes(Resources.UiStrings.ChildLinkXPath).Count >= 2 Then
                                     sNewFeed = node.SelectNodes(Resources.UiStrings.ChildLinkXPath)(0).GetAttributeValue(Resources.UiStrings.HrefAttribute, Resources.UiStrings.ata)
 
@@ -487,7 +495,7 @@ Partial Public Class MainForm
                                     If sNewFeed.IndexOf(Resources.UiStrings.DotText) < 0 Then Continue For
                                     sNewFeed = Mid(sNewFeed, 1, sNewFeed.IndexOf(Resources.UiStrings.DotText))
 
-                                    ' The final key is the second link's HrefAttribute attribute, then Pipe,
+                                    ' The final key is the second link's HrefAttribute, then Pipe,
                                     ' then the id trimmed from the first link.
                                     sNewFeed = node.SelectNodes(Resources.UiStrings.ChildLinkXPath)(1).GetAttributeValue(Resources.UiStrings.HrefAttribute, Resources.UiStrings.ata) & Resources.UiStrings.Pipe & sNewFeed 'added since there is no specific link now to video blog
 
@@ -521,22 +529,24 @@ Partial Public Class MainForm
                     End If
 
                 ElseIf source = Resources.UiStrings.BlogSource Then
-                    ' sNewFeedTerminator is shared by all BlogSource layouts. In the PostLinkXPathPrefix layout it
-                    ' carries the previous address from one node to the next.
+                    ' sNewFeedTerminator is shared by all BlogSource layouts. In the
+                    ' PostLinkXPathPrefix layout it carries the previous address from one node to
+                    ' the next.
                     Dim sNewFeedTerminator As String = Resources.UiStrings.ata
                     ' The stop rule checks the id saved before this page, while LastBlogPostID
                     ' records the first key of this page for the next run.
                     Dim sLastPostID As String = AppSettingsModule.Settings.LastBlogPostID
 
-                    ' Only the first layout that has at least one match is processed: ArticleXPath, then
-                    ' PostPermalinkXPath, then PostReblogsXPath, then the PostLinkXPathPrefix path, then PostListItemXPath.
+                    ' Only the first layout that has at least one match is processed: ArticleXPath,
+                    ' then PostPermalinkXPath, then PostReblogsXPath, then the PostLinkXPathPrefix
+                    ' path, then PostListItemXPath.
                     If doc.DocumentNode.SelectSingleNode(Resources.UiStrings.ArticleXPath) IsNot Nothing Then
                         For Each node As HtmlAgilityPack.HtmlNode In doc.DocumentNode.SelectNodes(Resources.UiStrings.ArticleXPath)
                             If node.SelectSingleNode(Resources.UiStrings.ChildLinkXPath) Is Nothing Then Continue For
                             sNewFeedTerminator = node.SelectSingleNode(Resources.UiStrings.ChildLinkXPath).GetAttributeValue(Resources.UiStrings.HrefAttribute, Resources.UiStrings.ata)
 
-                            ' ExtractCount turns the HrefAttribute attribute of the node's ChildLinkXPath child into
-                            ' the key.
+                            ' ExtractCount turns the HrefAttribute of the node's ChildLinkXPath
+                            ' child into the key.
                             sNewFeed = ExtractCount(sNewFeedTerminator)
 
                             If stopAtLast = True And sNewFeed = sLastPostID Then
@@ -591,9 +601,10 @@ Partial Public Class MainForm
                         For Each node As HtmlAgilityPack.HtmlNode In doc.DocumentNode.SelectNodes(Resources.UiStrings.PostReblogsXPath)
                             If node.SelectSingleNode(Resources.UiStrings.ReblogLinkXPath) Is Nothing Then Continue For
                             sNewFeed = node.SelectSingleNode(Resources.UiStrings.ReblogLinkXPath).GetAttributeValue(Resources.UiStrings.HrefAttribute, Resources.UiStrings.ata)
-                            ' InStr is one-based and returns 0 when ReblogPathMarker is absent. Mid then starts
-                            ' 8 characters after the match position: with ReblogPathMarker at 5 the key starts
-                            ' at 13, and with no match it starts at 8.
+                            ' InStr is one-based and returns 0 when ReblogPathMarker is absent. Mid
+                            ' then starts 8 characters after the match position: with
+                            ' ReblogPathMarker at 5 the key starts at 13, and with no match it
+                            ' starts at 8.
                             sNewFeed = Mid(sNewFeed, InStr(sNewFeed, Resources.UiStrings.ReblogPathMarker, CompareMethod.Binary) + 8)
                             ' Every Slash is replaced with Pipe, so the key uses the same separator
                             ' as the PostsGatherMode keys.
@@ -618,8 +629,8 @@ Partial Public Class MainForm
                         Next
                     ElseIf doc.DocumentNode.SelectSingleNode(Resources.UiStrings.PostLinkXPathPrefix + baseUrl.TrimEnd(New Char() {"/"c}) + Resources.UiStrings.PostLinkXPathSuffix) IsNot Nothing Then
                         For Each node As HtmlAgilityPack.HtmlNode In doc.DocumentNode.SelectNodes(Resources.UiStrings.PostLinkXPathPrefix + baseUrl.TrimEnd(New Char() {"/"c}) + Resources.UiStrings.PostLinkXPathSuffix) ':last() marks the last post address in feed
-                            ' AppState.StopScraping is checked on every node, so setting it stops this loop
-                            ' early. It also suppresses the next-page step below.
+                            ' AppState.StopScraping is checked on every node, so setting it stops
+                            ' this loop early. It also suppresses the next-page step below.
                             If AppState.StopScraping Then Exit For
                             ' A node whose address contains the previous node's address is
                             ' skipped. The first node is never skipped because sNewFeedTerminator
@@ -629,8 +640,9 @@ Partial Public Class MainForm
                             sNewFeedTerminator = node.GetAttributeValue(Resources.UiStrings.HrefAttribute, Resources.UiStrings.ata)
 
                             If sNewFeedTerminator.StartsWith(Resources.UiStrings.JavaScriptUrlPrefix) Then
-                                ' Addresses starting with JavaScriptUrlPrefix are narrowed through GetBetween with HttpLinkPrefix
-                                ' and SingleQuote, and any trailing apostrophes are removed.
+                                ' Addresses starting with JavaScriptUrlPrefix are narrowed through
+                                ' GetBetween with HttpLinkPrefix and SingleQuote, and any trailing
+                                ' apostrophes are removed.
                                 sNewFeedTerminator = AppState.GetBetween(sNewFeedTerminator, Resources.UiStrings.HttpLinkPrefix, Resources.UiStrings.SingleQuote, True).TrimEnd(New Char() {"'"c})
                             End If
 
@@ -657,8 +669,8 @@ Partial Public Class MainForm
                         For Each node As HtmlAgilityPack.HtmlNode In doc.DocumentNode.SelectNodes(Resources.UiStrings.PostListItemXPath)
                             If node.SelectSingleNode(Resources.UiStrings.ReblogLinkXPath) Is Nothing Then Continue For
                             sNewFeed = node.SelectSingleNode(Resources.UiStrings.ReblogLinkXPath).GetAttributeValue(Resources.UiStrings.HrefAttribute, Resources.UiStrings.ata)
-                            ' Same extraction as the PostReblogsXPath layout: cut 8 characters past ReblogPathMarker, then
-                            ' replace Slash with Pipe.
+                            ' Same extraction as the PostReblogsXPath layout: cut 8 characters past
+                            ' ReblogPathMarker, then replace Slash with Pipe.
                             sNewFeed = Mid(sNewFeed, InStr(sNewFeed, Resources.UiStrings.ReblogPathMarker, CompareMethod.Binary) + 8)
                             sNewFeed = Replace(sNewFeed, Resources.UiStrings.Slash, Resources.UiStrings.Pipe)
 
@@ -684,16 +696,17 @@ Partial Public Class MainForm
                 End If
                 Trace.TraceInformation(Resources.UiStrings.UsersCollectedTrace)
             End If
-            ' The next-page value is derived only when no limit was reached and StopScraping is not set.
-            ' For LikedBySource sources nothing is assigned, so _captchaText keeps whatever it held before
-            ' this call.
+            ' The next-page value is derived only when no limit was reached and StopScraping is not
+            ' set. For LikedBySource sources nothing is assigned, so _captchaText keeps whatever it
+            ' held before this call.
             If Not limitReached And Not AppState.StopScraping Then
 
                 Trace.TraceInformation(Resources.UiStrings.LookingForNextPageTrace)
 
                 If source = Resources.UiStrings.TagsSource Then
-                    ' For TagsSource and DashboardSource the next-page value is SiteBaseUrl followed by the HrefAttribute attribute of
-                    ' the NextPageLinkXPath node. If NextPageLinkXPath is absent, _captchaText is left unchanged.
+                    ' For TagsSource and DashboardSource the next-page value is SiteBaseUrl followed
+                    ' by the HrefAttribute of the NextPageLinkXPath node. If NextPageLinkXPath is
+                    ' absent, _captchaText is left unchanged.
                     If doc.DocumentNode.SelectSingleNode(Resources.UiStrings.NextPageLinkXPath) IsNot Nothing Then
                         _captchaText = Resources.UiStrings.SiteBaseUrl & doc.DocumentNode.SelectSingleNode(Resources.UiStrings.NextPageLinkXPath).GetAttributeValue(Resources.UiStrings.HrefAttribute, Resources.UiStrings.ata)
                     End If
@@ -703,19 +716,20 @@ Partial Public Class MainForm
                     End If
                 ElseIf source = Resources.UiStrings.FollowingListSource Or source = Resources.UiStrings.FollowersListSource Then
 
-                    ' For FollowingListSource and FollowersListSource the next-page value is always the fixed NoNextPage string.
+                    ' For FollowingListSource and FollowersListSource the next-page value is always
+                    ' the fixed NoNextPage string.
                     _captchaText = Resources.UiStrings.NoNextPage
 
                 ElseIf source.StartsWith(Resources.UiStrings.LikedBySource) Then
 
                 ElseIf source = Resources.UiStrings.SearchSource Then
-                    ' This reads _lastResponse again, so any fragments the SearchSource loop removed earlier
-                    ' in this call are no longer in it.
+                    ' This reads _lastResponse again, so any fragments the SearchSource loop removed
+                    ' earlier in this call are no longer in it.
                     If _lastResponse.Contains(Resources.UiStrings.NextPageMarker) Then
                         ' get last video link from video page here
                         _captchaText = AppState.GetBetween(_lastResponse, Resources.UiStrings.SearchPath, Resources.UiStrings.CommaText, True)
-                        ' The value is cut just before DoubleQuote. If DoubleQuote is absent, IndexOf gives -1 and
-                        ' Mid throws into the outer Catch.
+                        ' The value is cut just before DoubleQuote. If DoubleQuote is absent,
+                        ' IndexOf gives -1 and Mid throws into the outer Catch.
                         _captchaText = Mid(_captchaText, 1, _captchaText.IndexOf(Resources.UiStrings.DoubleQuote))
                         ' HtmlDecode turns HTML entities back into characters before the SearchBaseUrl
                         ' prefix is added.
@@ -725,8 +739,8 @@ Partial Public Class MainForm
                 End If
             Else
 
-                ' Once a limit was reached or StopScraping was set, the return value is ata, so the caller
-                ' gets no next page.
+                ' Once a limit was reached or StopScraping was set, the return value is ata, so the
+                ' caller gets no next page.
                 _captchaText = Resources.UiStrings.ata
 
             End If

@@ -315,7 +315,7 @@ Partial Public Class MainForm
                         'Try one reload here
 
                         .Reload()
-                        ' This wait ends only when the TaggedPathMarker marker appears or StopThread is set. If
+                        ' This wait ends only when the TaggedPathMarker appears or StopThread is set. If
                         ' PageErrorMarker shows up first, the page is reloaded once per pass.
                         reloadDone = True
                         Trace.TraceInformation(UiStrings.TagPageReloadTrace())
@@ -330,10 +330,10 @@ Partial Public Class MainForm
                 WaitWhileLoading()
 
                 Trace.TraceInformation(UiStrings.PageLoadedTrace())
-                ' The loop below spins while the PageNotReadyScript script returns true and has three exits. The
-                ' NoPostsMarker text ends the whole collection. After the time check passes 10, the loop
-                ' leaves while the script still returns true. The PageNotFoundMarker page is waited out before
-                ' the pass continues.
+                ' The loop below spins while the PageNotReadyScript returns true and has three
+                ' exits. The NoPostsMarker text ends the whole collection. After the time check
+                ' passes 10, the loop leaves while the script still returns true. The
+                ' PageNotFoundMarker page is waited out before the pass continues.
                 Dim timeLastParseStarted1 As DateTime = Now()
 
                 'Count is different depending on follower or profile user grab from webpage
@@ -361,8 +361,8 @@ Partial Public Class MainForm
                     'Keeps looping back to the default page with a not found page
                     If PageContainsText(UiStrings.PageNotFoundMarker(), False) Then
 
-                        ' Waits for the PageNotFoundMarker page to go away before continuing the pass instead of
-                        ' restarting it.
+                        ' Waits for the PageNotFoundMarker page to go away before continuing the
+                        ' pass instead of restarting it.
                         While PageContainsText(UiStrings.PageNotFoundMarker(), False) And Not AppState.StopThread
                             Application.DoEvents()
                             Thread.Sleep(100)
@@ -417,8 +417,8 @@ Partial Public Class MainForm
 
                     htmlDoc.LoadHtml(.EvalScript(UiStrings.PageHtmlScript(), False))
 
-                    ' Both waits re-read the page HTML until the follower (FollowerEntryXPath) or profile (ProfilePostWaitXPath)
-                    ' nodes appear.
+                    ' Both waits re-read the page HTML until the follower (FollowerEntryXPath) or
+                    ' profile (ProfilePostWaitXPath) nodes appear.
                     If bForFollowers Then
 
                         'Wait for all follower content to load
@@ -462,7 +462,7 @@ Partial Public Class MainForm
                             If htmlDoc.DocumentNode.SelectSingleNode(UiStrings.BodyXPath()).InnerText.Contains(UiStrings.NoFollowersMarker()) Then
                                 bLimitReached = True
                                 ' Exit While leaves the enclosing outer While, not this Do loop,
-                                ' so the NoFollowersMarker marker also ends collection for profile grabs.
+                                ' so the NoFollowersMarker also ends collection for profile grabs.
                                 Exit While
                             End If
 
@@ -501,7 +501,7 @@ Partial Public Class MainForm
 
                         If AppState.StopThread Then Exit For
 
-                        ' The ID comes from the parent node's HrefAttribute attribute, HTML-decoded.
+                        ' The ID comes from the parent node's HrefAttribute, HTML-decoded.
                         followerID = HttpUtility.HtmlDecode(textAreaObject.ParentNode.GetAttributeValue(UiStrings.HrefAttribute(), UiStrings.ata()))
 
                         'Removes extra text such as website links
@@ -509,9 +509,10 @@ Partial Public Class MainForm
 
                             'Get starting caption
                             followerID = Mid(followerID, InStr(followerID, UiStrings.RedirectQueryMarker(), CompareMethod.Text) + 10)
-                            ' InStr counts from 1, so a RedirectQueryMarker match at position 5 starts the text at
-                            ' 15, skipping ten characters from the match. The text is then cut
-                            ' before Ampersand and before EncodedQuestionMark where they occur, and finally URL-decoded.
+                            ' InStr counts from 1, so a RedirectQueryMarker match at position 5
+                            ' starts the text at 15, skipping ten characters from the match. The
+                            ' text is then cut before Ampersand and before EncodedQuestionMark where
+                            ' they occur, and finally URL-decoded.
                             If InStr(followerID, UiStrings.Ampersand(), CompareMethod.Binary) > 0 Then followerID = Mid(followerID, 1, InStr(followerID, UiStrings.Ampersand(), CompareMethod.Binary) - 1)
                             'Only occurs with text and not links
                             If InStr(followerID, UiStrings.EncodedQuestionMark(), CompareMethod.Binary) > 0 Then followerID = Mid(followerID, 1, InStr(followerID, UiStrings.EncodedQuestionMark(), CompareMethod.Binary) - 1)
@@ -541,8 +542,8 @@ Partial Public Class MainForm
                             followerIDHolder = followerID
                             Trace.TraceInformation(followerID)
 
-                            ' Only IDs starting with HttpLinkPrefix after lowercasing count toward the total
-                            ' and get added.
+                            ' Only IDs starting with HttpLinkPrefix after lowercasing count toward
+                            ' the total and get added.
                             If LCase(followerID).StartsWith(UiStrings.HttpLinkPrefix()) Then
 
                                 totalSoFar += 1
@@ -581,9 +582,9 @@ Partial Public Class MainForm
 
                     For Each textAreaObject As HtmlNode In htmlDoc.DocumentNode.SelectNodes(UiStrings.ProfilePostXPath())
 
-                        ' Only the first ChildLinkXPath child is read, because the Exit For below stops after
-                        ' one. Its HrefAttribute value is HTML-decoded, URL-decoded and run through three
-                        ' replacements.
+                        ' Only the first ChildLinkXPath child is read, because the Exit For below
+                        ' stops after one. Its HrefAttribute value is HTML-decoded, URL-decoded and
+                        ' run through three replacements.
                         If textAreaObject.SelectNodes(UiStrings.ChildLinkXPath()) IsNot Nothing Then
 
                             For Each userIDObject As HtmlNode In textAreaObject.SelectNodes(UiStrings.ChildLinkXPath())
@@ -607,8 +608,8 @@ Partial Public Class MainForm
 
                             Next
 
-                            ' The double negative means the ID is kept only if it starts with HttpLinkPrefix
-                            ' and does not contain TaggedPathMarker.
+                            ' The double negative means the ID is kept only if it starts with
+                            ' HttpLinkPrefix and does not contain TaggedPathMarker.
                             If Not (Not LCase(followerID).StartsWith(UiStrings.HttpLinkPrefix()) Or LCase(followerID).Contains(UiStrings.TaggedPathMarker())) Then
 
                                 If followerID.Contains(UiStrings.PostPathMarker()) Then followerID = Mid(followerID, 1, followerID.LastIndexOf(UiStrings.PostPathMarker()))
@@ -645,8 +646,8 @@ Partial Public Class MainForm
 
                 End If
 
-                ' The label part depends on strTypeSearch, followed by results.Count, Slash and the limit
-                ' countLimit.
+                ' The label part depends on strTypeSearch, followed by results.Count, Slash and the
+                ' limit countLimit.
                 Me.NProgressBar1.Properties.Text = UiStrings.CollectedProgressStart() & IIf(strTypeSearch = UiStrings.LikeType() Or strTypeSearch = UiStrings.ReblogType() Or strTypeSearch = UiStrings.CommentType() Or (strTypeSearch = UiStrings.ScrapeType() And strEqualityType = UiStrings.PostsGatherMode()), UiStrings.CollectedPostsText(), UiStrings.CollectedUsersText()) & UiStrings.ColonSpace() & results.Count & UiStrings.Slash() & countLimit
                 Application.DoEvents()
 
@@ -655,9 +656,10 @@ Partial Public Class MainForm
                     Trace.TraceInformation(UiStrings.LoadingMoreTrace())
 
                     Dim strExec As String
-                    ' Scrolling continues only if strExec ends up equal to NextPageState. With bGrabNames
-                    ' that value comes from the NextPageStateScript script; otherwise it is NextPageState when NoNextPageScript returns
-                    ' false and ata when it returns true.
+                    ' Scrolling continues only if strExec ends up equal to NextPageState. With
+                    ' bGrabNames that value comes from the NextPageStateScript; otherwise it is
+                    ' NextPageState when NoNextPageScript returns false and ata when it returns
+                    ' true.
                     If bGrabNames Then
 
                         'Needs to be a different function call if we're trying to grab names
@@ -705,7 +707,7 @@ Partial Public Class MainForm
                                 .EvalScript(UiStrings.OpenNextPageScript())
                             End If
 
-                            ' In grab-names mode strExec now holds the OpenNextPageNamesScript script's reply;
+                            ' In grab-names mode strExec now holds the OpenNextPageNamesScript's reply;
                             ' otherwise it still holds NextPageState.
                             Trace.TraceInformation(UiStrings.NextPageTrace() & strExec)
 
@@ -859,8 +861,9 @@ Partial Public Class MainForm
                 reNode = webHtml.DocumentNode.SelectSingleNode(UiStrings.DoubleSlash() & tagToGetFrom & UiStrings.ChildMatchXPathStart() & singleTagOrDblTag & UiStrings.ChildMatchXPathJoin() & doubleTagOrAttribute & UiStrings.ChildMatchXPathEnd())
             End If
 
-            ' Only the argument is lowercased, so any casing of the InnerTextAttribute name selects inner text;
-            ' any other name reads that attribute, falling back to ata when it is absent.
+            ' Only the argument is lowercased, so any casing of the InnerTextAttribute name selects
+            ' inner text; any other name reads that attribute, falling back to ata when it is
+            ' absent.
             If LCase(attributeToGet) = UiStrings.InnerTextAttribute() Then
                 ReadProfileValue = reNode.InnerText
             Else

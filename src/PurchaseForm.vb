@@ -38,8 +38,8 @@ Public Class PurchaseForm
     ''' inside containers.
     ''' </summary>
     Private Sub ApplyTheme()
-        ' Any failing statement, such as a control with no property named by PaletteProperty, is skipped and
-        ' the next one runs, so one missing property never stops the rest of the theme.
+        ' Any failing statement, such as a control with no property named by PaletteProperty, is
+        ' skipped and the next one runs, so one missing property never stops the rest of the theme.
         On Error Resume Next
         For Each ctl In Me.Controls
             ' Each line reads the object behind PaletteProperty from the control, then assigns one named
@@ -66,7 +66,8 @@ Public Class PurchaseForm
             CallByName(CallByName(ctl, Resources.UiStrings.PaletteProperty(), CallType.Get), Resources.UiStrings.PaletteSelectedBorderMember(), CallType.Let, Color.FromArgb(107, 182, 159))
             CallByName(CallByName(ctl, Resources.UiStrings.PaletteProperty(), CallType.Get), Resources.UiStrings.PaletteWindowMember(), CallType.Let, Color.FromArgb(255, 255, 255))
             CallByName(CallByName(ctl, Resources.UiStrings.PaletteProperty(), CallType.Get), Resources.UiStrings.PaletteWindowTextMember(), CallType.Let, Color.FromArgb(0, 0, 0))
-            ' Labels also get ForeColorProperty set directly on the control itself, not on the PaletteProperty object.
+            ' Labels also get ForeColorProperty set directly on the control itself, not on the
+            ' PaletteProperty object.
             If (TypeOf ctl Is Label) Then
                 CallByName(ctl, Resources.UiStrings.ForeColorProperty(), CallType.Let, Color.WhiteSmoke)
             End If

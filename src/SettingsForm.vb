@@ -185,8 +185,8 @@ Public Class SettingsForm
         ' so the controls nested in the tabs keep their designer colours.
         For Each aControl In Me.Controls
 
-            ' Each line reads the PaletteProperty() property of the control and late-binds a scheme or colour
-            ' onto the object it returns.
+            ' Each line reads the PaletteProperty() property of the control and late-binds a scheme
+            ' or colour onto the object it returns.
             CallByName(CallByName(aControl, Global.Resources.UiStrings.PaletteProperty(), CallType.Get), Global.Resources.UiStrings.PaletteBaseSchemeMember(), CallType.Let, CType(29, Nevron.UI.WinForm.Controls.ColorScheme))
             CallByName(CallByName(aControl, Global.Resources.UiStrings.PaletteProperty(), CallType.Get), Global.Resources.UiStrings.PaletteBorderMember(), CallType.Let, Color.FromArgb(65, 131, 111))
             CallByName(CallByName(aControl, Global.Resources.UiStrings.PaletteProperty(), CallType.Get), Global.Resources.UiStrings.SettingsPaletteCaptionMember(), CallType.Let, Color.FromArgb(63, 92, 122))
